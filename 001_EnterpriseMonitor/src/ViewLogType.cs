@@ -1,0 +1,15 @@
+using System.Xml.Serialization;
+
+namespace EnterpriseMonitor
+{
+    /// <summary>
+    /// Which message list a filter reads from.
+    /// </summary>
+    public enum ViewLogType {
+        FileSure,
+        WorkSure,
+        SysLog,
+        FileSureEvent
+    };
+    
+}
