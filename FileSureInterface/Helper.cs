@@ -9,8 +9,9 @@ namespace FileSureInterface
     /// <summary>Opens the .NET Remoting link to the FileSure service on a machine.</summary>
     public static class Helper
     {
-        /// <summary>The TCP port the service listens on.</summary>
-        public const int ServicePort = 9180;
+        /// <summary>The TCP port the service listens on: 9180, or the FILESURE_SERVICE_PORT environment variable.</summary>
+        public static readonly int ServicePort =
+            int.TryParse(Environment.GetEnvironmentVariable("FILESURE_SERVICE_PORT"), out int port) ? port : 9180;
 
         /// <summary>The name the service publishes its IFileSureService object under.</summary>
         public const string ServiceObjectName = "FileSureService";

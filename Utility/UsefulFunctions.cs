@@ -3,7 +3,7 @@ using System.Runtime.InteropServices;
 
 namespace Utility
 {
-    public static class UsefulFunctions
+    public static partial class UsefulFunctions
     {
         [DllImport("user32.dll", CharSet = CharSet.Unicode, EntryPoint = "RegisterWindowMessageW")]
         private static extern uint Win32RegisterWindowMessage(string lpString);

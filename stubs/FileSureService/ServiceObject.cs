@@ -7,14 +7,17 @@ using FileSureInterface;
 
 namespace FileSureService
 {
-    public class ServiceObject : MarshalByRefObject, IFileSureService
+    public partial class ServiceObject : MarshalByRefObject, IFileSureService
     {
         private readonly string m_dataFolder;
         private List<Dictionary<string, string>> m_rules = new List<Dictionary<string, string>>();
 
+        private readonly AuditStore m_audit;
+
         public ServiceObject(string dataFolder)
         {
             m_dataFolder = dataFolder;
+            m_audit = new AuditStore(dataFolder);
         }
 
         public string RulesFile
@@ -38,6 +41,18 @@ namespace FileSureService
                 default:
                     return false;
             }
+        }
+
+        public void GenerateReport(DateTime start, DateTime end, string databaseFile)
+        {
+            AuditStore.WriteDatabase(databaseFile, m_audit.Select(start, end, new[] { Environment.MachineName }));
+        }
+
+        /// <summary>logPath is the client's log folder; the stand-in keeps no log there.</summary>
+        public int GenerateReportAcrossMachines(DateTime start, DateTime end, string databaseFile, string logPath, string machines)
+        {
+            Console.WriteLine("GenerateReportAcrossMachines({0}, {1}, {2}, {3})", start, end, databaseFile, machines);
+            return AuditStore.WriteDatabase(databaseFile, m_audit.Select(start, end, (machines ?? "").Split(';')));
         }
 
         /// <summary>
