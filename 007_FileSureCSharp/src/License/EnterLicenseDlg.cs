@@ -4,6 +4,7 @@ using System.Diagnostics;
 using FileSureCSharp.License;
 using LogicNP.CryptoLicensing;
 using Utility;
+using BSSLog = Utility.RALRAREXLog;
 using System.Collections;
 using System.Globalization;
 using FileSureCommon;

@@ -8,7 +8,7 @@ using Infragistics.Win.Misc;
 using Infragistics.Win;
 using FileSureCommon;
 using FileSureInterface;
-using Utility.RALRAREXLog;
+using static Utility.RALRAREXLog;
 
 namespace FileSureCSharp.License
 {

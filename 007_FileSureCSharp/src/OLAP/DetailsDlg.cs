@@ -6,6 +6,7 @@ using System.IO;
 using System.ComponentModel;
 using System.Windows.Forms;
 using Utility;
+using BSSLog = Utility.RALRAREXLog;
 using FileSureCommon;
 
 using Infragistics.Win.UltraWinGrid;

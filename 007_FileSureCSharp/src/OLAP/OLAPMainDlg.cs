@@ -13,7 +13,7 @@ using DevExpress.XtraPivotGrid.Data;
 using System.IO;
 using FileSureCommon;
 using Utility;
-using Utility.RALRAREXLog;
+using static Utility.RALRAREXLog;
 using Utility.Dialogs;
 using System.Resources;
 using FileSureInterface;

@@ -8,7 +8,7 @@ namespace FileSureCSharp.Report_dialogs
     {
         public EditJobDlg(ref FileSureCommon.FileSureJob j, FileSureInterface.IFileSureService iFileSureService)
         {
-            using (Utility.BSSLog.Log.InfoCall()) {
+            using (Utility.RALRAREXLog.Log.InfoCall()) {
 
             m_bFormLoaded = false;
             m_job = j;
@@ -24,7 +24,7 @@ namespace FileSureCSharp.Report_dialogs
 
         private void LoadReportsDropdown(bool forceLoad)
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 m_reportConfigs = new List<Utility.ReportConfig>();
                 m_reportConfigs = Utility.ReportsSupport.RefreshReports(m_reportsPath);
@@ -38,7 +38,7 @@ namespace FileSureCSharp.Report_dialogs
 
         private void EditJobDlg_Load(object sender, EventArgs e)
         {
-            using (Utility.BSSLog.Log.InfoCall()) {
+            using (Utility.RALRAREXLog.Log.InfoCall()) {
                 comboQuickRange.Items.Clear();
                 comboQuickRange.Items.Add(new Utility.IntString((int)Utility.ReportDateRange.PreviousHour, "Previous hour"));
                 comboQuickRange.Items.Add(new Utility.IntString((int)Utility.ReportDateRange.PreviousDay, "Previous day"));
@@ -85,7 +85,7 @@ namespace FileSureCSharp.Report_dialogs
 
         private void FromJobToForm()
         {
-            using (Utility.BSSLog.Log.InfoCall()) {
+            using (Utility.RALRAREXLog.Log.InfoCall()) {
                 cbEnabled.Checked = m_job.m_bEnabled;
                 cbDontSendIfEmpty.Checked = m_job.m_bIgnoreNoData;
 
@@ -162,7 +162,7 @@ namespace FileSureCSharp.Report_dialogs
 
         private void FromFormToJob()
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 m_job.m_bEnabled = cbEnabled.Checked;
                 m_job.m_bIgnoreNoData = cbDontSendIfEmpty.Checked;
@@ -245,7 +245,7 @@ namespace FileSureCSharp.Report_dialogs
 
         private void comboReports_SelectedIndexChanged(object sender, EventArgs e)
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 Utility.ReportConfig config = (Utility.ReportConfig)comboReports.SelectedItem;
                 this.ulblDescription.Text = config.m_description;
@@ -348,7 +348,7 @@ namespace FileSureCSharp.Report_dialogs
 
         private void upbChangeSQL_Click(object sender, EventArgs e)
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 Utility.ReportConfig config = (Utility.ReportConfig)comboReports.SelectedItem;
 
@@ -388,7 +388,7 @@ namespace FileSureCSharp.Report_dialogs
 
         private void bnDownloadReports_Click(object sender, EventArgs e)
         {
-            using (Utility.BSSLog.Log.InfoCall()) {
+            using (Utility.RALRAREXLog.Log.InfoCall()) {
                 int newcount = 0;
                 int existingcount = 0;
                 int total = 0;
@@ -425,7 +425,7 @@ namespace FileSureCSharp.Report_dialogs
 
         private void ubnCustomize_Click(object sender, EventArgs e)
         {
-            using (Utility.BSSLog.Log.InfoCall()) {
+            using (Utility.RALRAREXLog.Log.InfoCall()) {
 
                 FileSureCSharp.Report_dialogs.CustomizeReportDlg dlg = new CustomizeReportDlg();
                 if(m_job.m_reportNameOverRide.Trim().Length == 0)m_job.m_reportNameOverRide = "Custom File Report";
@@ -449,7 +449,7 @@ namespace FileSureCSharp.Report_dialogs
 
         private void bnBrowseForFolder_Click(object sender, EventArgs e)
         {
-            using (Utility.BSSLog.Log.InfoCall()) {
+            using (Utility.RALRAREXLog.Log.InfoCall()) {
                 System.Windows.Forms.FolderBrowserDialog dlg = new FolderBrowserDialog();
                 dlg.Description = "Select the folder where you would like to push the auditing data store.";
                 dlg.SelectedPath = tbSaveToFolder.Text;

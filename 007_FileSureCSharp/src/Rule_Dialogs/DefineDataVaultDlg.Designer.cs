@@ -14,7 +14,7 @@ using Infragistics.Win.UltraWinEditors;
 
 using FileSureInterface;
 using TracerX;
-using Utility.RALRAREXLog;
+using static Utility.RALRAREXLog;
 
 namespace FileSureCSharp.Rule_Dialogs {
     public class DefineDataVaultDlg : System.Windows.Forms.Form {

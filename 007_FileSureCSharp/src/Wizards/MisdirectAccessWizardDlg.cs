@@ -251,7 +251,7 @@ namespace FileSureCSharp.Wizards
         /// </summary>
         public MisdirectAccessWizardDlg(IFileSureService iService, string ruleName)
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 InitializeComponent() ;
                 m_iService = iService ;
@@ -261,7 +261,7 @@ namespace FileSureCSharp.Wizards
 
         private void AllDone()
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 string StringToGuard = uteFolderFrom.Text.Trim();
 
@@ -316,7 +316,7 @@ namespace FileSureCSharp.Wizards
         /// </summary>
         private void HandleGreyItems()
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 bool bFoldersOK = true;
 
@@ -337,7 +337,7 @@ namespace FileSureCSharp.Wizards
 
         private void bnBrowseForFolderFrom_Click(System.Object sender, System.EventArgs e)
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 this.Cursor = Cursors.WaitCursor ;
                 FolderBrowserDialog BrowseFolderDialog = new FolderBrowserDialog() ;
@@ -359,7 +359,7 @@ namespace FileSureCSharp.Wizards
 
         private void bnBrowseForFolderTo_Click(System.Object sender, System.EventArgs e)
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 this.Cursor = Cursors.WaitCursor ;
                 FolderBrowserDialog BrowseFolderDialog = new FolderBrowserDialog() ;
@@ -377,14 +377,14 @@ namespace FileSureCSharp.Wizards
 
         private void wizard1_FinishButtonClick(object sender, CancelEventArgs e)
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 AllDone() ;
             }
         }
         private void LoadGroupMembershipIntoListbox()
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 // A fresh list on each call keeps retries in the load loop from carrying over
                 // earlier names.
@@ -430,7 +430,7 @@ namespace FileSureCSharp.Wizards
         }
         private void wizard1_Load(object sender, EventArgs e)
         {
-            using (Utility.BSSLog.Log.InfoCall())
+            using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 // The loop reloads the users after each credentials dialog. It ends once any user
                 // is found, or when the credentials dialog is not accepted.

@@ -10,7 +10,7 @@ using Infragistics.Win;
 using Infragistics.Win.UltraWinEditors;
 using TracerX;
 using Utility;
-using Utility.RALRAREXLog;
+using static Utility.RALRAREXLog;
 
 namespace FileSureCSharp.Wizards
 {

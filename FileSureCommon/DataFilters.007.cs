@@ -1,0 +1,66 @@
+using System;
+using System.Collections.Generic;
+
+namespace FileSureCommon
+{
+    /// <summary>
+    /// Which audit records a report shows, by operation, drive type and object kind, as a condition on
+    /// the AuditRecords table: majorFunction 0 is an open (with readAccess, writeAccess and
+    /// deleteAccess; operationContext bit 2 marks a creation), 6 a rename (operationContext bit 1
+    /// marks a move) and 21 a security change; driveType is the Windows drive type.
+    /// </summary>
+    [Serializable]
+    public class DataFilters
+    {
+        public bool m_bShowReads = true;
+        public bool m_bShowWrites = true;
+        public bool m_bShowRenames = true;
+        public bool m_bShowDeletes = true;
+        public bool m_bShowMoves = true;
+        public bool m_bShowCreations = true;
+        public bool m_bShowNonCreations = true;
+        public bool m_bShowOpens = true;
+        public bool m_bShowSecurityChanges = true;
+        public bool m_bShowFixedDrive = true;
+        public bool m_bShowRemoveableDrive = true;
+        public bool m_bShowCDDVDDrive = true;
+        public bool m_bShowNetworkDrive = true;
+        public bool m_bShowFiles = true;
+        public bool m_bShowFolders = true;
+
+        /// <summary>The condition, e.g. "(readAccess = 1 or ...) and driveType in (3) and isDirectory = 0"; "0" when nothing is shown.</summary>
+        public string BuildWhereClauseWithoutWhereKeyword()
+        {
+            var operations = new List<string>();
+            if (m_bShowOpens) operations.Add("majorFunction = 0");
+            if (m_bShowReads) operations.Add("(majorFunction = 0 and readAccess = 1)");
+            if (m_bShowWrites) operations.Add("(majorFunction = 0 and writeAccess = 1)");
+            if (m_bShowDeletes) operations.Add("(majorFunction = 0 and deleteAccess = 1)");
+            if (m_bShowRenames) operations.Add("(majorFunction = 6 and operationContext & 1 = 0)");
+            if (m_bShowMoves) operations.Add("(majorFunction = 6 and operationContext & 1 = 1)");
+            if (m_bShowSecurityChanges) operations.Add("majorFunction = 21");
+
+            var drives = new List<string>();
+            if (m_bShowRemoveableDrive) drives.Add("2");
+            if (m_bShowFixedDrive) drives.Add("3");
+            if (m_bShowNetworkDrive) drives.Add("4");
+            if (m_bShowCDDVDDrive) drives.Add("5");
+
+            var kinds = new List<string>();
+            if (m_bShowFiles) kinds.Add("0");
+            if (m_bShowFolders) kinds.Add("1");
+
+            if (operations.Count == 0 || drives.Count == 0 || kinds.Count == 0 || !(m_bShowCreations || m_bShowNonCreations))
+                return "0";
+
+            string where = "(" + string.Join(" or ", operations.ToArray()) + ")"
+                + " and driveType in (" + string.Join(", ", drives.ToArray()) + ")"
+                + " and isDirectory in (" + string.Join(", ", kinds.ToArray()) + ")";
+            if (!m_bShowCreations)
+                where += " and operationContext & 2 = 0";
+            if (!m_bShowNonCreations)
+                where += " and operationContext & 2 = 2";
+            return where;
+        }
+    }
+}

@@ -1,0 +1,31 @@
+using System;
+using System.Reflection;
+using System.Runtime.InteropServices;
+using System.Windows.Forms;
+
+namespace Utility
+{
+    /// <summary>Starts a FolderBrowserDialog at a shell special folder (such as Network) instead of a path.</summary>
+    public static class RootSetter
+    {
+        public enum CsIdl
+        {
+            CSIDL_DESKTOP = 0x0000,
+            CSIDL_PERSONAL = 0x0005,
+            CSIDL_DRIVES = 0x0011,
+            CSIDL_NETWORK = 0x0012,
+        }
+
+        /// <summary>
+        /// Sets the dialog's root to the special folder. The dialog keeps its root as an
+        /// Environment.SpecialFolder value, so the CSIDL is stored there; where the dialog has no
+        /// such field (Mono), the root stays as it was.
+        /// </summary>
+        public static void SetRootFolder(FolderBrowserDialog dialog, CsIdl csidl)
+        {
+            FieldInfo field = typeof(FolderBrowserDialog).GetField("rootFolder", BindingFlags.NonPublic | BindingFlags.Instance);
+            if (field != null && field.FieldType == typeof(Environment.SpecialFolder))
+                field.SetValue(dialog, (Environment.SpecialFolder)(int)csidl);
+        }
+    }
+}
