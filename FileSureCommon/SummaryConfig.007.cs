@@ -22,6 +22,9 @@ namespace FileSureCommon
         public int m_AgeInMins;
         public bool m_bEnabled = true;
 
+        /// <summary>The alert id of the rule whose records the summary finds.</summary>
+        public uint m_ruleID;
+
         /// <summary>1 none, 2 desktop alert.</summary>
         public int m_queryType = (int)QueryType.Incident;
 

@@ -1,0 +1,7 @@
+namespace FileSureCSharp.GUI_Customizations
+{
+    /// <summary>The look customizations of the dialogs: none beyond the WinForms look.</summary>
+    internal static class GuiCustomizations
+    {
+    }
+}

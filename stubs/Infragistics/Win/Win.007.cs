@@ -1,0 +1,128 @@
+// Stand-in for the Infragistics.Win types that the dialog library (007) uses besides the grid's:
+// alignment and image enums, the appearance's image and alignment members, and the editor data
+// filter that converts a cell's value for display.
+using System;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace Infragistics.Win
+{
+    public enum HAlign { Default, Left, Center, Right }
+
+    public enum VAlign { Default, Top, Middle, Bottom }
+
+    public enum ButtonDisplayStyle { Always, Never, OnMouseEnter, OnMouseEnterOrFocus, OnFocus }
+
+    public enum ToolTipImage { Default, None, Error, Info, Warning, Question }
+
+    /// <summary>The base of the appearance types.</summary>
+    public abstract class AppearanceBase
+    {
+    }
+
+    public partial class Appearance : AppearanceBase
+    {
+        /// <summary>The element's image: an Image, or an index or key into an image list.</summary>
+        public object Image { get; set; }
+        public HAlign ImageHAlign { get; set; }
+        public VAlign ImageVAlign { get; set; }
+        public int AlphaLevel { get; set; }
+        public string TextVAlignAsString { get; set; }
+
+        /// <summary>Where text drawn with this appearance goes in its element.</summary>
+        internal ContentAlignment TextAlign(ContentAlignment def)
+        {
+            string h = TextHAlignAsString ?? "";
+            string v = TextVAlignAsString ?? "";
+            if (h.Length == 0 && v.Length == 0)
+                return def;
+            int column = h == "Center" ? 1 : h == "Right" ? 2 : 0;
+            int row = v == "Middle" ? 1 : v == "Bottom" ? 2 : v == "Top" ? 0 : 1;
+            return (ContentAlignment)(1 << (row * 4 + column));
+        }
+
+        /// <summary>Gives the control the appearance's colours, font style and text alignment.</summary>
+        internal void ApplyTo(Control control)
+        {
+            if (!ForeColor.IsEmpty)
+                control.ForeColor = ForeColor;
+            if (!BackColor.IsEmpty && BackColor.A == 255)
+                control.BackColor = BackColor;
+            if (FontData.BoldAsString == "True")
+                control.Font = new Font(control.Font, FontStyle.Bold);
+        }
+    }
+
+    public enum ConversionDirection
+    {
+        EditorToOwner,
+        OwnerToEditor,
+        DisplayToEditor,
+        EditorToDisplay,
+    }
+
+    public class EditorDataFilterConvertArgs
+    {
+        public EditorDataFilterConvertArgs(object value, ConversionDirection direction, object context)
+        {
+            Value = value;
+            Direction = direction;
+            Context = context;
+        }
+
+        public object Value { get; set; }
+        public ConversionDirection Direction { get; private set; }
+
+        /// <summary>What the value belongs to: the grid cell.</summary>
+        public object Context { get; private set; }
+
+        /// <summary>Set by the filter when it converted the value.</summary>
+        public bool Handled { get; set; }
+    }
+
+    /// <summary>Converts values between an owner (a grid cell) and its editor.</summary>
+    public interface IEditorDataFilter
+    {
+        object Convert(EditorDataFilterConvertArgs args);
+    }
+
+    /// <summary>The editor that shows a column's values; its data filter converts them.</summary>
+    public class EmbeddableEditorBase
+    {
+        public IEditorDataFilter DataFilter { get; set; }
+    }
+}
+
+namespace Infragistics.Shared
+{
+    /// <summary>The base of the Infragistics objects that can tell about their changes.</summary>
+    public class SubObjectBase
+    {
+    }
+}
+
+namespace Infragistics.Win.AppStyling
+{
+    /// <summary>The application styling library: the stand-in draws with the WinForms look.</summary>
+    public static class StyleManager
+    {
+        public static bool IsLoaded { get { return false; } }
+    }
+}
+
+namespace Infragistics.Win.AppStyling.Runtime
+{
+    public class InboxControlStyler
+    {
+    }
+}
+
+namespace Infragistics.Excel
+{
+    /// <summary>The Excel file formats.</summary>
+    public enum WorkbookFormat
+    {
+        Excel97To2003,
+        Excel2007,
+    }
+}
