@@ -58,13 +58,14 @@ namespace Infragistics.Win.UltraWinGrid
         private void OnBound()
         {
             Hook();
-            string schema = m_dataSource == null ? "" : string.Join(",", m_dataSource.Band.Columns.Select(c => c.Key));
+            if (m_dataSource == null)
+                return;
+            string schema = string.Join(",", m_dataSource.Band.Columns.Select(c => c.Key));
             if (schema == m_layoutSchema)
                 return;
             m_layoutSchema = schema;
             DisplayLayout.Bands.Clear();
-            if (m_dataSource != null)
-                AddLayoutBand(m_dataSource.Band);
+            AddLayoutBand(m_dataSource.Band);
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
             m_view.Invalidate();
         }

@@ -1,0 +1,137 @@
+using System;
+using System.Collections.Generic;
+using System.Data;
+using System.Data.SQLite;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using DevExpress.XtraPivotGrid;
+using FileSureCSharp;
+using FileSureCSharp.OLAP;
+using FileSureInterface;
+using NPOI.HSSF.UserModel;
+using NPOI.SS.UserModel;
+using Xunit;
+
+namespace Tests
+{
+    public class ResearchTests
+    {
+        /// <summary>A Level-2 table as the pivot's drill-down gives it: the pivot fields and the count.</summary>
+        private static DataTable Level2Table()
+        {
+            var table = new DataTable();
+            table.Columns.Add("User", typeof(string));
+            table.Columns.Add("Month", typeof(long));
+            table.Columns.Add("Hour", typeof(long));
+            table.Columns.Add("Count", typeof(long));
+            table.Rows.Add("alice", 3L, 13L, 2L);
+            table.Rows.Add("bob", 12L, 0L, 5L);
+            return table;
+        }
+
+        private static DataGridView GridView(Control form, string gridName)
+        {
+            return (DataGridView)Ui.Find(form, gridName).Controls.OfType<DataGridView>().First();
+        }
+
+        [Fact]
+        public void Level2ShowsMonthNamesThroughGridDataFilter()
+        {
+            using (var dlg = new DrillInLevel1Dlg(Level2Table(), null))
+            {
+                dlg.Show();
+                Application.DoEvents();
+                DataGridView view = GridView(dlg, "ugLevel1Data");
+                int month = view.Columns["Month"].Index;
+                int hour = view.Columns["Hour"].Index;
+                Assert.Equal("March", view.Rows[0].Cells[month].FormattedValue);
+                Assert.Equal("December", view.Rows[1].Cells[month].FormattedValue);
+                // The filter is given to the Month column only, so the hour stays a number.
+                Assert.Equal("13", view.Rows[0].Cells[hour].FormattedValue);
+                Assert.Equal("2 records", Ui.Find(dlg, "AuditRecordCount").Text);
+            }
+        }
+
+        [Fact]
+        public void SaveToExcelFileWritesTheGridRows()
+        {
+            string file = Path.Combine(TestSupport.NewTempFolder(), "Level2.xls");
+            using (var dlg = new DrillInLevel1Dlg(Level2Table(), null))
+            {
+                dlg.Show();
+                Application.DoEvents();
+                Ui.AnswerSaveFileDialog(file);
+                ((Button)Ui.Find(dlg, "bnExportToExcel")).PerformClick();
+            }
+            using (var stream = File.OpenRead(file))
+            {
+                ISheet sheet = new HSSFWorkbook(stream).GetSheetAt(0);
+                Assert.Equal(new[] { "User", "Month", "Hour", "Count" }, sheet.GetRow(0).Cells.Select(c => c.StringCellValue));
+                Assert.Equal(2, sheet.LastRowNum);
+                Assert.Equal("alice", sheet.GetRow(1).GetCell(0).StringCellValue);
+                Assert.Equal("March", sheet.GetRow(1).GetCell(1).StringCellValue);
+                Assert.Equal(5, sheet.GetRow(2).GetCell(3).NumericCellValue);
+            }
+        }
+
+        [Fact]
+        public void GetFileNameIsAnSqlFunction()
+        {
+            GC.KeepAlive(typeof(DBGetFileName));
+            using (var conn = new SQLiteConnection("Data Source=:memory:"))
+            {
+                conn.Open();
+                using (var command = new SQLiteCommand(@"SELECT GetFileName('C:\data\report.doc'), GetFileName('  ')", conn))
+                using (var reader = command.ExecuteReader())
+                {
+                    Assert.True(reader.Read());
+                    Assert.Equal("report.doc", reader.GetString(0));
+                    Assert.Equal("", reader.GetString(1));
+                }
+            }
+        }
+
+        [Fact]
+        public void OlapPivotCountsTheAuditRecords()
+        {
+            string folder = TestSupport.NewTempFolder();
+            long now = DateTimeOffset.UtcNow.ToUnixTimeSeconds();
+            var lines = new List<string> { "eventTime\tmachineName\tuserName\tfileName\toperationName\texeName\tdriveType" };
+            Action<string, string, int> add = (user, file, n) =>
+            {
+                for (int i = 0; i < n; i++)
+                    lines.Add(string.Join("\t", now - 60 - i, Environment.MachineName, user, file, "Read", "winword.exe", 3));
+            };
+            add("alice", @"C:\docs\a.doc", 2);
+            add("alice", @"C:\docs\b.txt", 1);
+            add("bob", @"C:\docs\c.DOC", 3);
+            lines.Add(string.Join("\t", now - 7200, Environment.MachineName, "bob", @"C:\old.doc", "Read", "winword.exe", 3));
+            File.WriteAllLines(Path.Combine(folder, "AuditRecords.txt"), lines);
+
+            using (new ServiceStandIn(folder))
+            using (var dlg = new OLAPMainDlg(Connect()))
+            {
+                dlg.Show();
+                Application.DoEvents();
+                ((Button)Ui.Find(dlg, "bnApply")).PerformClick();
+
+                var pivot = (PivotGridControl)Ui.Find(dlg, "pgcFileData");
+                // Rows are the users, columns the file types, and the last row and column the totals.
+                Assert.Equal(3, pivot.Cells.RowCount);
+                Assert.Equal(3, pivot.Cells.ColumnCount);
+                Assert.Equal(new double[] { 2, 1, 3 }, new[] { pivot.Cells.GetCellValue(0, 0), pivot.Cells.GetCellValue(1, 0), pivot.Cells.GetCellValue(2, 0) });
+                Assert.Equal(new double[] { 3, 0, 3 }, new[] { pivot.Cells.GetCellValue(0, 1), pivot.Cells.GetCellValue(1, 1), pivot.Cells.GetCellValue(2, 1) });
+                Assert.Equal(6, pivot.Cells.GetCellValue(2, 2));
+            }
+        }
+
+        private static IFileSureService Connect()
+        {
+            string error = "";
+            IFileSureService service = Helper.ConnectToService("localhost", ref error);
+            Assert.True(service != null, error);
+            return service;
+        }
+    }
+}
