@@ -15,6 +15,7 @@ using System.Resources;
 using System.Xml.Serialization;
 
 using QuataLix.Properties;
+using ZenneVel = Utility.RALRAREXLog;
 
 
 
@@ -206,7 +207,7 @@ namespace QuataLix
 			// check runs once here to switch protection on for it.
 			Usb_DeviceAdded();
 
-			niTrayIcon.Visible = false;
+			niTrayIcon.Visible = true;
 			DoLicensePulse();
 
 			HandleContextMenu();

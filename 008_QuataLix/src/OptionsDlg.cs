@@ -15,6 +15,8 @@ using Infragistics.Win.UltraWinEditors;
 using Infragistics.Win.UltraWinGrid;
 using TracerX;
 using Utility;
+using BSSLog = Utility.RALRAREXLog;
+using BSSWaitCursor = Utility.RALRAREXWaitCursor;
 
 namespace QuataLix
 {
