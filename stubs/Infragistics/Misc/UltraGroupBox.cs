@@ -1,0 +1,9 @@
+// Stand-in for Infragistics.Win.Misc.UltraGroupBox: a WinForms GroupBox.
+using System.Windows.Forms;
+
+namespace Infragistics.Win.Misc
+{
+    public class UltraGroupBox : GroupBox
+    {
+    }
+}
