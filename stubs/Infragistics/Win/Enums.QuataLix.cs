@@ -1,0 +1,10 @@
+// Stand-in for more enums of Infragistics.Win (Infragistics NetAdvantage, not served): those QuataLix's
+// Designer files name.
+namespace Infragistics.Win
+{
+    public enum SpinButtonDisplayStyle { None, OnRight, OnLeft }
+
+    public enum HAlign { Default, Left, Center, Right }
+
+    public enum VAlign { Default, Top, Middle, Bottom }
+}
