@@ -177,7 +177,7 @@ namespace JobProcessing
                 int temp = 0;
                 bool shareFlag = false;
                 // Using the service object, get the username, password and domain for the logged in user.
-                m_fileSureService.GetLoginInformation(ref username, ref password, ref domain, ref temp, ref shareFlag, ref details);
+                m_fileSureService.GetLoginInformation(ref domain, ref username, ref password, ref temp, ref shareFlag, ref details);
             }
 
             bool useLoginInformation = !string.IsNullOrEmpty(username.Trim());
