@@ -20,6 +20,7 @@ namespace FileSureService
             string dataFolder = args.Length > 0 ? Path.GetFullPath(args[0]) : AppDomain.CurrentDomain.BaseDirectory;
             var service = new ServiceObject(dataFolder);
             service.LoadRules();
+            service.StartPublishingSummaries();
 
             var serverProvider = new BinaryServerFormatterSinkProvider { TypeFilterLevel = TypeFilterLevel.Full };
             var properties = new Hashtable { ["port"] = Helper.ServicePort, ["name"] = "FileSureService" };
