@@ -73,10 +73,12 @@ namespace Utility
 
         /// <summary>
         /// Copies the blank database to the file and writes the table into it through the Jet OLE DB
-        /// provider (Windows only).
+        /// provider (Windows only: Mono's OleDbConnection throws, and its finalizer then ends the process).
         /// </summary>
         public static void ExportToAccess(DataTable table, string file, string blankDatabase)
         {
+            if (!UsefulFunctions.IsWindows)
+                throw new PlatformNotSupportedException("Access databases are written through the Microsoft Jet OLE DB provider, which only Windows has.");
             File.Copy(blankDatabase, file, true);
             using (var connection = new OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + file))
             {
