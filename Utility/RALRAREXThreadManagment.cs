@@ -1,0 +1,48 @@
+using System;
+using System.Threading;
+
+namespace Utility
+{
+    /// <summary>
+    /// A worker thread with a stop flag that its loop checks, and delays that end early when the
+    /// thread is asked to stop.
+    /// </summary>
+    public partial class RALRAREXThreadManagment
+    {
+        public Thread m_thread;
+        public volatile bool m_bStop;
+        private readonly string m_name;
+        private readonly ManualResetEvent m_stopEvent = new ManualResetEvent(false);
+
+        public RALRAREXThreadManagment(string name)
+        {
+            m_name = name;
+        }
+
+        public bool IsAlive
+        {
+            get { return m_thread != null && m_thread.IsAlive; }
+        }
+
+        public void Start()
+        {
+            m_bStop = false;
+            m_stopEvent.Reset();
+            m_thread.Name = m_name;
+            m_thread.Start();
+        }
+
+        /// <summary>Asks the thread to stop; its loop ends at its next check of m_bStop.</summary>
+        public void Stop()
+        {
+            m_bStop = true;
+            m_stopEvent.Set();
+        }
+
+        /// <summary>Waits the given seconds, or less when Stop is called meanwhile.</summary>
+        public void DelayInSeconds(int seconds)
+        {
+            m_stopEvent.WaitOne(TimeSpan.FromSeconds(seconds));
+        }
+    }
+}
