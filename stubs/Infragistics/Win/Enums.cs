@@ -10,7 +10,7 @@ namespace Infragistics.Win
 
     public enum GradientAlignment { }
 
-    public enum GradientStyle { }
+    public enum GradientStyle { Default, None, HorizontalBump }
 
     public enum HeaderStyle { }
 
