@@ -21,6 +21,7 @@ namespace FileSureService
             var service = new ServiceObject(dataFolder);
             service.LoadRules();
             service.ServeRealTimePipe();
+            service.StartPublishingSummaries();
 
             var serverProvider = new BinaryServerFormatterSinkProvider { TypeFilterLevel = TypeFilterLevel.Full };
             var properties = new Hashtable { ["port"] = Helper.ServicePort, ["name"] = "FileSureService" };
