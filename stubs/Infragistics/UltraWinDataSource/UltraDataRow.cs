@@ -6,7 +6,7 @@ using System.Collections.Generic;
 
 namespace Infragistics.Win.UltraWinDataSource
 {
-    public class UltraDataRow
+    public partial class UltraDataRow
     {
         private readonly UltraDataRowsCollection m_collection;
         private readonly Dictionary<UltraDataColumn, object> m_cachedData = new Dictionary<UltraDataColumn, object>();
@@ -55,7 +55,7 @@ namespace Infragistics.Win.UltraWinDataSource
         }
     }
 
-    public class UltraDataRowsCollection : IEnumerable<UltraDataRow>
+    public partial class UltraDataRowsCollection : IEnumerable<UltraDataRow>
     {
         private readonly List<UltraDataRow> m_rows = new List<UltraDataRow>();
 

@@ -8,47 +8,47 @@ namespace Infragistics.Win.UltraWinGrid
 
     public enum SortIndicator { None, Ascending, Descending, Disabled }
 
-    public enum Activation { }
+    public enum Activation { AllowEdit, ActivateOnly, NoEdit, Disabled }
 
-    public enum AllowAddNew { }
+    public enum AllowAddNew { Default, No, Yes, TemplateOnBottom }
 
-    public enum AllowMultiCellOperation { }
+    public enum AllowMultiCellOperation { None=0, Copy=1, CopyWithHeaders=2 }
 
-    public enum CellClickAction { }
+    public enum CellClickAction { Default, Edit, RowSelect, CellSelect, EditAndSelectText }
 
     public enum ColumnAutoSizeMode { }
 
-    public enum FilterEvaluationTrigger { }
+    public enum FilterEvaluationTrigger { Default, OnCellValueChange, OnEnterKeyOrLeaveCell }
 
-    public enum FilterOperandStyle { }
+    public enum FilterOperandStyle { Default, Combo }
 
-    public enum FilterOperatorDefaultValue { }
-
-    [Flags]
-    public enum FilterOperatorDropDownItems { }
-
-    public enum FilterOperatorLocation { }
-
-    public enum FilterUIType { }
-
-    public enum GroupBySummaryDisplayStyle { }
-
-    public enum HeaderClickAction { }
-
-    public enum LoadStyle { }
-
-    public enum ScrollBounds { }
-
-    public enum ScrollStyle { }
-
-    public enum SelectType { }
-
-    public enum ShowExpansionIndicator { }
+    public enum FilterOperatorDefaultValue { Default, Equals, Contains }
 
     [Flags]
-    public enum SummaryDisplayAreas { }
+    public enum FilterOperatorDropDownItems { Default=0, NotLike=1, StartsWith=2, DoesNotStartWith=4, EndsWith=8, DoesNotEndWith=16, Contains=32, DoesNotContain=64, Custom=128 }
 
-    public enum TabNavigation { }
+    public enum FilterOperatorLocation { Default, Hidden }
+
+    public enum FilterUIType { Default, FilterRow }
+
+    public enum GroupBySummaryDisplayStyle { Default, SummaryCells }
+
+    public enum HeaderClickAction { Default, Select, SortMulti }
+
+    public enum LoadStyle { Default, LoadOnDemand }
+
+    public enum ScrollBounds { Default, ScrollToFill, ScrollToLastItem }
+
+    public enum ScrollStyle { Default, Immediate }
+
+    public enum SelectType { Default, None, Extended }
+
+    public enum ShowExpansionIndicator { Default, Always }
+
+    [Flags]
+    public enum SummaryDisplayAreas { None=0 }
+
+    public enum TabNavigation { Default, NextControl }
 
     public enum ViewStyle { }
 

@@ -13,7 +13,7 @@ using Infragistics.Win.UltraWinDataSource;
 
 namespace Infragistics.Win.UltraWinGrid
 {
-    public class UltraGrid : Control, ISupportInitialize
+    public partial class UltraGrid : Control, ISupportInitialize
     {
         private class DisplayRow
         {
@@ -48,6 +48,7 @@ namespace Infragistics.Win.UltraWinGrid
             m_view.CellFormatting += View_CellFormatting;
             m_view.CellClick += View_CellClick;
             Controls.Add(m_view);
+            AttachRowEvents();
         }
 
         public UltraGridLayout DisplayLayout { get; } = new UltraGridLayout();
@@ -61,7 +62,7 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 if (m_dataSource != null)
                     m_dataSource.Changed -= DataSource_Changed;
-                m_dataSource = value as UltraDataSource;
+                m_dataSource = value as UltraDataSource ?? FromDataTable(value as System.Data.DataTable);
                 if (m_dataSource != null)
                     m_dataSource.Changed += DataSource_Changed;
                 m_schema = null;
@@ -162,6 +163,7 @@ namespace Infragistics.Win.UltraWinGrid
                 if (column.Visible)
                     m_visibleColumns.Add(m_view.Columns.Count - 1);
             }
+            AddUnboundColumns(layoutBand);
             if (DisplayLayout.AutoFitStyle == AutoFitStyle.ExtendLastColumn && m_visibleColumns.Count > 0)
                 m_view.Columns[m_visibleColumns[m_visibleColumns.Count - 1]].AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill;
         }
@@ -172,6 +174,8 @@ namespace Infragistics.Win.UltraWinGrid
                 return;
             DisplayRow shown = m_rows[e.RowIndex];
             int dataIndex = e.ColumnIndex - (m_bHasChildren ? 1 : 0);
+            if (dataIndex >= m_columns.Count)
+                return;
             if (dataIndex < 0)
             {
                 if (shown.Row.Band.ChildBands.Count > 0)

@@ -46,7 +46,7 @@ namespace Infragistics.Win.UltraWinGrid
         }
     }
 
-    public class UltraGridColumn
+    public partial class UltraGridColumn
     {
         public UltraGridColumn(string key) : this(key, -1)
         {

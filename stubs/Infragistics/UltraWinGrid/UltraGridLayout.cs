@@ -7,7 +7,7 @@ using Infragistics.Win.UltraWinScrollBar;
 
 namespace Infragistics.Win.UltraWinGrid
 {
-    public class UltraGridLayout
+    public partial class UltraGridLayout
     {
         public Appearance Appearance { get; set; }
         public AutoFitStyle AutoFitStyle { get; set; }

@@ -7,6 +7,7 @@ namespace Infragistics.Win.UltraWinGrid
         public Appearance ActiveCellAppearance { get; set; }
         public Appearance ActiveRowAppearance { get; set; }
         public AllowAddNew AllowAddNew { get; set; }
+        public DefaultableBoolean AllowGroupBy { get; set; }
         public DefaultableBoolean AllowDelete { get; set; }
         public AllowMultiCellOperation AllowMultiCellOperations { get; set; }
         public DefaultableBoolean AllowRowFiltering { get; set; }
@@ -40,6 +41,8 @@ namespace Infragistics.Win.UltraWinGrid
         public DefaultableBoolean RowSelectors { get; set; }
         public SelectType SelectTypeCell { get; set; }
         public SelectType SelectTypeCol { get; set; }
+        public SelectType SelectTypeGroupByRow { get; set; }
+        public SelectType SelectTypeRow { get; set; }
         public Appearance SelectedCellAppearance { get; set; }
         public Appearance SelectedRowAppearance { get; set; }
         public SummaryDisplayAreas SummaryDisplayArea { get; set; }

@@ -4,21 +4,21 @@ namespace Infragistics.Win
 {
     public enum DefaultableBoolean { Default, True, False }
 
-    public enum Alpha { }
+    public enum Alpha { Default, UseAlphaLevel, Opaque, Transparent }
 
-    public enum AutoCompleteMode { }
+    public enum AutoCompleteMode { Default, None }
 
-    public enum GradientAlignment { }
+    public enum GradientAlignment { Default, Element }
 
-    public enum GradientStyle { Default, None, HorizontalBump }
+    public enum GradientStyle { Default, None, HorizontalBump, Vertical, Horizontal, Elliptical }
 
-    public enum HeaderStyle { }
+    public enum HeaderStyle { Default, WindowsXPCommand }
 
-    public enum ImageBackgroundStyle { }
+    public enum ImageBackgroundStyle { Default, Centered, Stretched, Tiled }
 
-    public enum TextTrimming { }
+    public enum TextTrimming { Default, None, EllipsisCharacter }
 
-    public enum UIElementBorderStyle { }
+    public enum UIElementBorderStyle { Default, None, Solid, Dotted, InsetSoft }
 
-    public enum UIElementButtonStyle { }
+    public enum UIElementButtonStyle { Default, Button, Button3D, Borderless, FlatBorderless, WindowsVistaButton }
 }

@@ -1,0 +1,466 @@
+// Stand-in for more of Infragistics.Win.UltraWinGrid.UltraGrid: its rows and cells, row selection,
+// the layout's columns that no data column backs (a Button-style column shows a button in each row and
+// raises ClickCellButton), DoubleClickRow, editing (a cell's new value is written to the data row after
+// BeforeRowUpdate lets it; an add-row at the bottom when the layout allows adding), a column's
+// EditorComponent (a text editor whose buttons act on the current cell), a DataTable as data source,
+// and the mouse events of the grid area.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Data;
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+using Infragistics.Win.UltraWinDataSource;
+using Infragistics.Win.UltraWinEditors;
+
+namespace Infragistics.Win.UltraWinGrid
+{
+    public partial class UltraGrid
+    {
+        private readonly List<UltraGridColumn> m_unboundColumns = new List<UltraGridColumn>();
+        private readonly Dictionary<UltraGridColumn, int> m_unboundIndexes = new Dictionary<UltraGridColumn, int>();
+
+        public event CellEventHandler ClickCellButton;
+        public event DoubleClickRowEventHandler DoubleClickRow;
+        public event CancelableRowEventHandler BeforeRowUpdate;
+
+        public SelectedRows Selected
+        {
+            get { return new SelectedRows(this); }
+        }
+
+        public RowsCollection Rows
+        {
+            get { return new RowsCollection(this); }
+        }
+
+        internal DataGridView View
+        {
+            get { return m_view; }
+        }
+
+        internal int RowCount
+        {
+            get { return m_rows.Count; }
+        }
+
+        internal UltraDataRow DataRow(int index)
+        {
+            return m_rows[index].Row;
+        }
+
+        private void AttachRowEvents()
+        {
+            DisplayLayout.Grid = this;
+            m_view.MouseDown += (sender, e) => OnMouseDown(TranslateMouse(e));
+            m_view.CellContentClick += View_CellContentClick;
+            m_view.CellDoubleClick += (sender, e) =>
+            {
+                if (e.RowIndex >= 0 && e.RowIndex < m_rows.Count)
+                    DoubleClickRow?.Invoke(this, new DoubleClickRowEventArgs(new UltraGridRow(this, e.RowIndex)));
+            };
+            m_view.CellValuePushed += View_CellValuePushed;
+            m_view.NewRowNeeded += (sender, e) => m_dataSource?.Rows.Add();
+            m_view.CellBeginEdit += View_CellBeginEdit;
+        }
+
+        private MouseEventArgs TranslateMouse(MouseEventArgs e)
+        {
+            Point point = PointToClient(m_view.PointToScreen(e.Location));
+            return new MouseEventArgs(e.Button, e.Clicks, point.X, point.Y, e.Delta);
+        }
+
+        /// <summary>The layout band's columns that no column of the data band backs, after the bound ones.</summary>
+        private void AddUnboundColumns(UltraGridBand layoutBand)
+        {
+            m_unboundColumns.Clear();
+            m_unboundIndexes.Clear();
+            if (layoutBand != null)
+            {
+                foreach (UltraGridColumn layoutColumn in layoutBand.Columns.Where(c => m_columns.All(d => d.Key != c.Key)))
+                {
+                    DataGridViewColumn column = layoutColumn.Style == ColumnStyle.Button
+                        ? new DataGridViewButtonColumn { Text = string.IsNullOrEmpty(layoutColumn.Header.Caption) ? "..." : layoutColumn.Header.Caption, UseColumnTextForButtonValue = true }
+                        : (DataGridViewColumn)new DataGridViewTextBoxColumn();
+                    column.Name = layoutColumn.Key;
+                    column.HeaderText = layoutColumn.Header.Caption ?? layoutColumn.Key;
+                    column.Visible = !layoutColumn.Hidden;
+                    column.SortMode = DataGridViewColumnSortMode.NotSortable;
+                    if (layoutColumn.Width > 0)
+                        column.Width = layoutColumn.Width;
+                    m_view.Columns.Add(column);
+                    m_unboundColumns.Add(layoutColumn);
+                    m_unboundIndexes[layoutColumn] = column.Index;
+                    if (layoutColumn.Header.VisiblePosition >= 0 && layoutColumn.Header.VisiblePosition < m_view.Columns.Count)
+                        column.DisplayIndex = layoutColumn.Header.VisiblePosition;
+                }
+            }
+
+            if (m_dataSource == null)
+                return;
+            UltraGridOverride settings = layoutBand?.Override ?? DisplayLayout.Override;
+            bool bUpdate = DisplayLayout.Override.AllowUpdate != DefaultableBoolean.False && layoutBand?.Override.AllowUpdate != DefaultableBoolean.False;
+            m_view.ReadOnly = !bUpdate;
+            m_view.AllowUserToAddRows = bUpdate && m_dataSource.AllowAdd
+                && (DisplayLayout.Override.AllowAddNew == AllowAddNew.TemplateOnBottom || settings.AllowAddNew == AllowAddNew.TemplateOnBottom);
+        }
+
+        /// <summary>The grid's column for a view column: the layout's, else one made for the data column.</summary>
+        internal UltraGridColumn GridColumn(int viewIndex)
+        {
+            UltraGridColumn unbound = m_unboundColumns.FirstOrDefault(c => m_unboundIndexes[c] == viewIndex);
+            if (unbound != null)
+                return unbound;
+            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
+            if (dataIndex < 0 || dataIndex >= m_columns.Count)
+                return null;
+            return DisplayLayout.FindBand(m_dataSource.Band.Key)?.Columns[m_columns[dataIndex].Key] ?? new UltraGridColumn(m_columns[dataIndex].Key);
+        }
+
+        internal int ViewIndex(string key)
+        {
+            DataGridViewColumn column = m_view.Columns[key];
+            return column == null ? -1 : column.Index;
+        }
+
+        internal object CellValue(int rowIndex, int viewIndex)
+        {
+            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
+            if (dataIndex < 0 || dataIndex >= m_columns.Count)
+                return null;
+            return m_rows[rowIndex].Row.GetCellValue(m_columns[dataIndex]);
+        }
+
+        internal void SetCellValue(int rowIndex, int viewIndex, object value)
+        {
+            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
+            if (dataIndex >= 0 && dataIndex < m_columns.Count)
+                m_rows[rowIndex].Row[m_dataSource.Band.Columns.ToList().IndexOf(m_columns[dataIndex])] = value;
+        }
+
+        private void View_CellContentClick(object sender, DataGridViewCellEventArgs e)
+        {
+            if (e.RowIndex < 0 || e.RowIndex >= m_rows.Count || !(m_view.Columns[e.ColumnIndex] is DataGridViewButtonColumn))
+                return;
+            ClickCellButton?.Invoke(this, new CellEventArgs(new UltraGridCell(new UltraGridRow(this, e.RowIndex), e.ColumnIndex)));
+        }
+
+        /// <summary>A cell's edited value goes to the data row, unless BeforeRowUpdate cancels it.</summary>
+        private void View_CellValuePushed(object sender, DataGridViewCellValueEventArgs e)
+        {
+            if (e.RowIndex < 0 || e.RowIndex >= m_rows.Count)
+                return;
+            var row = new UltraGridRow(this, e.RowIndex);
+            object previous = CellValue(e.RowIndex, e.ColumnIndex);
+            SetCellValue(e.RowIndex, e.ColumnIndex, e.Value);
+            var args = new CancelableRowEventArgs(row);
+            BeforeRowUpdate?.Invoke(this, args);
+            if (args.Cancel)
+                SetCellValue(e.RowIndex, e.ColumnIndex, previous);
+        }
+
+        /// <summary>A column whose EditorComponent is a text editor: its buttons act on the cell being edited.</summary>
+        private void View_CellBeginEdit(object sender, DataGridViewCellCancelEventArgs e)
+        {
+            if (GridColumn(e.ColumnIndex)?.EditorComponent is UltraTextEditor editor && e.RowIndex < m_rows.Count)
+            {
+                editor.Context = new UltraGridCell(new UltraGridRow(this, e.RowIndex), e.ColumnIndex);
+                Rectangle bounds = m_view.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, false);
+                editor.Parent = this;
+                editor.Bounds = new Rectangle(PointToClient(m_view.PointToScreen(bounds.Location)), bounds.Size);
+                editor.Text = Convert.ToString(CellValue(e.RowIndex, e.ColumnIndex));
+                editor.Visible = true;
+                editor.BringToFront();
+                editor.Leave += Editor_Leave;
+                e.Cancel = true;
+            }
+        }
+
+        private void Editor_Leave(object sender, EventArgs e)
+        {
+            var editor = (UltraTextEditor)sender;
+            editor.Leave -= Editor_Leave;
+            editor.Visible = false;
+            if (editor.Context is UltraGridCell cell)
+                cell.Value = editor.Text;
+        }
+
+        /// <summary>A DataTable shown through a data source whose cells are the table's.</summary>
+        private static UltraDataSource FromDataTable(DataTable table)
+        {
+            if (table == null)
+                return null;
+            var source = new UltraDataSource();
+            foreach (DataColumn column in table.Columns)
+                source.Band.Columns.Add(column.ColumnName, column.DataType);
+            source.CellDataRequested += (sender, e) => e.Data = table.Rows[e.Row.Index][e.Column.Key];
+            source.Rows.SetCount(table.Rows.Count);
+            return source;
+        }
+    }
+
+    public partial class UltraGridColumn
+    {
+        public ColumnStyle Style { get; set; }
+        public ButtonDisplayStyle ButtonDisplayStyle { get; set; }
+        public Appearance CellButtonAppearance { get; set; }
+
+        /// <summary>The editor that edits the column's cells (a text editor with buttons).</summary>
+        public object EditorComponent { get; set; }
+    }
+
+    public partial class UltraGridLayout
+    {
+        internal UltraGrid Grid { get; set; }
+
+        /// <summary>The grid area, which finds the row under a point.</summary>
+        public UIElement UIElement
+        {
+            get { return new GridElement(Grid, null); }
+        }
+    }
+
+    internal class GridElement : UIElement
+    {
+        private readonly UltraGrid m_grid;
+        private readonly UltraGridRow m_row;
+
+        internal GridElement(UltraGrid grid, UltraGridRow row)
+        {
+            m_grid = grid;
+            m_row = row;
+        }
+
+        public override UIElement ElementFromPoint(Point point)
+        {
+            Point viewPoint = m_grid.View.PointToClient(m_grid.PointToScreen(point));
+            DataGridView.HitTestInfo hit = m_grid.View.HitTest(viewPoint.X, viewPoint.Y);
+            return new GridElement(m_grid, hit.RowIndex >= 0 && hit.RowIndex < m_grid.RowCount ? new UltraGridRow(m_grid, hit.RowIndex) : null);
+        }
+
+        public override object GetContext(Type type)
+        {
+            return type.IsInstanceOfType(m_row) ? m_row : null;
+        }
+    }
+
+    public enum ColumnStyle { Default, Button }
+
+    public enum ButtonDisplayStyle { OnMouseEnter, Always }
+
+    public class UltraGridRow
+    {
+        private readonly UltraGrid m_grid;
+
+        internal UltraGridRow(UltraGrid grid, int index)
+        {
+            m_grid = grid;
+            Index = index;
+        }
+
+        public int Index { get; }
+
+        internal UltraGrid Grid
+        {
+            get { return m_grid; }
+        }
+
+        /// <summary>The row's index in the data source's rows.</summary>
+        public int ListIndex
+        {
+            get { return m_grid.DataRow(Index).Index; }
+        }
+
+        public bool Selected
+        {
+            get { return m_grid.View.Rows[Index].Selected; }
+            set { m_grid.View.Rows[Index].Selected = value; }
+        }
+
+        public CellsCollection Cells
+        {
+            get { return new CellsCollection(this, m_grid); }
+        }
+
+        public override bool Equals(object obj)
+        {
+            return obj is UltraGridRow other && other.m_grid == m_grid && other.Index == Index;
+        }
+
+        public override int GetHashCode()
+        {
+            return Index;
+        }
+    }
+
+    public class CellsCollection
+    {
+        private readonly UltraGridRow m_row;
+        private readonly UltraGrid m_grid;
+
+        internal CellsCollection(UltraGridRow row, UltraGrid grid)
+        {
+            m_row = row;
+            m_grid = grid;
+        }
+
+        public UltraGridCell this[int index]
+        {
+            get { return new UltraGridCell(m_row, m_grid.View.Columns.Cast<DataGridViewColumn>().Where(c => c.Name != "").ElementAt(index).Index); }
+        }
+
+        public UltraGridCell this[string key]
+        {
+            get { return new UltraGridCell(m_row, m_grid.ViewIndex(key)); }
+        }
+    }
+
+    public class UltraGridCell
+    {
+        private readonly int m_viewIndex;
+
+        internal UltraGridCell(UltraGridRow row, int viewIndex)
+        {
+            Row = row;
+            m_viewIndex = viewIndex;
+        }
+
+        public UltraGridRow Row { get; }
+
+        private UltraGrid Grid
+        {
+            get { return Row.Grid; }
+        }
+
+        public UltraGridColumn Column
+        {
+            get { return Grid.GridColumn(m_viewIndex); }
+        }
+
+        public object Value
+        {
+            get { return Grid.CellValue(Row.Index, m_viewIndex); }
+            set
+            {
+                Grid.SetCellValue(Row.Index, m_viewIndex, value);
+                Grid.View.InvalidateCell(m_viewIndex, Row.Index);
+            }
+        }
+    }
+
+    public class RowsCollection : IEnumerable<UltraGridRow>
+    {
+        private readonly UltraGrid m_grid;
+
+        internal RowsCollection(UltraGrid grid)
+        {
+            m_grid = grid;
+        }
+
+        public int Count
+        {
+            get { return m_grid.RowCount; }
+        }
+
+        public int VisibleRowCount
+        {
+            get { return m_grid.RowCount; }
+        }
+
+        public UltraGridRow this[int index]
+        {
+            get { return new UltraGridRow(m_grid, index); }
+        }
+
+        public IEnumerator<UltraGridRow> GetEnumerator()
+        {
+            for (int i = 0; i < m_grid.RowCount; i++)
+                yield return new UltraGridRow(m_grid, i);
+        }
+
+        IEnumerator IEnumerable.GetEnumerator()
+        {
+            return GetEnumerator();
+        }
+    }
+
+    public class SelectedRows
+    {
+        private readonly UltraGrid m_grid;
+
+        internal SelectedRows(UltraGrid grid)
+        {
+            m_grid = grid;
+        }
+
+        public SelectedRowsCollection Rows
+        {
+            get { return new SelectedRowsCollection(m_grid); }
+        }
+    }
+
+    public class SelectedRowsCollection
+    {
+        private readonly UltraGrid m_grid;
+        private readonly List<UltraGridRow> m_rows;
+
+        internal SelectedRowsCollection(UltraGrid grid)
+        {
+            m_grid = grid;
+            m_rows = grid.View.SelectedRows.Cast<DataGridViewRow>().Where(r => r.Index >= 0 && r.Index < grid.RowCount)
+                .OrderBy(r => r.Index).Select(r => new UltraGridRow(grid, r.Index)).ToList();
+        }
+
+        public int Count
+        {
+            get { return m_rows.Count; }
+        }
+
+        public UltraGridRow this[int index]
+        {
+            get { return m_rows[index]; }
+        }
+
+        public void Clear()
+        {
+            m_grid.View.ClearSelection();
+        }
+    }
+
+    public delegate void CellEventHandler(object sender, CellEventArgs e);
+
+    public class CellEventArgs : EventArgs
+    {
+        public CellEventArgs(UltraGridCell cell)
+        {
+            Cell = cell;
+        }
+
+        public UltraGridCell Cell { get; }
+    }
+
+    public delegate void DoubleClickRowEventHandler(object sender, DoubleClickRowEventArgs e);
+
+    public class DoubleClickRowEventArgs : EventArgs
+    {
+        public DoubleClickRowEventArgs(UltraGridRow row)
+        {
+            Row = row;
+        }
+
+        public UltraGridRow Row { get; }
+    }
+
+    public delegate void CancelableRowEventHandler(object sender, CancelableRowEventArgs e);
+
+    public class CancelableRowEventArgs : System.ComponentModel.CancelEventArgs
+    {
+        public CancelableRowEventArgs(UltraGridRow row)
+        {
+            Row = row;
+        }
+
+        public UltraGridRow Row { get; }
+    }
+}
