@@ -5,6 +5,7 @@ using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using FileSureInterface;
+using Infragistics.Win.UltraWinGrid;
 using QuataLix;
 using Utility;
 using Xunit;
@@ -20,12 +21,27 @@ namespace Tests
         }
 
         /// <summary>The tray form, shown as Application.Run shows it, once it has connected to the service.</summary>
-        private static Form1 StartTray()
+        private sealed class Tray : IDisposable
         {
-            var form = new Form1();
-            form.Show();
-            Pump(() => Field<IFileSureService>(form, "m_iFileSure") != null);
-            return form;
+            public readonly Form1 Form = new Form1();
+
+            public Tray()
+            {
+                Form.Show();
+                Pump(() => Field<IFileSureService>(Form, "m_iFileSure") != null);
+            }
+
+            public UltraGrid Grid
+            {
+                get { return Field<UltraGrid>(Form, "ugActivity"); }
+            }
+
+            /// <summary>The process goes on: stops this form's pipe reader, so that it reads no later test's lines.</summary>
+            public void Dispose()
+            {
+                Field<ReadNamedPipe>(Form, "m_pipe").Close();
+                Form.Dispose();
+            }
         }
 
         private static T Field<T>(object owner, string name)
@@ -69,10 +85,70 @@ namespace Tests
             return folder;
         }
 
-        private static List<IFileSureRule> ServiceRules()
+        private static IFileSureService ConnectService()
         {
             string error = "";
-            return Helper.ConnectToService("127.0.0.1", ref error).LocalRules;
+            return Helper.ConnectToService("127.0.0.1", ref error);
+        }
+
+        private static List<IFileSureRule> ServiceRules()
+        {
+            return ConnectService().LocalRules;
+        }
+
+        /// <summary>A data folder whose audit records are blocked (rule-matched) operations of the programs, and one not blocked.</summary>
+        private static string WriteBlocked(string folder, params string[] programs)
+        {
+            long now = DateTimeOffset.Now.ToUnixTimeSeconds();
+            var lines = new List<string> { "eventTime\tuserName\tfileName\toperationName\texePath\talertID", now + "\tDOM\\amy\tC:\\docs\\seen.txt\tRead\tC:\\apps\\ok.exe\t0" };
+            lines.AddRange(programs.Select((p, i) => (now - 60 * i) + "\tDOM\\bob\tC:\\docs\\file" + i + ".txt\tWrite\t" + p + "\t3"));
+            File.WriteAllLines(Path.Combine(folder, "AuditRecords.txt"), lines);
+            return folder;
+        }
+
+        [Fact]
+        public void ThePipeLinesBecomeGridRows()
+        {
+            using (new ServiceStandIn(WriteBlocked(TestSupport.NewTempFolder(), @"C:\bad\evil.exe")))
+            using (var tray = new Tray())
+            {
+                UltraGrid grid = tray.Grid;
+                Pump(() => grid.Rows.Count > 0);
+                Assert.Equal(1, grid.Rows.Count);
+                UltraGridRow row = grid.Rows[0];
+                DateTime time = (DateTime)row.Cells["eventTime"].Value;
+                Assert.InRange(time, DateTime.Now.AddMinutes(-1), DateTime.Now);
+                Assert.EndsWith("evil.exe", (string)row.Cells["processName"].Value);
+                Assert.EndsWith("file0.txt", (string)row.Cells["fileName"].Value);
+            }
+        }
+
+        [Fact]
+        public void TrustingAProgramAddsItToTheZeroDayRuleOnce()
+        {
+            string program = @"C:\apps\" + Guid.NewGuid().ToString("N") + ".exe";
+            string folder = WriteRules(WriteBlocked(TestSupport.NewTempFolder(), program), "[Rule]\nRuleName=Zero day\nActive=True\nProgramNameFilters=+*\n");
+            using (new ServiceStandIn(folder))
+            using (var tray = new Tray())
+            {
+                UltraGrid grid = tray.Grid;
+                Pump(() => grid.Rows.Count > 0);
+                MethodInfo click = typeof(Form1).GetMethod("ugActivity_ClickCellButton", BindingFlags.Instance | BindingFlags.NonPublic);
+                var titles = new List<string>();
+                using (AnswerDialogs(DialogResult.Yes, titles))
+                {
+                    click.Invoke(tray.Form, new object[] { grid, new CellEventArgs(grid.Rows[0].Cells["bnTrustedProgram"]) });
+                    Assert.Equal(new[] { "Be careful!", "Success" }, titles);
+                    Assert.Equal(new[] { program }, ICECommon.LoadProgramFilters(ICECommon.GetZeroDayRule(ConnectService())).Where(p => p == program));
+
+                    // A second try is told the program is already trusted, and the rule keeps it once.
+                    titles.Clear();
+                    click.Invoke(tray.Form, new object[] { grid, new CellEventArgs(grid.Rows[0].Cells["bnTrustedProgram"]) });
+                    Assert.Equal(new[] { "Success" }, titles);
+                    Assert.Single(ICECommon.LoadProgramFilters(ICECommon.GetZeroDayRule(ConnectService())), program);
+                    Assert.Contains("-" + program, File.ReadAllText(Path.Combine(folder, "Rules.txt")));
+                }
+            }
         }
 
         [Fact]
@@ -80,18 +156,18 @@ namespace Tests
         {
             string folder = WriteRules(TestSupport.NewTempFolder(), "[Rule]\nRuleName=Zero day\nActive=True\n[Rule]\nRuleName=Block writes\nActive=True\n");
             using (new ServiceStandIn(folder))
-            using (Form1 form = StartTray())
+            using (var tray = new Tray())
             {
                 var titles = new List<string>();
                 using (AnswerDialogs(DialogResult.Yes, titles))
                 {
-                    Field<ToolStripMenuItem>(form, "for15MinutesToolStripMenuItem1").PerformClick();
+                    Field<ToolStripMenuItem>(tray.Form, "for15MinutesToolStripMenuItem1").PerformClick();
                     Assert.Equal(new[] { "Are you sure?" }, titles);
                     Assert.All(ServiceRules(), r => Assert.False(r.Active));
                     Assert.Contains("Active=False", File.ReadAllText(Path.Combine(folder, "Rules.txt")));
                     Assert.True(ICECommon.PauseEndTime > DateTime.Now.AddMinutes(14));
 
-                    Field<ToolStripMenuItem>(form, "resumeProtectionToolStripMenuItem").PerformClick();
+                    Field<ToolStripMenuItem>(tray.Form, "resumeProtectionToolStripMenuItem").PerformClick();
                     Assert.All(ServiceRules(), r => Assert.True(r.Active));
                     Assert.DoesNotContain("Active=False", File.ReadAllText(Path.Combine(folder, "Rules.txt")));
                     Assert.True(ICECommon.PauseEndTime < DateTime.Now);

@@ -61,7 +61,6 @@ namespace Infragistics.Win.UltraWinGrid
                     DoubleClickRow?.Invoke(this, new DoubleClickRowEventArgs(new UltraGridRow(this, e.RowIndex)));
             };
             m_view.CellValuePushed += View_CellValuePushed;
-            m_view.NewRowNeeded += (sender, e) => m_dataSource?.Rows.Add();
             m_view.CellBeginEdit += View_CellBeginEdit;
         }
 
@@ -135,8 +134,17 @@ namespace Infragistics.Win.UltraWinGrid
         internal void SetCellValue(int rowIndex, int viewIndex, object value)
         {
             int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
-            if (dataIndex >= 0 && dataIndex < m_columns.Count)
+            if (dataIndex < 0 || dataIndex >= m_columns.Count)
+                return;
+            m_bShowing = true;
+            try
+            {
                 m_rows[rowIndex].Row[m_dataSource.Band.Columns.ToList().IndexOf(m_columns[dataIndex])] = value;
+            }
+            finally
+            {
+                m_bShowing = false;
+            }
         }
 
         private void View_CellContentClick(object sender, DataGridViewCellEventArgs e)
@@ -149,6 +157,19 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>A cell's edited value goes to the data row, unless BeforeRowUpdate cancels it.</summary>
         private void View_CellValuePushed(object sender, DataGridViewCellValueEventArgs e)
         {
+            if (e.RowIndex == m_rows.Count && m_view.AllowUserToAddRows)
+            {
+                // A value typed into the add-row: the data source gets a row for it, which the view already shows.
+                m_bShowing = true;
+                try
+                {
+                    m_rows.Add(new DisplayRow { Row = m_dataSource.Rows.Add() });
+                }
+                finally
+                {
+                    m_bShowing = false;
+                }
+            }
             if (e.RowIndex < 0 || e.RowIndex >= m_rows.Count)
                 return;
             var row = new UltraGridRow(this, e.RowIndex);

@@ -108,7 +108,7 @@ namespace Infragistics.Win.UltraWinGrid
                     AddRows(m_dataSource.Rows, 0);
                 m_expanded.RemoveWhere(r => !m_rows.Any(d => d.Row == r));
                 if (m_view.ColumnCount > 0)
-                    m_view.RowCount = m_rows.Count;
+                    m_view.RowCount = m_rows.Count + (m_view.AllowUserToAddRows ? 1 : 0);
                 m_view.Invalidate();
             }
             finally
@@ -130,6 +130,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         private void BuildColumns()
         {
+            m_view.AllowUserToAddRows = false;
             m_view.RowCount = 0;
             m_view.Columns.Clear();
             m_columns.Clear();
