@@ -36,11 +36,16 @@ namespace Tests
                 get { return Field<UltraGrid>(Form, "ugActivity"); }
             }
 
-            /// <summary>The process goes on: stops this form's pipe reader, so that it reads no later test's lines.</summary>
+            /// <summary>
+            /// The process goes on: stops this form's pipe reader, so that it reads no later test's lines, and
+            /// takes down the tray icon, which Mono leaves shown after the form is disposed (its finalizer would
+            /// then fail when the test domain unloads).
+            /// </summary>
             public void Dispose()
             {
                 Field<ReadNamedPipe>(Form, "m_pipe").Close();
                 Form.Dispose();
+                Field<NotifyIcon>(Form, "niTrayIcon").Dispose();
             }
         }
 

@@ -1,6 +1,6 @@
 // Stand-in for more of Infragistics.Win.UltraWinGrid.UltraGrid: its rows and cells, row selection,
-// the layout's columns that no data column backs (a Button-style column shows a button in each row and
-// raises ClickCellButton), DoubleClickRow, editing (a cell's new value is written to the data row after
+// the layout's Button-style columns that no data column backs (a button in each row that raises
+// ClickCellButton), DoubleClickRow, editing (a cell's new value is written to the data row after
 // BeforeRowUpdate lets it; an add-row at the bottom when the layout allows adding), a column's
 // EditorComponent (a text editor whose buttons act on the current cell), a DataTable as data source,
 // and the mouse events of the grid area.
@@ -70,18 +70,16 @@ namespace Infragistics.Win.UltraWinGrid
             return new MouseEventArgs(e.Button, e.Clicks, point.X, point.Y, e.Delta);
         }
 
-        /// <summary>The layout band's columns that no column of the data band backs, after the bound ones.</summary>
+        /// <summary>The layout band's button columns, which no column of the data band backs, after the bound ones.</summary>
         private void AddUnboundColumns(UltraGridBand layoutBand)
         {
             m_unboundColumns.Clear();
             m_unboundIndexes.Clear();
             if (layoutBand != null)
             {
-                foreach (UltraGridColumn layoutColumn in layoutBand.Columns.Where(c => m_columns.All(d => d.Key != c.Key)))
+                foreach (UltraGridColumn layoutColumn in layoutBand.Columns.Where(c => c.Style == ColumnStyle.Button && m_columns.All(d => d.Key != c.Key)))
                 {
-                    DataGridViewColumn column = layoutColumn.Style == ColumnStyle.Button
-                        ? new DataGridViewButtonColumn { Text = string.IsNullOrEmpty(layoutColumn.Header.Caption) ? "..." : layoutColumn.Header.Caption, UseColumnTextForButtonValue = true }
-                        : (DataGridViewColumn)new DataGridViewTextBoxColumn();
+                    var column = new DataGridViewButtonColumn { Text = string.IsNullOrEmpty(layoutColumn.Header.Caption) ? "..." : layoutColumn.Header.Caption, UseColumnTextForButtonValue = true };
                     column.Name = layoutColumn.Key;
                     column.HeaderText = layoutColumn.Header.Caption ?? layoutColumn.Key;
                     column.Visible = !layoutColumn.Hidden;
@@ -99,7 +97,8 @@ namespace Infragistics.Win.UltraWinGrid
             if (m_dataSource == null)
                 return;
             UltraGridOverride settings = layoutBand?.Override ?? DisplayLayout.Override;
-            bool bUpdate = DisplayLayout.Override.AllowUpdate != DefaultableBoolean.False && layoutBand?.Override.AllowUpdate != DefaultableBoolean.False;
+            // Cells are edited only where the layout allows updating in so many words.
+            bool bUpdate = DisplayLayout.Override.AllowUpdate == DefaultableBoolean.True || layoutBand?.Override.AllowUpdate == DefaultableBoolean.True;
             m_view.ReadOnly = !bUpdate;
             m_view.AllowUserToAddRows = bUpdate && m_dataSource.AllowAdd
                 && (DisplayLayout.Override.AllowAddNew == AllowAddNew.TemplateOnBottom || settings.AllowAddNew == AllowAddNew.TemplateOnBottom);
