@@ -7,11 +7,11 @@ namespace EnterpriseMonitor
 {
     class EMConfiguration
     {
-        static public List<String> BSSFileFields = new List<string>() { 
+        static public List<String> RALRAREXFileFields = new List<string>() { 
             "User", "Machine", "RuleName", "File", "Operation", "Executable", "DriveType", "FileSureType", "Details"}; 
-        static public List<String> BSSFileEventFields = new List<string>() { 
+        static public List<String> RALRAREXFileEventFields = new List<string>() { 
             "Machine", "Facility", "Level", "Text"}; 
-        static public List<String> BSSActivityFields = new List<string>() { 
+        static public List<String> RALRAREXActivityFields = new List<string>() { 
             "User", "Machine", "Process", "Title", "URL" }; 
         static public List<String> SysLogFields = new List<string>() {
             "Facility", "Level", "Text" }; 

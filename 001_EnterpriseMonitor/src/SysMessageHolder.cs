@@ -20,12 +20,12 @@ namespace EnterpriseMonitor
     public class SysMessageHolder
     {
         public static List<SysLogMessageWithTime> SysLogMessages;
-        public static List<BSSFileMessage> BSSFileMessages;
-        public static List<BSSysLogMessage> BSSFileEvents;
-        public static List<BSSUserActivityMessage> BSSUserActivityMessages;
+        public static List<RALRAREXFileMessage> RALRAREXFileMessages;
+        public static List<BSSysLogMessage> RALRAREXFileEvents;
+        public static List<RALRAREXUserActivityMessage> RALRAREXUserActivityMessages;
        
         private BSSSyslogServer m_sysLogServer;
-        private Utility.BSSThreadManagment m_saveToArchives;
+        private Utility.RALRAREXThreadManagment m_saveToArchives;
 
 
         private bool m_bSaveBSSFile;
@@ -67,15 +67,15 @@ namespace EnterpriseMonitor
             m_bSaveBSSUserActivity = false;
             m_bSaveSysLog = false;
 
-            BSSFileMessages = new List<BSSFileMessage>();
-            BSSFileEvents = new List<BSSysLogMessage>();
-            BSSUserActivityMessages = new List<BSSUserActivityMessage>();
+            RALRAREXFileMessages = new List<RALRAREXFileMessage>();
+            RALRAREXFileEvents = new List<BSSysLogMessage>();
+            RALRAREXUserActivityMessages = new List<RALRAREXUserActivityMessage>();
             SysLogMessages = new List<SysLogMessageWithTime>();
 
             m_rules = new List<string>();
             m_ruleCounts = new List<ViewNode>();
 
-            m_saveToArchives = new BSSThreadManagment("SaveToArchives");
+            m_saveToArchives = new RALRAREXThreadManagment("SaveToArchives");
             m_saveToArchives.m_thread = new Thread(SaveToArchivesLoop);
             m_saveToArchives.Start();
 
@@ -89,12 +89,12 @@ namespace EnterpriseMonitor
             }
             catch (Exception ex)
             {
-                BSSLog.Error(ex);
+                RALRAREXLog.Error(ex);
                 BindSuccessful = false;
             }
         }
 
-        private void NewFileMessage(BSSFileMessage emmsg) 
+        private void NewFileMessage(RALRAREXFileMessage emmsg) 
         {
             int index;
 
@@ -104,10 +104,10 @@ namespace EnterpriseMonitor
                 return;
 
             index = 0;
-            lock (BSSFileMessages)
+            lock (RALRAREXFileMessages)
             {
-                index = BSSFileMessages.Count;
-                BSSFileMessages.Add(emmsg);
+                index = RALRAREXFileMessages.Count;
+                RALRAREXFileMessages.Add(emmsg);
             }
 
             bool newRuleFound;
@@ -141,26 +141,26 @@ namespace EnterpriseMonitor
             if (newRuleFound)
                 NewRule(emmsg);
 
-            // The index passed is the message's position in BSSFileMessages, taken under the same
+            // The index passed is the message's position in RALRAREXFileMessages, taken under the same
             // lock as the Add.
-            OnNewBSSFileMsg(emmsg, index);
+            OnNewRALRAREXFileMsg(emmsg, index);
             m_bSaveBSSFile = true;
         }
 
         private void NewBSSFileEvent(BSSysLogMessage msg)
         {
             int index = 0;
-            lock (BSSFileEvents)
+            lock (RALRAREXFileEvents)
             {
-                index = BSSFileEvents.Count;
-                BSSFileEvents.Add(msg);
+                index = RALRAREXFileEvents.Count;
+                RALRAREXFileEvents.Add(msg);
             }
 
-            OnNewBSSFileEventMsg(msg, index);
+            OnNewRALRAREXFileEventMsg(msg, index);
             m_bSaveBSSFileEvents = true;
         }
 
-        private void NewUserActivityMessage(BSSUserActivityMessage emmsg)
+        private void NewUserActivityMessage(RALRAREXUserActivityMessage emmsg)
         {
             // Seconds is only the seconds component of the TimeSpan, not its total, so 1 minute 1
             // second is also dropped.
@@ -168,26 +168,26 @@ namespace EnterpriseMonitor
                 return;
 
             int index = 0;
-            lock (BSSUserActivityMessages)
+            lock (RALRAREXUserActivityMessages)
             {
                 // Starts at the last entry so a repeat from the same handle with a longer time
                 // updates that entry instead of adding a new one.
-                index = BSSUserActivityMessages.Count - 1;
-                if (BSSUserActivityMessages.Count > 0)
+                index = RALRAREXUserActivityMessages.Count - 1;
+                if (RALRAREXUserActivityMessages.Count > 0)
                 {
-                    if (emmsg.m_execTime > BSSUserActivityMessages[index].m_execTime
-                        && emmsg.m_handle == BSSUserActivityMessages[index].m_handle)
-                        BSSUserActivityMessages[index].m_execTime = emmsg.m_execTime;
+                    if (emmsg.m_execTime > RALRAREXUserActivityMessages[index].m_execTime
+                        && emmsg.m_handle == RALRAREXUserActivityMessages[index].m_handle)
+                        RALRAREXUserActivityMessages[index].m_execTime = emmsg.m_execTime;
                     else
                     {
-                        index = BSSUserActivityMessages.Count;
-                        BSSUserActivityMessages.Add(emmsg);
+                        index = RALRAREXUserActivityMessages.Count;
+                        RALRAREXUserActivityMessages.Add(emmsg);
                     }
                 }
                 else
                 {
-                    index = BSSUserActivityMessages.Count;
-                    BSSUserActivityMessages.Add(emmsg);
+                    index = RALRAREXUserActivityMessages.Count;
+                    RALRAREXUserActivityMessages.Add(emmsg);
                 }
             }
             OnNewUserActivity(emmsg, index);
@@ -216,7 +216,7 @@ namespace EnterpriseMonitor
             Thread oneThread = new Thread(delegate()
             {
                 if (System.IO.File.Exists(EMConfiguration.BSSFileMsgArchive))
-                    UsefulFunctions.LoadListFromFile<BSSFileMessage>(EMConfiguration.BSSFileMsgArchive,
+                    UsefulFunctions.LoadListFromFile<RALRAREXFileMessage>(EMConfiguration.BSSFileMsgArchive,
                         NewFileMessage);
                 b1Done = true;
             });
@@ -276,31 +276,31 @@ namespace EnterpriseMonitor
             if (!Loaded)
                 return;
 
-            if (m_bSaveBSSFile && BSSFileMessages.Count > 0)
+            if (m_bSaveBSSFile && RALRAREXFileMessages.Count > 0)
             {
-                lock (BSSFileMessages)
+                lock (RALRAREXFileMessages)
                 {
                     // Saving happens under the list lock so no new message is appended mid-write;
                     // the flag is cleared in the same lock.
-                    UsefulFunctions.SaveListToFile<BSSFileMessage>(BSSFileMessages, EMConfiguration.BSSFileMsgArchive);
+                    UsefulFunctions.SaveListToFile<RALRAREXFileMessage>(RALRAREXFileMessages, EMConfiguration.BSSFileMsgArchive);
                     m_bSaveBSSFile = false;
                 }
             }
 
-            if (m_bSaveBSSFileEvents && BSSFileEvents.Count > 0)
+            if (m_bSaveBSSFileEvents && RALRAREXFileEvents.Count > 0)
             {
-                lock (BSSFileEvents)
+                lock (RALRAREXFileEvents)
                 {
-                    UsefulFunctions.SaveListToFile<BSSysLogMessage>(BSSFileEvents, EMConfiguration.BSSFileEventArchive);
+                    UsefulFunctions.SaveListToFile<BSSysLogMessage>(RALRAREXFileEvents, EMConfiguration.BSSFileEventArchive);
                     m_bSaveBSSFileEvents = false;
                 }
             }
 
-            if (m_bSaveBSSUserActivity && BSSUserActivityMessages.Count > 0)
+            if (m_bSaveBSSUserActivity && RALRAREXUserActivityMessages.Count > 0)
             {
-                lock (BSSUserActivityMessages)
+                lock (RALRAREXUserActivityMessages)
                 {
-                    UsefulFunctions.SaveListToFile<BSSUserActivityMessage>(BSSUserActivityMessages, EMConfiguration.BSSUserMsgArchive);
+                    UsefulFunctions.SaveListToFile<RALRAREXUserActivityMessage>(RALRAREXUserActivityMessages, EMConfiguration.BSSUserMsgArchive);
                     m_bSaveBSSUserActivity = false;
                 }
             }
@@ -325,9 +325,9 @@ namespace EnterpriseMonitor
             NewSysLogMessage(msg);
         }
 
-        public virtual void OnNewBSSFileMsg(BSSFileMessage msg, int listIndex) { }
-        public virtual void OnNewBSSFileEventMsg(BSSysLogMessage msg, int listIndex) { }
-        public virtual void OnNewUserActivity(BSSUserActivityMessage msg, int listIndex) { }
+        public virtual void OnNewRALRAREXFileMsg(RALRAREXFileMessage msg, int listIndex) { }
+        public virtual void OnNewRALRAREXFileEventMsg(BSSysLogMessage msg, int listIndex) { }
+        public virtual void OnNewUserActivity(RALRAREXUserActivityMessage msg, int listIndex) { }
 
         private void m_sysLogServer_OnBSSysLogMsg(object sender, BSSysLogMessage ans)
         {
@@ -335,19 +335,19 @@ namespace EnterpriseMonitor
             // file message; anything else is kept as a file event.
             if (ans.m_text.IndexOf((char)7) > -1)
             {
-                BSSUserActivityMessage emmsg = new BSSUserActivityMessage(ans);
+                RALRAREXUserActivityMessage emmsg = new RALRAREXUserActivityMessage(ans);
                 NewUserActivityMessage(emmsg);
             }
             else if (ans.m_text.Contains("|"))
             {
-                BSSFileMessage emmsg = new BSSFileMessage(ans);
+                RALRAREXFileMessage emmsg = new RALRAREXFileMessage(ans);
                 NewFileMessage(emmsg);
             }
             else
                 NewBSSFileEvent(ans);
         }
 
-        protected virtual void NewRule(BSSFileMessage emmsg)
+        protected virtual void NewRule(RALRAREXFileMessage emmsg)
         {
             // The event carries a new node with count 0, not the counted node held in
             // m_ruleCounts.
