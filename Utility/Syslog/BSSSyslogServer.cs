@@ -35,7 +35,11 @@ namespace Utility
         {
             using (RALRAREXLog.Log.InfoCall())
             {
-                m_udp = new UdpClient(new IPEndPoint(IPAddress.Any, SyslogPort));
+                // Mono reuses addresses unless told not to; the bind must fail where another
+                // process has the port, as it does on Windows.
+                m_udp = new UdpClient(AddressFamily.InterNetwork);
+                m_udp.Client.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, false);
+                m_udp.Client.Bind(new IPEndPoint(IPAddress.Any, SyslogPort));
                 m_thread = new Thread(ReceiveLoop) { Name = "BSSSyslogServer", IsBackground = true };
                 m_thread.Start();
             }
