@@ -4,15 +4,14 @@ using System.Threading;
 namespace Utility
 {
     /// <summary>
-    /// A worker thread and the stop flag its loop polls. The caller assigns m_thread before Start;
-    /// Stop sets the flag and cuts short any Delay the worker is sleeping in, without waiting for it.
+    /// A worker thread with a stop flag that its loop checks, and delays that end early when the
+    /// thread is asked to stop.
     /// </summary>
-    public class RALRAREXThreadManagment
+    public partial class RALRAREXThreadManagment
     {
         public Thread m_thread;
-        public bool m_bStop;
+        public volatile bool m_bStop;
         public int m_iDelay;
-
         private readonly string m_name;
         private readonly ManualResetEvent m_stopEvent = new ManualResetEvent(false);
 
@@ -28,25 +27,20 @@ namespace Utility
 
         public void Start()
         {
-            using (RALRAREXLog.Log.InfoCall())
-            {
-                m_bStop = false;
-                m_stopEvent.Reset();
-                if (m_thread.Name == null)
-                    m_thread.Name = m_name;
-                m_thread.Start();
-            }
+            m_bStop = false;
+            m_stopEvent.Reset();
+            m_thread.Name = m_name;
+            m_thread.Start();
         }
 
+        /// <summary>Asks the thread to stop; its loop ends at its next check of m_bStop.</summary>
         public void Stop()
         {
-            using (RALRAREXLog.Log.InfoCall())
-            {
-                m_bStop = true;
-                m_stopEvent.Set();
-            }
+            m_bStop = true;
+            m_stopEvent.Set();
         }
 
+        /// <summary>Waits m_iDelay milliseconds, or less when Stop is called meanwhile.</summary>
         public void Delay()
         {
             Delay(m_iDelay);
@@ -57,9 +51,10 @@ namespace Utility
             m_stopEvent.WaitOne(ms);
         }
 
-        public void DelayInSeconds(int s)
+        /// <summary>Waits the given seconds, or less when Stop is called meanwhile.</summary>
+        public void DelayInSeconds(int seconds)
         {
-            Delay(s * 1000);
+            m_stopEvent.WaitOne(TimeSpan.FromSeconds(seconds));
         }
     }
 }
