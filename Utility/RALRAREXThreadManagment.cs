@@ -11,6 +11,7 @@ namespace Utility
     {
         public Thread m_thread;
         public volatile bool m_bStop;
+        public int m_iDelay;
         private readonly string m_name;
         private readonly ManualResetEvent m_stopEvent = new ManualResetEvent(false);
 
@@ -37,6 +38,17 @@ namespace Utility
         {
             m_bStop = true;
             m_stopEvent.Set();
+        }
+
+        /// <summary>Waits m_iDelay milliseconds, or less when Stop is called meanwhile.</summary>
+        public void Delay()
+        {
+            Delay(m_iDelay);
+        }
+
+        public void Delay(int ms)
+        {
+            m_stopEvent.WaitOne(ms);
         }
 
         /// <summary>Waits the given seconds, or less when Stop is called meanwhile.</summary>

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Runtime.InteropServices;
-using System.Runtime.Serialization.Formatters.Binary;
 using System.Security.AccessControl;
 
 namespace Utility
@@ -17,20 +16,6 @@ namespace Utility
         private static extern IntPtr GetCurrentProcess();
 
         private const int DACL_SECURITY_INFORMATION = 4;
-
-        /// <summary>Reads an object written by SaveToFile.</summary>
-        public static object LoadFromFile(string path)
-        {
-            using (FileStream stream = File.OpenRead(path))
-                return new BinaryFormatter().Deserialize(stream);
-        }
-
-        /// <summary>Writes a serializable object to the file (BinaryFormatter).</summary>
-        public static void SaveToFile(object value, string path)
-        {
-            using (FileStream stream = File.Create(path))
-                new BinaryFormatter().Serialize(stream, value);
-        }
 
         public static void StringToFile(string path, string text)
         {

@@ -1,4 +1,5 @@
-// Stand-in for Infragistics.Win.Misc.UltraButton: a WinForms Button that shows its Appearance's image.
+// Stand-in for Infragistics.Win.Misc.UltraButton (Infragistics NetAdvantage, not served): a WinForms
+// button that shows its appearance's image.
 using System.Drawing;
 using System.Windows.Forms;
 
@@ -19,8 +20,8 @@ namespace Infragistics.Win.Misc
         }
 
         public UIElementButtonStyle ButtonStyle { get; set; }
-        public DefaultableBoolean UseOsThemes { get; set; }
         public bool ShowFocusRect { get; set; }
         public bool ShowOutline { get; set; }
+        public DefaultableBoolean UseOsThemes { get; set; }
     }
 }

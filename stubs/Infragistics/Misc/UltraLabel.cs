@@ -1,5 +1,5 @@
-// Stand-in for Infragistics.Win.Misc.UltraLabel: a WinForms Label that takes its Appearance's colours.
-using System.Drawing;
+// Stand-in for Infragistics.Win.Misc.UltraLabel (Infragistics NetAdvantage, not served): a WinForms label
+// that takes its appearance's colours.
 using System.Windows.Forms;
 
 namespace Infragistics.Win.Misc

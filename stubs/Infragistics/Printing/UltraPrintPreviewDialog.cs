@@ -1,4 +1,5 @@
-// Stand-in for Infragistics.Win.Printing.UltraPrintPreviewDialog: the WinForms print preview dialog.
+// Stand-in for Infragistics.Win.Printing.UltraPrintPreviewDialog (Infragistics NetAdvantage, not
+// served): the WinForms print preview dialog, whose zoom PreviewSettings sets.
 using System.ComponentModel;
 using System.Windows.Forms;
 
@@ -24,6 +25,7 @@ namespace Infragistics.Win.Printing
             m_dialog = dialog;
         }
 
+        /// <summary>1.0 is 100 %.</summary>
         public double Zoom
         {
             get { return m_dialog.PrintPreviewControl.Zoom; }

@@ -8,24 +8,24 @@ namespace Infragistics.Win.UltraWinGrid
 
     public enum SortIndicator { None, Ascending, Descending, Disabled }
 
-    public enum Activation { AllowEdit, ActivateOnly, NoEdit, Disabled }
+    public enum Activation { AllowEdit, NoEdit, ActivateOnly, Disabled }
 
     public enum AllowAddNew { Default, No, Yes, TemplateOnBottom }
 
-    public enum AllowMultiCellOperation { None=0, Copy=1, CopyWithHeaders=2 }
+    public enum AllowMultiCellOperation { None, CopyWithHeaders, Copy }
 
-    public enum CellClickAction { Default, Edit, RowSelect, CellSelect, EditAndSelectText }
+    public enum CellClickAction { Default, EditAndSelectText, RowSelect, Edit, CellSelect }
 
     public enum ColumnAutoSizeMode { }
 
-    public enum FilterEvaluationTrigger { Default, OnCellValueChange, OnEnterKeyOrLeaveCell }
+    public enum FilterEvaluationTrigger { Default, OnCellValueChange, OnEnterKey, OnEnterKeyOrLeaveCell }
 
-    public enum FilterOperandStyle { Default, Combo }
+    public enum FilterOperandStyle { Default, None, Edit, Combo }
 
     public enum FilterOperatorDefaultValue { Default, Equals, Contains }
 
     [Flags]
-    public enum FilterOperatorDropDownItems { Default=0, NotLike=1, StartsWith=2, DoesNotStartWith=4, EndsWith=8, DoesNotEndWith=16, Contains=32, DoesNotContain=64, Custom=128 }
+    public enum FilterOperatorDropDownItems { None = 0, StartsWith = 1, EndsWith = 2, Contains = 4, DoesNotStartWith = 8, DoesNotEndWith = 16, DoesNotContain = 32, NotLike = 64, Custom = 128, Default = 256 }
 
     public enum FilterOperatorLocation { Default, Hidden }
 
@@ -35,22 +35,22 @@ namespace Infragistics.Win.UltraWinGrid
 
     public enum HeaderClickAction { Default, Select, SortMulti }
 
-    public enum LoadStyle { Default, LoadOnDemand }
+    public enum LoadStyle { PreloadRows, LoadOnDemand, Default }
 
-    public enum ScrollBounds { Default, ScrollToFill, ScrollToLastItem }
+    public enum ScrollBounds { ScrollToLastItem, ScrollToFill, Default }
 
-    public enum ScrollStyle { Default, Immediate }
+    public enum ScrollStyle { Deferred, Immediate, Default }
 
     public enum SelectType { Default, None, Extended }
 
-    public enum ShowExpansionIndicator { Default, Always }
+    public enum ShowExpansionIndicator { Default, Never, Always }
 
     [Flags]
     public enum SummaryDisplayAreas { None=0 }
 
-    public enum TabNavigation { Default, NextControl }
+    public enum TabNavigation { NextCell, NextControlOnLastCell, Default, NextControl }
 
-    public enum ViewStyle { }
+    public enum ViewStyle { MultiBand, SingleBand }
 
-    public enum ViewStyleBand { }
+    public enum ViewStyleBand { Vertical, OutlookGroupBy }
 }

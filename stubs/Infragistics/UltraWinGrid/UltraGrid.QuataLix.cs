@@ -22,18 +22,7 @@ namespace Infragistics.Win.UltraWinGrid
         private readonly Dictionary<UltraGridColumn, int> m_unboundIndexes = new Dictionary<UltraGridColumn, int>();
 
         public event CellEventHandler ClickCellButton;
-        public event DoubleClickRowEventHandler DoubleClickRow;
         public event CancelableRowEventHandler BeforeRowUpdate;
-
-        public SelectedRows Selected
-        {
-            get { return new SelectedRows(this); }
-        }
-
-        public RowsCollection Rows
-        {
-            get { return new RowsCollection(this); }
-        }
 
         internal DataGridView View
         {
@@ -45,9 +34,18 @@ namespace Infragistics.Win.UltraWinGrid
             get { return m_rows.Count; }
         }
 
-        internal UltraDataRow DataRow(int index)
+        /// <summary>The grid row for a shown row, knowing its grid.</summary>
+        internal UltraGridRow ShownRow(int shownIndex)
         {
-            return m_rows[index].Row;
+            UltraGridRow row = GridRow(shownIndex);
+            row.Grid = this;
+            return row;
+        }
+
+        /// <summary>Where the grid shows a root row.</summary>
+        internal int ShownIndex(UltraGridRow row)
+        {
+            return m_rows.FindIndex(d => d.Level == 0 && d.Row.Index == row.ListIndex);
         }
 
         private void AttachRowEvents()
@@ -55,11 +53,6 @@ namespace Infragistics.Win.UltraWinGrid
             DisplayLayout.Grid = this;
             m_view.MouseDown += (sender, e) => OnMouseDown(TranslateMouse(e));
             m_view.CellContentClick += View_CellContentClick;
-            m_view.CellDoubleClick += (sender, e) =>
-            {
-                if (e.RowIndex >= 0 && e.RowIndex < m_rows.Count)
-                    DoubleClickRow?.Invoke(this, new DoubleClickRowEventArgs(new UltraGridRow(this, e.RowIndex)));
-            };
             m_view.CellValuePushed += View_CellValuePushed;
             m_view.CellBeginEdit += View_CellBeginEdit;
         }
@@ -150,7 +143,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (e.RowIndex < 0 || e.RowIndex >= m_rows.Count || !(m_view.Columns[e.ColumnIndex] is DataGridViewButtonColumn))
                 return;
-            ClickCellButton?.Invoke(this, new CellEventArgs(new UltraGridCell(new UltraGridRow(this, e.RowIndex), e.ColumnIndex)));
+            ClickCellButton?.Invoke(this, new CellEventArgs(new UltraGridCell(ShownRow(e.RowIndex), e.ColumnIndex)));
         }
 
         /// <summary>A cell's edited value goes to the data row, unless BeforeRowUpdate cancels it.</summary>
@@ -171,7 +164,7 @@ namespace Infragistics.Win.UltraWinGrid
             }
             if (e.RowIndex < 0 || e.RowIndex >= m_rows.Count)
                 return;
-            var row = new UltraGridRow(this, e.RowIndex);
+            var row = ShownRow(e.RowIndex);
             object previous = CellValue(e.RowIndex, e.ColumnIndex);
             SetCellValue(e.RowIndex, e.ColumnIndex, e.Value);
             var args = new CancelableRowEventArgs(row);
@@ -185,7 +178,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (GridColumn(e.ColumnIndex)?.EditorComponent is UltraTextEditor editor && e.RowIndex < m_rows.Count)
             {
-                editor.Context = new UltraGridCell(new UltraGridRow(this, e.RowIndex), e.ColumnIndex);
+                editor.Context = new UltraGridCell(ShownRow(e.RowIndex), e.ColumnIndex);
                 Rectangle bounds = m_view.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, false);
                 editor.Parent = this;
                 editor.Bounds = new Rectangle(PointToClient(m_view.PointToScreen(bounds.Location)), bounds.Size);
@@ -232,8 +225,6 @@ namespace Infragistics.Win.UltraWinGrid
 
     public partial class UltraGridLayout
     {
-        internal UltraGrid Grid { get; set; }
-
         /// <summary>The grid area, which finds the row under a point.</summary>
         public UIElement UIElement
         {
@@ -256,7 +247,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             Point viewPoint = m_grid.View.PointToClient(m_grid.PointToScreen(point));
             DataGridView.HitTestInfo hit = m_grid.View.HitTest(viewPoint.X, viewPoint.Y);
-            return new GridElement(m_grid, hit.RowIndex >= 0 && hit.RowIndex < m_grid.RowCount ? new UltraGridRow(m_grid, hit.RowIndex) : null);
+            return new GridElement(m_grid, hit.RowIndex >= 0 && hit.RowIndex < m_grid.RowCount ? m_grid.ShownRow(hit.RowIndex) : null);
         }
 
         public override object GetContext(Type type)
@@ -265,54 +256,76 @@ namespace Infragistics.Win.UltraWinGrid
         }
     }
 
-    public enum ColumnStyle { Default, Button }
-
-    public enum ButtonDisplayStyle { OnMouseEnter, Always }
-
-    public class UltraGridRow
+    public partial class UltraGridRow
     {
-        private readonly UltraGrid m_grid;
-
-        internal UltraGridRow(UltraGrid grid, int index)
-        {
-            m_grid = grid;
-            Index = index;
-        }
-
-        public int Index { get; }
-
-        internal UltraGrid Grid
-        {
-            get { return m_grid; }
-        }
-
-        /// <summary>The row's index in the data source's rows.</summary>
-        public int ListIndex
-        {
-            get { return m_grid.DataRow(Index).Index; }
-        }
+        internal UltraGrid Grid;
 
         public bool Selected
         {
-            get { return m_grid.View.Rows[Index].Selected; }
-            set { m_grid.View.Rows[Index].Selected = value; }
+            get { return Grid.View.Rows[Grid.ShownIndex(this)].Selected; }
+            set { Grid.View.Rows[Grid.ShownIndex(this)].Selected = value; }
         }
 
         public CellsCollection Cells
         {
-            get { return new CellsCollection(this, m_grid); }
-        }
-
-        public override bool Equals(object obj)
-        {
-            return obj is UltraGridRow other && other.m_grid == m_grid && other.Index == Index;
-        }
-
-        public override int GetHashCode()
-        {
-            return Index;
+            get { return new CellsCollection(this, Grid); }
         }
     }
+
+    public partial class RowsCollection : IEnumerable<UltraGridRow>
+    {
+        public int Count
+        {
+            get { return m_grid.ShownRowCount; }
+        }
+
+        public UltraGridRow this[int index]
+        {
+            get { return m_grid.ShownRow(index); }
+        }
+
+        public IEnumerator<UltraGridRow> GetEnumerator()
+        {
+            for (int i = 0; i < m_grid.ShownRowCount; i++)
+                yield return m_grid.ShownRow(i);
+        }
+
+        IEnumerator IEnumerable.GetEnumerator()
+        {
+            return GetEnumerator();
+        }
+    }
+
+    public partial class SelectedRowsCollection
+    {
+        private List<UltraGridRow> SelectedList
+        {
+            get
+            {
+                return m_grid.View.SelectedRows.Cast<DataGridViewRow>().Where(r => r.Index >= 0 && r.Index < m_grid.ShownRowCount)
+                    .OrderBy(r => r.Index).Select(r => m_grid.ShownRow(r.Index)).ToList();
+            }
+        }
+
+        public int Count
+        {
+            get { return SelectedList.Count; }
+        }
+
+        public UltraGridRow this[int index]
+        {
+            get { return SelectedList[index]; }
+        }
+
+        public void Clear()
+        {
+            m_grid.View.ClearSelection();
+        }
+    }
+
+    public enum ColumnStyle { Default, Button }
+
+    public enum ButtonDisplayStyle { OnMouseEnter, Always }
 
     public class CellsCollection
     {
@@ -360,91 +373,12 @@ namespace Infragistics.Win.UltraWinGrid
 
         public object Value
         {
-            get { return Grid.CellValue(Row.Index, m_viewIndex); }
+            get { return Grid.CellValue(Grid.ShownIndex(Row), m_viewIndex); }
             set
             {
-                Grid.SetCellValue(Row.Index, m_viewIndex, value);
-                Grid.View.InvalidateCell(m_viewIndex, Row.Index);
+                Grid.SetCellValue(Grid.ShownIndex(Row), m_viewIndex, value);
+                Grid.View.InvalidateCell(m_viewIndex, Grid.ShownIndex(Row));
             }
-        }
-    }
-
-    public class RowsCollection : IEnumerable<UltraGridRow>
-    {
-        private readonly UltraGrid m_grid;
-
-        internal RowsCollection(UltraGrid grid)
-        {
-            m_grid = grid;
-        }
-
-        public int Count
-        {
-            get { return m_grid.RowCount; }
-        }
-
-        public int VisibleRowCount
-        {
-            get { return m_grid.RowCount; }
-        }
-
-        public UltraGridRow this[int index]
-        {
-            get { return new UltraGridRow(m_grid, index); }
-        }
-
-        public IEnumerator<UltraGridRow> GetEnumerator()
-        {
-            for (int i = 0; i < m_grid.RowCount; i++)
-                yield return new UltraGridRow(m_grid, i);
-        }
-
-        IEnumerator IEnumerable.GetEnumerator()
-        {
-            return GetEnumerator();
-        }
-    }
-
-    public class SelectedRows
-    {
-        private readonly UltraGrid m_grid;
-
-        internal SelectedRows(UltraGrid grid)
-        {
-            m_grid = grid;
-        }
-
-        public SelectedRowsCollection Rows
-        {
-            get { return new SelectedRowsCollection(m_grid); }
-        }
-    }
-
-    public class SelectedRowsCollection
-    {
-        private readonly UltraGrid m_grid;
-        private readonly List<UltraGridRow> m_rows;
-
-        internal SelectedRowsCollection(UltraGrid grid)
-        {
-            m_grid = grid;
-            m_rows = grid.View.SelectedRows.Cast<DataGridViewRow>().Where(r => r.Index >= 0 && r.Index < grid.RowCount)
-                .OrderBy(r => r.Index).Select(r => new UltraGridRow(grid, r.Index)).ToList();
-        }
-
-        public int Count
-        {
-            get { return m_rows.Count; }
-        }
-
-        public UltraGridRow this[int index]
-        {
-            get { return m_rows[index]; }
-        }
-
-        public void Clear()
-        {
-            m_grid.View.ClearSelection();
         }
     }
 
@@ -458,18 +392,6 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         public UltraGridCell Cell { get; }
-    }
-
-    public delegate void DoubleClickRowEventHandler(object sender, DoubleClickRowEventArgs e);
-
-    public class DoubleClickRowEventArgs : EventArgs
-    {
-        public DoubleClickRowEventArgs(UltraGridRow row)
-        {
-            Row = row;
-        }
-
-        public UltraGridRow Row { get; }
     }
 
     public delegate void CancelableRowEventHandler(object sender, CancelableRowEventArgs e);

@@ -2,12 +2,11 @@
 // served): the behaviour and look settings of a layout or band, held as set.
 namespace Infragistics.Win.UltraWinGrid
 {
-    public class UltraGridOverride
+    public partial class UltraGridOverride
     {
         public Appearance ActiveCellAppearance { get; set; }
         public Appearance ActiveRowAppearance { get; set; }
         public AllowAddNew AllowAddNew { get; set; }
-        public DefaultableBoolean AllowGroupBy { get; set; }
         public DefaultableBoolean AllowDelete { get; set; }
         public AllowMultiCellOperation AllowMultiCellOperations { get; set; }
         public DefaultableBoolean AllowRowFiltering { get; set; }
@@ -41,8 +40,6 @@ namespace Infragistics.Win.UltraWinGrid
         public DefaultableBoolean RowSelectors { get; set; }
         public SelectType SelectTypeCell { get; set; }
         public SelectType SelectTypeCol { get; set; }
-        public SelectType SelectTypeGroupByRow { get; set; }
-        public SelectType SelectTypeRow { get; set; }
         public Appearance SelectedCellAppearance { get; set; }
         public Appearance SelectedRowAppearance { get; set; }
         public SummaryDisplayAreas SummaryDisplayArea { get; set; }

@@ -4,7 +4,7 @@ using System.Drawing;
 
 namespace Infragistics.Win
 {
-    public class Appearance
+    public partial class Appearance
     {
         public Color BackColor { get; set; }
         public Color BackColor2 { get; set; }
@@ -13,9 +13,6 @@ namespace Infragistics.Win
         public GradientStyle BackGradientStyle { get; set; }
         public Color BorderColor { get; set; }
         public Color ForeColor { get; set; }
-        public object Image { get; set; }
-        public HAlign ImageHAlign { get; set; }
-        public VAlign ImageVAlign { get; set; }
         public Image ImageBackground { get; set; }
         public Alpha ImageBackgroundAlpha { get; set; }
         public ImageBackgroundStretchMargins ImageBackgroundStretchMargins { get; set; }

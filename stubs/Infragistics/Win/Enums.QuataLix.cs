@@ -3,8 +3,4 @@
 namespace Infragistics.Win
 {
     public enum SpinButtonDisplayStyle { None, OnRight, OnLeft }
-
-    public enum HAlign { Default, Left, Center, Right }
-
-    public enum VAlign { Default, Top, Middle, Bottom }
 }

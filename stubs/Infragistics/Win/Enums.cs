@@ -4,15 +4,15 @@ namespace Infragistics.Win
 {
     public enum DefaultableBoolean { Default, True, False }
 
-    public enum Alpha { Default, UseAlphaLevel, Opaque, Transparent }
+    public enum Alpha { Default, Opaque, Transparent, UseAlphaLevel }
 
     public enum AutoCompleteMode { Default, None }
 
     public enum GradientAlignment { Default, Element }
 
-    public enum GradientStyle { Default, None, HorizontalBump, Vertical, Horizontal, Elliptical }
+    public enum GradientStyle { Default, None, HorizontalBump, Horizontal, Vertical, Elliptical }
 
-    public enum HeaderStyle { Default, WindowsXPCommand }
+    public enum HeaderStyle { Default, WindowsVista, WindowsXPCommand }
 
     public enum ImageBackgroundStyle { Default, Centered, Stretched, Tiled }
 
@@ -20,5 +20,5 @@ namespace Infragistics.Win
 
     public enum UIElementBorderStyle { Default, None, Solid, Dotted, InsetSoft }
 
-    public enum UIElementButtonStyle { Default, Button, Button3D, Borderless, FlatBorderless, WindowsVistaButton }
+    public enum UIElementButtonStyle { Default, Borderless, Button, Button3D, FlatBorderless, WindowsVistaButton }
 }
