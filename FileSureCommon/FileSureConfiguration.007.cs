@@ -9,7 +9,6 @@ namespace FileSureCommon
     /// <summary>The product's names, web addresses, folders and settings (kept in the registry under ProductKeyName).</summary>
     public static partial class FileSureConfiguration
     {
-        public static string ProductName { get { return "FileSure"; } }
         public static string DefendProductName { get { return "FileSure Defend"; } }
         public static string SpoofProductName { get { return "FileSure Misdirect"; } }
         public static string ShortCompanyName { get { return "DorleMex"; } }
@@ -20,16 +19,10 @@ namespace FileSureCommon
         /// <summary>The DorleMex purchase and offline-activation links are offered.</summary>
         public static bool LinkToDorleMex { get { return true; } }
 
-        /// <summary>The registry key (under HKEY_CURRENT_USER) that holds the settings.</summary>
-        public static string ProductKeyName()
-        {
-            return @"Software\" + ShortCompanyName + @"\" + ProductName;
-        }
-
-        /// <summary>The settings key, opened for writing (created when missing); the caller closes it.</summary>
+        /// <summary>The settings key (HKEY_LOCAL_MACHINE\ProductKeyName), opened for writing (created when missing); the caller closes it.</summary>
         public static RegistryKey GetFileSureKey()
         {
-            return Registry.CurrentUser.CreateSubKey(ProductKeyName());
+            return Registry.LocalMachine.CreateSubKey(ProductKeyName());
         }
 
         public static int GetIntValue(string name, int def)
@@ -61,64 +54,6 @@ namespace FileSureCommon
         {
             using (RegistryKey key = GetFileSureKey())
                 key.SetValue(name, value ? "True" : "False");
-        }
-
-        private static string GetStringValue(string name, string def)
-        {
-            using (RegistryKey key = GetFileSureKey())
-                return key.GetValue(name) as string ?? def;
-        }
-
-        /// <summary>The install folder: the setting RootPath, else the folder of the running program.</summary>
-        public static string GetRootPath()
-        {
-            return GetStringValue("RootPath", AppDomain.CurrentDomain.BaseDirectory);
-        }
-
-        /// <summary>The folder of the report definitions (.rdlc): the setting ReportsPath, else Reports in the install folder.</summary>
-        public static string GetReportsPath()
-        {
-            return GetStringValue("ReportsPath", Path.Combine(GetRootPath(), "Reports"));
-        }
-
-        /// <summary>The folder of the product's data (jobs, summaries): the setting DataPath, else FileSure in the common application data.</summary>
-        public static string GetDataPath()
-        {
-            string path = GetStringValue("DataPath", Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), ProductName));
-            Directory.CreateDirectory(path);
-            return path;
-        }
-
-        /// <summary>The folder for logs: Logs in the data folder.</summary>
-        public static string GetLogPath()
-        {
-            string path = Path.Combine(GetDataPath(), "Logs");
-            Directory.CreateDirectory(path);
-            return path;
-        }
-
-        /// <summary>The folder of the scheduled report jobs: Jobs in the data folder.</summary>
-        public static string GetJobsPath()
-        {
-            string path = Path.Combine(GetDataPath(), "Jobs");
-            Directory.CreateDirectory(path);
-            return path;
-        }
-
-        /// <summary>A new, unused job file name in the jobs folder.</summary>
-        public static string GenerateJobFileName()
-        {
-            return Path.Combine(GetJobsPath(), Guid.NewGuid().ToString("N") + ".job");
-        }
-
-        /// <summary>The machines that report to this one: the setting SlaveMachines, names separated by ';'. A new list each call.</summary>
-        public static List<string> EnumSlaveMachines()
-        {
-            var machines = new List<string>();
-            foreach (string name in GetStringValue("SlaveMachines", "").Split(';'))
-                if (name.Trim().Length > 0)
-                    machines.Add(name.Trim());
-            return machines;
         }
 
         /// <summary>The web proxy of the settings ProxyEnabled ("True"), ProxyAddress and ProxyPort (a DWORD); null when none is set.</summary>

@@ -6,28 +6,18 @@ namespace FileSureInterface
     /// <summary>The members of a service rule that the dialog library (007) uses.</summary>
     public partial interface IFileSureRule
     {
-        string RuleName { get; set; }
         string RedirectTo { get; set; }
         uint ResponseType { get; set; }
         uint Operations { get; set; }
-        uint DriveType { get; set; }
         uint RuleLocation { get; set; }
         bool IsFilteringAuditStorms { get; set; }
-        bool IsApplyingToFiles { get; set; }
-        bool IsApplyingToFolders { get; set; }
-        bool Active { get; set; }
-        ulong NearlyUniqueId { get; set; }
         ulong AlertID { get; set; }
 
         void AddFileNameFilter(string spec, bool isInclude);
         void AddUserFilter(string spec, bool isInclude);
-        void AddProgramNameFilter(string spec, bool isInclude);
         int GetFilenameFilterCount();
         string GetFilenameFilter(int index, ref bool isInclude);
-        int GetProgramNameFilterCount();
-        string GetProgramNameFilter(int index, ref bool isInclude);
         void EmptyFilenameFilters();
-        void EmptyProgramNameFilters();
 
         /// <summary>The week's half-hour time slots, 7 × 48 bits.</summary>
         void SetTimeCells(List<byte> cells);

@@ -21,9 +21,6 @@ namespace FileSureInterface
         /// <summary>True when the credentials log on to the domain.</summary>
         bool TestLoginInformation(string domain, string user, string password);
 
-        /// <summary>The network credentials the service uses to read group membership.</summary>
-        void GetLoginInformation(ref string domain, ref string user, ref string password, ref int refreshRate, ref bool dontLoadGroups, ref string securityDomain);
-
         void SetLoginInformation(string domain, string user, string password, int refreshRate, bool dontLoadGroups);
 
         /// <summary>The second set of credentials (a second domain).</summary>
@@ -64,7 +61,6 @@ namespace FileSureInterface
         bool IgnoreDirectories { get; set; }
         bool AuditBackupIntent { get; set; }
         bool AllowWebEventsToBeSent { get; set; }
-        bool AllowServiceToStopped { get; set; }
         bool WriteEventsToSecurityLog { get; set; }
         bool DisablePrintAuditing { get; set; }
         bool SummaryPreLoadEnabled { get; set; }

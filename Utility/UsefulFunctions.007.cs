@@ -81,23 +81,6 @@ namespace Utility
             return remote.ToString().TrimEnd('\\') + path.Substring(2);
         }
 
-        /// <summary>False for a UNC path or a path on a network drive.</summary>
-        public static bool IsLocalPath(string path)
-        {
-            if (string.IsNullOrEmpty(path) || path.StartsWith("\\\\") || path.StartsWith("//"))
-                return false;
-            if (!Path.IsPathRooted(path))
-                return true;
-            try
-            {
-                return new DriveInfo(Path.GetPathRoot(path)).DriveType != DriveType.Network;
-            }
-            catch (Exception)
-            {
-                return true;
-            }
-        }
-
         /// <summary>True on a Windows Server product (ProductType other than WinNT).</summary>
         public static bool IsAWindowServer()
         {

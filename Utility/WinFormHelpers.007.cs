@@ -60,21 +60,4 @@ namespace Utility
         }
     }
 
-    /// <summary>Replaces tokens such as "&lt;%where%&gt;" by their values.</summary>
-    public class MergeList
-    {
-        private readonly Dictionary<string, string> m_variables = new Dictionary<string, string>();
-
-        public void AddVariable(string token, string value)
-        {
-            m_variables[token] = value;
-        }
-
-        public string Merge(string text)
-        {
-            foreach (KeyValuePair<string, string> variable in m_variables)
-                text = UsefulFunctions.ReplaceStringIgnoreCase(text, variable.Key, variable.Value);
-            return text;
-        }
-    }
 }

@@ -1,8 +1,8 @@
 // Part of the FileSure service stand-in: what the dialog library (007) asks the service for. Rules
 // are created and committed into Rules.txt; the service's settings (rates, folders, filters, access
-// groups, heartbeat) are the Name=Value lines of Settings.txt, the second network credentials those
-// of Login2.txt; credentials log on when Accounts.txt (lines "domain\user=password") lists them; the
-// event log is EventLog.txt; the group membership is the users of the audit records.
+// groups, heartbeat) are the Name=Value lines of Settings.txt, the network credentials those of
+// Login.txt and Login2.txt; credentials log on when Accounts.txt (lines "domain\user=password") lists
+// them; the event log is EventLog.txt; the group membership is the users of the audit records.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -43,9 +43,9 @@ namespace FileSureService
             File.WriteAllLines(DataFile(name), values.Select(v => v.Key + "=" + v.Value));
         }
 
-        private string Setting(string name, string empty = "")
+        private string Setting(string name)
         {
-            return ReadValues("Settings.txt").TryGetValue(name, out string value) ? value : empty;
+            return ReadSetting(name) ?? "";
         }
 
         private int IntSetting(string name)
@@ -75,29 +75,15 @@ namespace FileSureService
                 File.AppendAllText(DataFile("EventLog.txt"), DateTime.Now.ToString("s") + "\tInformation\t" + text + Environment.NewLine);
         }
 
-        /// <summary>Writes the rules to Rules.txt, in the format LoadRules reads.</summary>
-        private void SaveRules()
-        {
-            var lines = new List<string>();
-            foreach (Dictionary<string, string> rule in m_rules)
-            {
-                lines.Add("[Rule]");
-                lines.AddRange(rule.Select(v => v.Key + "=" + v.Value));
-                lines.Add("");
-            }
-            File.WriteAllLines(RulesFile, lines);
-        }
-
         /// <summary>A new rule with a fresh id and alert id (both unused by any rule); it is kept only once committed.</summary>
         public IFileSureRule CreateRule()
         {
             lock (m_rulesLock)
             {
-                ulong id = m_rules.Concat(m_createdRules.Values.Select(r => r.Values))
+                ulong id = m_rules.Concat(m_createdRules.Values.Select(r => r.Properties))
                     .Select(r => r.TryGetValue("NearlyUniqueId", out string v) && ulong.TryParse(v, out ulong n) ? n : 0)
                     .DefaultIfEmpty(0UL).Max() + 1;
-                var rule = new ServiceRule(new Dictionary<string, string>());
-                rule.NearlyUniqueId = id;
+                var rule = new ServiceRule(new Dictionary<string, string> { ["NearlyUniqueId"] = id.ToString(CultureInfo.InvariantCulture) });
                 rule.AlertID = id;
                 m_createdRules[id] = rule;
                 Console.WriteLine("CreateRule() -> {0}", id);
@@ -112,7 +98,7 @@ namespace FileSureService
             {
                 if (m_createdRules.TryGetValue(nearlyUniqueId, out ServiceRule created))
                 {
-                    m_rules.Add(created.Values);
+                    m_rules.Add(created.Properties);
                     m_createdRules.Remove(nearlyUniqueId);
                 }
                 SaveRules();
@@ -134,18 +120,6 @@ namespace FileSureService
         public bool TestLoginInformation(string domain, string user, string password)
         {
             return ReadValues("Accounts.txt").TryGetValue(domain + "\\" + user, out string stored) && stored == password;
-        }
-
-        public void GetLoginInformation(ref string domain, ref string user, ref string password, ref int refreshRate, ref bool dontLoadGroups, ref string securityDomain)
-        {
-            Dictionary<string, string> values = ReadValues("Login.txt");
-            Func<string, string> value = name => values.TryGetValue(name, out string v) ? v : "";
-            domain = value("Domain");
-            user = value("User");
-            password = value("Password");
-            refreshRate = int.TryParse(value("RefreshRate"), out int rate) ? rate : 0;
-            dontLoadGroups = bool.TryParse(value("DontLoadGroups"), out bool dont) && dont;
-            securityDomain = value("SecurityDomain");
         }
 
         /// <summary>Keeps the credentials in Login.txt (the security domain stays as it was).</summary>
@@ -233,7 +207,6 @@ namespace FileSureService
         public bool IgnoreDirectories { get { return BoolSetting("IgnoreDirectories"); } set { SetSetting("IgnoreDirectories", value); } }
         public bool AuditBackupIntent { get { return BoolSetting("AuditBackupIntent"); } set { SetSetting("AuditBackupIntent", value); } }
         public bool AllowWebEventsToBeSent { get { return BoolSetting("AllowWebEventsToBeSent"); } set { SetSetting("AllowWebEventsToBeSent", value); } }
-        public bool AllowServiceToStopped { get { return BoolSetting("AllowServiceToStopped"); } set { SetSetting("AllowServiceToStopped", value); } }
         public bool WriteEventsToSecurityLog { get { return BoolSetting("WriteEventsToSecurityLog"); } set { SetSetting("WriteEventsToSecurityLog", value); } }
         public bool DisablePrintAuditing { get { return BoolSetting("DisablePrintAuditing"); } set { SetSetting("DisablePrintAuditing", value); } }
         public bool SummaryPreLoadEnabled { get { return BoolSetting("SummaryPreLoadEnabled"); } set { SetSetting("SummaryPreLoadEnabled", value); } }

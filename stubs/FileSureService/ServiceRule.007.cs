@@ -1,7 +1,7 @@
-// Part of the FileSure service stand-in: a rule as the service hands it to clients (UFATRule in the
-// real service). It lives in the service and is reached over remoting, so what a client sets on it
-// is kept there. Its values are the Name=Value pairs of its block in Rules.txt; a filter list is one
-// value, its entries separated by " | ", each "+pattern" (include) or "-pattern" (exclude).
+// Part of the FileSure service stand-in's rule: the members the dialog library's wizards and reports
+// use. Numbers and texts are the rule's Name=Value properties; the file-name and user filters are
+// '|'-separated lists like the program-name filters, each filter '+' (include) or '-' (exclude)
+// followed by its wildcards; the time cells are hexadecimal bytes. A locked rule refuses changes.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -10,19 +10,12 @@ using FileSureInterface;
 
 namespace FileSureService
 {
-    public class ServiceRule : MarshalByRefObject, IFileSureRule
+    public partial class ServiceRule
     {
-        private const string ListSeparator = " | ";
-        private readonly Dictionary<string, string> m_values;
-
-        public ServiceRule(Dictionary<string, string> values)
+        /// <summary>The rule's properties, as Rules.txt holds them.</summary>
+        public Dictionary<string, string> Properties
         {
-            m_values = values;
-        }
-
-        public Dictionary<string, string> Values
-        {
-            get { return m_values; }
+            get { return m_properties; }
         }
 
         /// <summary>The rule lives as long as the service.</summary>
@@ -31,68 +24,61 @@ namespace FileSureService
             return null;
         }
 
-        private string Get(string name, string empty = "")
-        {
-            return m_values.TryGetValue(name, out string value) ? value : empty;
-        }
-
-        private ulong GetULong(string name)
+        private ulong GetNumber(string name)
         {
             return ulong.TryParse(Get(name), NumberStyles.Integer, CultureInfo.InvariantCulture, out ulong value) ? value : 0;
         }
 
-        private bool GetBool(string name)
-        {
-            return bool.TryParse(Get(name), out bool value) && value;
-        }
-
         private void Set(string name, object value)
         {
-            if (GetBool("Locked") && name != "Locked")
-                throw new InvalidOperationException("The rule " + Get("RuleName") + " is locked.");
-            m_values[name] = Convert.ToString(value, CultureInfo.InvariantCulture);
+            if (GetBool("Locked"))
+                throw new InvalidOperationException("The rule " + RuleName + " is locked.");
+            m_properties[name] = Convert.ToString(value, CultureInfo.InvariantCulture);
         }
 
-        public string RuleName { get { return Get("RuleName"); } set { Set("RuleName", value); } }
         public string RedirectTo { get { return Get("RedirectTo"); } set { Set("RedirectTo", value); } }
-        public uint ResponseType { get { return (uint)GetULong("ResponseType"); } set { Set("ResponseType", value); } }
-        public uint Operations { get { return (uint)GetULong("Operations"); } set { Set("Operations", value); } }
-        public uint DriveType { get { return (uint)GetULong("DriveType"); } set { Set("DriveType", value); } }
-        public uint RuleLocation { get { return (uint)GetULong("RuleLocation"); } set { Set("RuleLocation", value); } }
+        public uint ResponseType { get { return (uint)GetNumber("ResponseType"); } set { Set("ResponseType", value); } }
+        public uint Operations { get { return (uint)GetNumber("Operations"); } set { Set("Operations", value); } }
+        public uint RuleLocation { get { return (uint)GetNumber("RuleLocation"); } set { Set("RuleLocation", value); } }
         public bool IsFilteringAuditStorms { get { return GetBool("IsFilteringAuditStorms"); } set { Set("IsFilteringAuditStorms", value); } }
-        public bool IsApplyingToFiles { get { return GetBool("IsApplyingToFiles"); } set { Set("IsApplyingToFiles", value); } }
-        public bool IsApplyingToFolders { get { return GetBool("IsApplyingToFolders"); } set { Set("IsApplyingToFolders", value); } }
-        public bool Active { get { return GetBool("Active"); } set { Set("Active", value); } }
-        public ulong NearlyUniqueId { get { return GetULong("NearlyUniqueId"); } set { Set("NearlyUniqueId", value); } }
-        public ulong AlertID { get { return GetULong("AlertID"); } set { Set("AlertID", value); } }
+        public ulong AlertID { get { return GetNumber("AlertID"); } set { Set("AlertID", value); } }
 
         private List<string> GetList(string name)
         {
-            return Get(name).Split(new[] { ListSeparator }, StringSplitOptions.RemoveEmptyEntries).ToList();
+            return Get(name).Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries).ToList();
         }
 
         private void AddToList(string name, string spec, bool isInclude)
         {
-            List<string> list = GetList(name);
-            list.Add((isInclude ? "+" : "-") + spec);
-            Set(name, string.Join(ListSeparator, list));
+            Set(name, string.Join("|", GetList(name).Concat(new[] { (isInclude ? "+" : "-") + spec })));
         }
 
-        private static string Entry(List<string> list, int index, ref bool isInclude)
+        public void AddFileNameFilter(string spec, bool isInclude)
         {
-            isInclude = list[index].StartsWith("+");
-            return list[index].Substring(1);
+            AddToList("FilenameFilters", spec, isInclude);
         }
 
-        public void AddFileNameFilter(string spec, bool isInclude) { AddToList("FileNameFilters", spec, isInclude); }
-        public void AddUserFilter(string spec, bool isInclude) { AddToList("UserFilters", spec, isInclude); }
-        public void AddProgramNameFilter(string spec, bool isInclude) { AddToList("ProgramNameFilters", spec, isInclude); }
-        public int GetFilenameFilterCount() { return GetList("FileNameFilters").Count; }
-        public string GetFilenameFilter(int index, ref bool isInclude) { return Entry(GetList("FileNameFilters"), index, ref isInclude); }
-        public int GetProgramNameFilterCount() { return GetList("ProgramNameFilters").Count; }
-        public string GetProgramNameFilter(int index, ref bool isInclude) { return Entry(GetList("ProgramNameFilters"), index, ref isInclude); }
-        public void EmptyFilenameFilters() { Set("FileNameFilters", ""); }
-        public void EmptyProgramNameFilters() { Set("ProgramNameFilters", ""); }
+        public void AddUserFilter(string spec, bool isInclude)
+        {
+            AddToList("UserFilters", spec, isInclude);
+        }
+
+        public int GetFilenameFilterCount()
+        {
+            return GetList("FilenameFilters").Count;
+        }
+
+        public string GetFilenameFilter(int index, ref bool isInclude)
+        {
+            string filter = GetList("FilenameFilters")[index];
+            isInclude = filter[0] == '+';
+            return filter.Substring(1);
+        }
+
+        public void EmptyFilenameFilters()
+        {
+            Set("FilenameFilters", "");
+        }
 
         /// <summary>The week's half-hour slots, as hexadecimal bytes.</summary>
         public void SetTimeCells(List<byte> cells)
@@ -100,18 +86,24 @@ namespace FileSureService
             Set("TimeCells", string.Concat(cells.Select(b => b.ToString("x2"))));
         }
 
-        /// <summary>A locked rule refuses changes until it is unlocked.</summary>
-        public void LockRule() { Set("Locked", true); }
-        public void UnlockRule() { Set("Locked", false); }
+        public void LockRule()
+        {
+            m_properties["Locked"] = bool.TrueString;
+        }
 
-        /// <summary>"Rule|&lt;name&gt;|" then Name|Value pairs of the rule's values, separated by '|'.</summary>
+        public void UnlockRule()
+        {
+            m_properties["Locked"] = bool.FalseString;
+        }
+
+        /// <summary>"Rule|&lt;name&gt;|" then Name|Value pairs of the rule's properties, separated by '|'.</summary>
         public string DescribeToString()
         {
             var parts = new List<string> { "Rule", RuleName };
-            foreach (KeyValuePair<string, string> pair in m_values.Where(p => p.Key != "RuleName"))
+            foreach (KeyValuePair<string, string> property in m_properties.Where(p => p.Key != "RuleName"))
             {
-                parts.Add(pair.Key);
-                parts.Add(pair.Value.Replace("|", "/"));
+                parts.Add(property.Key);
+                parts.Add(property.Value.Replace("|", "; "));
             }
             return string.Join("|", parts);
         }

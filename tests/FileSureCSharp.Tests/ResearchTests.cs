@@ -9,8 +9,7 @@ using DevExpress.XtraPivotGrid;
 using FileSureCSharp;
 using FileSureCSharp.OLAP;
 using FileSureInterface;
-using NPOI.HSSF.UserModel;
-using NPOI.SS.UserModel;
+using OfficeOpenXml;
 using Xunit;
 
 namespace Tests
@@ -64,14 +63,14 @@ namespace Tests
                 Ui.AnswerSaveFileDialog(file);
                 ((Button)Ui.Find(dlg, "bnExportToExcel")).PerformClick();
             }
-            using (var stream = File.OpenRead(file))
+            using (var package = new ExcelPackage(new FileInfo(file)))
             {
-                ISheet sheet = new HSSFWorkbook(stream).GetSheetAt(0);
-                Assert.Equal(new[] { "User", "Month", "Hour", "Count" }, sheet.GetRow(0).Cells.Select(c => c.StringCellValue));
-                Assert.Equal(2, sheet.LastRowNum);
-                Assert.Equal("alice", sheet.GetRow(1).GetCell(0).StringCellValue);
-                Assert.Equal("March", sheet.GetRow(1).GetCell(1).StringCellValue);
-                Assert.Equal(5, sheet.GetRow(2).GetCell(3).NumericCellValue);
+                ExcelWorksheet sheet = package.Workbook.Worksheets[1];
+                Assert.Equal(new object[] { "User", "Month", "Hour", "Count" }, Enumerable.Range(1, 4).Select(c => sheet.Cells[1, c].Value));
+                Assert.Equal(3, sheet.Dimension.End.Row);
+                Assert.Equal("alice", sheet.Cells[2, 1].Value);
+                Assert.Equal("bob", sheet.Cells[3, 1].Value);
+                Assert.Equal(5L, Convert.ToInt64(sheet.Cells[3, 4].Value));
             }
         }
 

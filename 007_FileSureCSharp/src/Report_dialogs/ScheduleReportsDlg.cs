@@ -36,7 +36,8 @@ namespace FileSureCSharp.Report_dialogs
         public static List<FileSureJob> LoadJobs()
         {
             var jobs = new List<FileSureJob>();
-            foreach (string file in Directory.GetFiles(FileSureConfiguration.GetJobsPath(), "*.job"))
+            Directory.CreateDirectory(FileSureJobSet.JobsFolder);
+            foreach (string file in Directory.GetFiles(FileSureJobSet.JobsFolder, "*" + FileSureJobSet.JobExtension))
             {
                 try
                 {

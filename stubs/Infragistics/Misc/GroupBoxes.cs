@@ -1,4 +1,4 @@
-// Stand-in for Infragistics.Win.Misc.UltraGroupBox, UltraExpandableGroupBox and its panel
+// Stand-in for Infragistics.Win.Misc.UltraExpandableGroupBox and its panel
 // (Infragistics NetAdvantage, not served), built on GroupBox and Panel. The expandable group box
 // shrinks to its caption when collapsed; clicking its caption toggles it.
 using System;
@@ -8,31 +8,6 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.Misc
 {
-    public enum GroupBoxViewStyle
-    {
-        Default,
-        Standard,
-        Office2000,
-        Office2003,
-        Office2007,
-        XP,
-        VisualStudio2005,
-    }
-
-    public class UltraGroupBox : GroupBox, ISupportInitialize
-    {
-        public GroupBoxViewStyle ViewStyle { get; set; }
-        public Appearance Appearance { get; set; } = new Appearance();
-
-        public void BeginInit()
-        {
-        }
-
-        public void EndInit()
-        {
-        }
-    }
-
     public class UltraExpandableGroupBoxPanel : Panel
     {
     }

@@ -1,6 +1,7 @@
-// Stand-in for Infragistics.Win.UltraWinEditors (UltraTextEditor, UltraCheckEditor,
-// UltraNumericEditor, UltraPictureBox; Infragistics NetAdvantage, not served), built on TextBox,
-// CheckBox, NumericUpDown and PictureBox. The numeric editor's Value is a boxed int.
+// Stand-in for the parts of Infragistics.Win.UltraWinEditors (Infragistics NetAdvantage, not served)
+// that the dialog library (007) uses: UltraNumericEditor, built on NumericUpDown, whose Value is a
+// boxed int; the text editor's multi-line and selection members and its ValueChanged; the check
+// editor's back colour; the picture box's Image.
 using System;
 using System.ComponentModel;
 using System.Drawing;
@@ -8,35 +9,51 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinEditors
 {
-    public class UltraTextEditor : TextBox, ISupportInitialize
+    public partial class UltraTextEditor
     {
         public event EventHandler ValueChanged;
 
         public bool AlwaysInEditMode { get; set; }
-        public Appearance Appearance { get; set; } = new Appearance();
 
-        public object Value
+        public bool Multiline
         {
-            get { return Text; }
-            set { Text = Convert.ToString(value); }
+            get { return m_textBox.Multiline; }
+            set { m_textBox.Multiline = value; m_textBox.ScrollBars = value ? ScrollBars.Vertical : ScrollBars.None; }
         }
 
-        protected override void OnTextChanged(EventArgs e)
+        public bool AcceptsReturn
         {
-            base.OnTextChanged(e);
+            get { return m_textBox.AcceptsReturn; }
+            set { m_textBox.AcceptsReturn = value; }
+        }
+
+        public bool AcceptsTab
+        {
+            get { return m_textBox.AcceptsTab; }
+            set { m_textBox.AcceptsTab = value; }
+        }
+
+        /// <summary>The selected text; setting it replaces the selection (at the caret when nothing is selected).</summary>
+        public string SelectedText
+        {
+            get { return m_textBox.SelectedText; }
+            set { m_textBox.SelectedText = value; }
+        }
+
+        public override ContextMenuStrip ContextMenuStrip
+        {
+            get { return m_textBox.ContextMenuStrip; }
+            set { m_textBox.ContextMenuStrip = value; }
+        }
+
+        private void TextBox_TextChanged(object sender, EventArgs e)
+        {
+            OnTextChanged(e);
             ValueChanged?.Invoke(this, e);
-        }
-
-        public void BeginInit()
-        {
-        }
-
-        public void EndInit()
-        {
         }
     }
 
-    public class UltraCheckEditor : CheckBox, ISupportInitialize
+    public partial class UltraCheckEditor
     {
         /// <summary>The back colour the editor draws with.</summary>
         public Color BackColorInternal
@@ -44,13 +61,15 @@ namespace Infragistics.Win.UltraWinEditors
             get { return BackColor; }
             set { BackColor = value; }
         }
+    }
 
-        public void BeginInit()
+    public partial class UltraPictureBox
+    {
+        /// <summary>The picture shown: an Image (anything else shows none).</summary>
+        public object Image
         {
-        }
-
-        public void EndInit()
-        {
+            get { return DefaultImage; }
+            set { DefaultImage = value as Image; }
         }
     }
 
@@ -81,7 +100,7 @@ namespace Infragistics.Win.UltraWinEditors
             set { Maximum = Convert.ToDecimal(value); }
         }
 
-        /// <summary>The input mask, e.g. "nnn": at most as many digits as it has n's.</summary>
+        /// <summary>The input mask, e.g. "nnn".</summary>
         public string MaskInput { get; set; } = "";
         public char PromptChar { get; set; } = '_';
         public ButtonDisplayStyle SpinButtonDisplayStyle { get; set; }
@@ -94,29 +113,13 @@ namespace Infragistics.Win.UltraWinEditors
         {
         }
     }
+}
 
-    public class UltraPictureBox : PictureBox, ISupportInitialize
+namespace Infragistics.Win.UltraWinMaskedEdit
+{
+    public partial class UltraMaskedEdit
     {
-        /// <summary>The picture: an Image (anything else shows none).</summary>
-        public new object Image
-        {
-            get { return base.Image; }
-            set { base.Image = value as Image; }
-        }
-
-        public Color BorderShadowColor { get; set; }
-
-        public UltraPictureBox()
-        {
-            SizeMode = PictureBoxSizeMode.Zoom;
-        }
-
-        public void BeginInit()
-        {
-        }
-
-        public void EndInit()
-        {
-        }
+        /// <summary>Whether the editor may be left empty.</summary>
+        public bool Nullable { get; set; }
     }
 }

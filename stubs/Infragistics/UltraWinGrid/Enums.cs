@@ -8,49 +8,49 @@ namespace Infragistics.Win.UltraWinGrid
 
     public enum SortIndicator { None, Ascending, Descending, Disabled }
 
-    public enum Activation { AllowEdit, ActivateOnly, NoEdit, Disabled }
+    public enum Activation { AllowEdit, NoEdit, ActivateOnly, Disabled }
 
-    public enum AllowAddNew { Default, No, Yes }
+    public enum AllowAddNew { Default, No, Yes, TemplateOnBottom }
 
-    public enum AllowMultiCellOperation { Default, None, Copy, CopyWithHeaders }
+    public enum AllowMultiCellOperation { None, CopyWithHeaders, Copy }
 
-    public enum CellClickAction { Default, Edit, RowSelect, CellSelect }
+    public enum CellClickAction { Default, EditAndSelectText, RowSelect, Edit, CellSelect }
 
     public enum ColumnAutoSizeMode { Default, None, VisibleRows, AllRowsInBand }
 
-    public enum FilterEvaluationTrigger { Default, OnCellValueChange, OnEnterKey, OnLeaveCell }
+    public enum FilterEvaluationTrigger { Default, OnCellValueChange, OnEnterKey, OnEnterKeyOrLeaveCell }
 
-    public enum FilterOperandStyle { Default, None, Combo, Edit }
+    public enum FilterOperandStyle { Default, None, Edit, Combo }
 
-    public enum FilterOperatorDefaultValue { Default, Equals, Contains, StartsWith }
-
-    [Flags]
-    public enum FilterOperatorDropDownItems { None = 0, Equals = 1, Contains = 2, StringDefaultSet = 0xff }
-
-    public enum FilterOperatorLocation { Default, WithOperand, AboveOperand, Hidden }
-
-    public enum FilterUIType { Default, HeaderIcons, FilterRow }
-
-    public enum GroupBySummaryDisplayStyle { Default, Text, SummaryCells }
-
-    public enum HeaderClickAction { Default, Select, SortSingle, SortMulti }
-
-    public enum LoadStyle { PreloadRows, LoadOnDemand }
-
-    public enum ScrollBounds { ScrollToLastItem, ScrollToFill }
-
-    public enum ScrollStyle { Default, Immediate, Deferred }
-
-    public enum SelectType { Default, None, Single, Extended }
-
-    public enum ShowExpansionIndicator { Default, Always, Never, CheckOnDisplay, CheckOnExpand }
+    public enum FilterOperatorDefaultValue { Default, Equals, Contains }
 
     [Flags]
-    public enum SummaryDisplayAreas { None = 0, Top = 1, Bottom = 2 }
+    public enum FilterOperatorDropDownItems { None = 0, StartsWith = 1, EndsWith = 2, Contains = 4, DoesNotStartWith = 8, DoesNotEndWith = 16, DoesNotContain = 32, NotLike = 64, Custom = 128, Default = 256, Equals = 512, StringDefaultSet = Equals | StartsWith | EndsWith | Contains | DoesNotStartWith | DoesNotEndWith | DoesNotContain }
 
-    public enum TabNavigation { NextCell, NextControl }
+    public enum FilterOperatorLocation { Default, Hidden }
+
+    public enum FilterUIType { Default, FilterRow }
+
+    public enum GroupBySummaryDisplayStyle { Default, SummaryCells }
+
+    public enum HeaderClickAction { Default, Select, SortMulti, SortSingle }
+
+    public enum LoadStyle { PreloadRows, LoadOnDemand, Default }
+
+    public enum ScrollBounds { ScrollToLastItem, ScrollToFill, Default }
+
+    public enum ScrollStyle { Deferred, Immediate, Default }
+
+    public enum SelectType { Default, None, Extended, Single }
+
+    public enum ShowExpansionIndicator { Default, Never, Always, CheckOnDisplay }
+
+    [Flags]
+    public enum SummaryDisplayAreas { None=0 }
+
+    public enum TabNavigation { NextCell, NextControlOnLastCell, Default, NextControl }
 
     public enum ViewStyle { MultiBand, SingleBand }
 
-    public enum ViewStyleBand { }
+    public enum ViewStyleBand { Vertical, OutlookGroupBy }
 }

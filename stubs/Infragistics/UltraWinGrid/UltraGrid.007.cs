@@ -1,13 +1,12 @@
 // Stand-in for the parts of Infragistics.Win.UltraWinGrid.UltraGrid (Infragistics NetAdvantage, not
-// served) that the dialog library (007) uses beyond showing a data source: binding a DataTable, the
-// rows and cells (UltraGridRow, UltraGridCell), selection and the active row, the layout's bands with
-// each column's editor, whose data filter converts the values shown, and the events InitializeLayout
-// (raised when the grid is bound to a data source with new columns), DoubleClickRow and
-// AfterSelectChange.
+// served) that the dialog library (007) uses beyond the other parts: DataBind, the layout's Bands
+// (one for each band of the bound data source, with a column for each data column, which
+// InitializeLayout may change: it is raised when a data source with new columns is bound), each
+// column's Editor, whose data filter converts the values shown, the active row, the filtered root
+// rows, AfterSelectChange, and enumerating a row's cells and the selected rows.
 using System;
 using System.Collections;
 using System.Collections.Generic;
-using System.Data;
 using System.Linq;
 using System.Windows.Forms;
 using Infragistics.Win.UltraWinDataSource;
@@ -16,60 +15,44 @@ namespace Infragistics.Win.UltraWinGrid
 {
     public partial class UltraGrid
     {
-        private bool m_bHooked;
         private string m_layoutSchema;
+        private bool m_bLayoutHooked;
 
-        public event InitializeLayoutEventHandler InitializeLayout;
-        public event DoubleClickRowEventHandler DoubleClickRow;
         public event AfterSelectChangeEventHandler AfterSelectChange;
-
-        /// <summary>An UltraDataSource over a DataTable: its columns, and each cell read from the table's row.</summary>
-        private static UltraDataSource TableSource(object value)
-        {
-            DataTable table = value as DataTable ?? (value as DataView)?.ToTable();
-            if (table == null)
-                return null;
-            var source = new UltraDataSource();
-            foreach (DataColumn column in table.Columns)
-                source.Band.Columns.Add(column.ColumnName, column.DataType);
-            source.CellDataRequested += (sender, e) => e.Data = table.Rows[e.Row.Index][e.Column.Key];
-            source.Rows.SetCount(table.Rows.Count);
-            return source;
-        }
-
-        private void Hook()
-        {
-            if (m_bHooked)
-                return;
-            m_bHooked = true;
-            m_view.CellFormatting += View_FilterValue;
-            m_view.CellDoubleClick += View_CellDoubleClick;
-            m_view.SelectionChanged += (sender, e) => AfterSelectChange?.Invoke(this, new AfterSelectChangeEventArgs(typeof(UltraGridRow)));
-        }
 
         /// <summary>Binds the data source again: shows its rows, and raises InitializeLayout when its columns are new.</summary>
         public void DataBind()
         {
+            m_schema = null;
             ShowData();
             OnBound();
         }
 
-        /// <summary>Builds the layout's bands for the bound data source and raises InitializeLayout once for its schema.</summary>
+        /// <summary>Builds the layout's bands for the bound data source and raises InitializeLayout once for its columns.</summary>
         private void OnBound()
         {
-            Hook();
-            if (m_dataSource == null)
+            if (!m_bLayoutHooked)
+            {
+                m_bLayoutHooked = true;
+                m_view.CellFormatting += View_FilterValue;
+                m_view.SelectionChanged += (sender, e) => AfterSelectChange?.Invoke(this, new AfterSelectChangeEventArgs(typeof(UltraGridRow)));
+            }
+            // Until the grid is created the designer may still be adding the layout's bands.
+            if (m_dataSource == null || !IsHandleCreated)
                 return;
-            string schema = string.Join(",", m_dataSource.Band.Columns.Select(c => c.Key));
+            string schema = Schema(m_dataSource.Band);
             if (schema == m_layoutSchema)
                 return;
             m_layoutSchema = schema;
             DisplayLayout.Bands.Clear();
             AddLayoutBand(m_dataSource.Band);
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
-            m_view.Invalidate();
+            // The columns are laid out again, as InitializeLayout may have moved or hidden them.
+            m_schema = null;
+            ShowData();
         }
 
+        /// <summary>The layout band of the data band (the designer's, else a new one), with a column for each data column.</summary>
         private void AddLayoutBand(UltraDataBand band)
         {
             UltraGridBand layoutBand = DisplayLayout.FindBand(band.Key) ?? new UltraGridBand(band.Key, -1);
@@ -81,27 +64,21 @@ namespace Infragistics.Win.UltraWinGrid
                 AddLayoutBand(child);
         }
 
-        protected override void OnCreateControl()
+        private void View_FilterValue(object sender, DataGridViewCellFormattingEventArgs e)
         {
-            base.OnCreateControl();
-            OnBound();
-        }
-
-        /// <summary>The rows shown, the root band's rows first in each group.</summary>
-        public UltraGridRowsCollection Rows
-        {
-            get { return new UltraGridRowsCollection(this, m_rows.Where(r => r.Level == 0).Select(r => r.Row).ToList()); }
-        }
-
-        public SelectedRows Selected
-        {
-            get
+            if (e.RowIndex < 0 || e.RowIndex >= m_rows.Count || m_rows[e.RowIndex].Level != 0)
+                return;
+            string key = m_view.Columns[e.ColumnIndex].Name;
+            UltraGridBand layoutBand = DisplayLayout.Bands.FirstOrDefault(b => b.Key == m_dataSource.Band.Key);
+            IEditorDataFilter filter = layoutBand?.Columns[key]?.Editor.DataFilter;
+            if (filter == null)
+                return;
+            var args = new EditorDataFilterConvertArgs(e.Value, ConversionDirection.OwnerToEditor, new UltraGridCell(ShownRow(e.RowIndex), e.ColumnIndex));
+            object converted = filter.Convert(args);
+            if (args.Handled)
             {
-                var rows = new List<UltraGridRow>();
-                foreach (DataGridViewRow viewRow in m_view.SelectedRows.Cast<DataGridViewRow>().OrderBy(r => r.Index))
-                    if (viewRow.Index < m_rows.Count)
-                        rows.Add(new UltraGridRow(this, m_rows[viewRow.Index].Row));
-                return new SelectedRows(rows);
+                e.Value = converted;
+                e.FormattingApplied = true;
             }
         }
 
@@ -111,64 +88,13 @@ namespace Infragistics.Win.UltraWinGrid
             get
             {
                 int index = m_view.CurrentCell == null ? -1 : m_view.CurrentCell.RowIndex;
-                return index >= 0 && index < m_rows.Count ? new UltraGridRow(this, m_rows[index].Row) : null;
+                return index >= 0 && index < m_rows.Count ? ShownRow(index) : null;
             }
         }
 
-        internal int ViewRowIndex(UltraDataRow row)
+        internal UltraGridRow[] ShownRootRows()
         {
-            return m_rows.FindIndex(r => r.Row == row);
-        }
-
-        internal DataGridView View
-        {
-            get { return m_view; }
-        }
-
-        /// <summary>The number of rows shown, child rows of expanded rows included.</summary>
-        internal int ShownRowCount
-        {
-            get { return m_rows.Count; }
-        }
-
-        internal UltraGridColumn LayoutColumn(UltraDataBand band, string key)
-        {
-            UltraGridBand layoutBand = DisplayLayout.Bands.FirstOrDefault(b => b.Key == band.Key);
-            return layoutBand?.Columns[key] ?? new UltraGridColumn(key);
-        }
-
-        private void View_FilterValue(object sender, DataGridViewCellFormattingEventArgs e)
-        {
-            if (e.RowIndex < 0 || e.RowIndex >= m_rows.Count || m_rows[e.RowIndex].Level != 0)
-                return;
-            int dataIndex = e.ColumnIndex - (m_bHasChildren ? 1 : 0);
-            if (dataIndex < 0 || dataIndex >= m_columns.Count)
-                return;
-            UltraDataRow row = m_rows[e.RowIndex].Row;
-            UltraGridColumn column = LayoutColumn(row.Band, m_columns[dataIndex].Key);
-            IEditorDataFilter filter = column.Editor.DataFilter;
-            if (filter == null)
-                return;
-            var cell = new UltraGridCell(new UltraGridRow(this, row), column);
-            var args = new EditorDataFilterConvertArgs(cell.Value, ConversionDirection.OwnerToEditor, cell);
-            object converted = filter.Convert(args);
-            if (args.Handled)
-            {
-                e.Value = converted;
-                e.FormattingApplied = true;
-            }
-        }
-
-        private void View_CellDoubleClick(object sender, DataGridViewCellEventArgs e)
-        {
-            if (e.RowIndex >= 0 && e.RowIndex < m_rows.Count)
-                DoubleClickRow?.Invoke(this, new DoubleClickRowEventArgs(new UltraGridRow(this, m_rows[e.RowIndex].Row)));
-        }
-
-        /// <summary>Raises DoubleClickRow for the shown row, as a double-click on it does.</summary>
-        public void PerformDoubleClickRow(int shownRowIndex)
-        {
-            View_CellDoubleClick(m_view, new DataGridViewCellEventArgs(0, shownRowIndex));
+            return Enumerable.Range(0, m_rows.Count).Where(i => m_rows[i].Level == 0).Select(ShownRow).ToArray();
         }
     }
 
@@ -178,151 +104,31 @@ namespace Infragistics.Win.UltraWinGrid
         public List<UltraGridBand> Bands { get; } = new List<UltraGridBand>();
     }
 
-    public partial class UltraGridOverride
-    {
-        public SelectType SelectTypeRow { get; set; }
-    }
-
     public partial class UltraGridColumn
     {
         /// <summary>The editor that shows the column's values.</summary>
         public EmbeddableEditorBase Editor { get; } = new EmbeddableEditorBase();
 
-        /// <summary>Whether a cell goes into edit mode on its own; the stand-in's cells are read-only.</summary>
+        /// <summary>Whether a cell goes into edit mode on its own.</summary>
         public bool AutoEdit { get; set; }
     }
 
-    public class UltraGridRowsCollection : IEnumerable<UltraGridRow>
+    public partial class RowsCollection
     {
-        private readonly UltraGrid m_grid;
-        private readonly List<UltraDataRow> m_rows;
-
-        internal UltraGridRowsCollection(UltraGrid grid, List<UltraDataRow> rows)
-        {
-            m_grid = grid;
-            m_rows = rows;
-        }
-
-        public int Count
-        {
-            get { return m_rows.Count; }
-        }
-
-        /// <summary>The rows shown, child rows of expanded rows included.</summary>
-        public int VisibleRowCount
-        {
-            get { return m_grid.ShownRowCount; }
-        }
-
-        public UltraGridRow this[int index]
-        {
-            get { return new UltraGridRow(m_grid, m_rows[index]); }
-        }
-
-        /// <summary>The root rows that pass the grid's filters (it has none) and are not group-by rows.</summary>
+        /// <summary>The root rows that pass the grid's filters (it filters none) and are not group-by rows.</summary>
         public UltraGridRow[] GetFilteredInNonGroupByRows()
         {
-            return this.ToArray();
-        }
-
-        public IEnumerator<UltraGridRow> GetEnumerator()
-        {
-            return m_rows.Select(r => new UltraGridRow(m_grid, r)).GetEnumerator();
-        }
-
-        IEnumerator IEnumerable.GetEnumerator()
-        {
-            return GetEnumerator();
+            return m_grid.ShownRootRows();
         }
     }
 
-    public class UltraGridRow
+    public partial class CellsCollection : IEnumerable<UltraGridCell>
     {
-        private readonly UltraGrid m_grid;
-
-        internal UltraGridRow(UltraGrid grid, UltraDataRow row)
-        {
-            m_grid = grid;
-            DataRow = row;
-        }
-
-        internal UltraDataRow DataRow { get; private set; }
-
-        public int Index
-        {
-            get { return DataRow.Index; }
-        }
-
-        public UltraGridCellsCollection Cells
-        {
-            get { return new UltraGridCellsCollection(this, DataRow.Band.Columns.Select(c => m_grid.LayoutColumn(DataRow.Band, c.Key)).ToList()); }
-        }
-
-        internal object GetValue(string key)
-        {
-            UltraDataColumn column = DataRow.Band.Columns[key];
-            return column == null ? null : DataRow.GetCellValue(column);
-        }
-
-        public bool Selected
-        {
-            get
-            {
-                int index = m_grid.ViewRowIndex(DataRow);
-                return index >= 0 && m_grid.View.Rows[index].Selected;
-            }
-            set
-            {
-                int index = m_grid.ViewRowIndex(DataRow);
-                if (index >= 0)
-                    m_grid.View.Rows[index].Selected = value;
-            }
-        }
-
-        public override bool Equals(object obj)
-        {
-            return obj is UltraGridRow other && other.DataRow == DataRow;
-        }
-
-        public override int GetHashCode()
-        {
-            return DataRow.GetHashCode();
-        }
-    }
-
-    public class UltraGridCellsCollection : IEnumerable<UltraGridCell>
-    {
-        private readonly UltraGridRow m_row;
-        private readonly List<UltraGridColumn> m_columns;
-
-        internal UltraGridCellsCollection(UltraGridRow row, List<UltraGridColumn> columns)
-        {
-            m_row = row;
-            m_columns = columns;
-        }
-
-        public int Count
-        {
-            get { return m_columns.Count; }
-        }
-
-        public UltraGridCell this[string key]
-        {
-            get
-            {
-                UltraGridColumn column = m_columns.FirstOrDefault(c => c.Key == key);
-                return column == null ? null : new UltraGridCell(m_row, column);
-            }
-        }
-
-        public UltraGridCell this[int index]
-        {
-            get { return new UltraGridCell(m_row, m_columns[index]); }
-        }
-
         public IEnumerator<UltraGridCell> GetEnumerator()
         {
-            return m_columns.Select(c => new UltraGridCell(m_row, c)).GetEnumerator();
+            int count = m_grid.View.Columns.Cast<DataGridViewColumn>().Count(c => c.Name != "");
+            for (int i = 0; i < count; i++)
+                yield return this[i];
         }
 
         IEnumerator IEnumerable.GetEnumerator()
@@ -331,72 +137,11 @@ namespace Infragistics.Win.UltraWinGrid
         }
     }
 
-    public class UltraGridCell
+    public partial class SelectedRowsCollection : IEnumerable<UltraGridRow>
     {
-        internal UltraGridCell(UltraGridRow row, UltraGridColumn column)
-        {
-            Row = row;
-            Column = column;
-        }
-
-        public UltraGridRow Row { get; private set; }
-        public UltraGridColumn Column { get; private set; }
-
-        public object Value
-        {
-            get { return Row.GetValue(Column.Key); }
-        }
-
-        /// <summary>The value as shown: through the column editor's data filter when it has one.</summary>
-        public string Text
-        {
-            get
-            {
-                IEditorDataFilter filter = Column.Editor.DataFilter;
-                if (filter != null)
-                {
-                    var args = new EditorDataFilterConvertArgs(Value, ConversionDirection.OwnerToEditor, this);
-                    object converted = filter.Convert(args);
-                    if (args.Handled)
-                        return Convert.ToString(converted);
-                }
-                return Convert.ToString(Value);
-            }
-        }
-    }
-
-    public class SelectedRows
-    {
-        internal SelectedRows(List<UltraGridRow> rows)
-        {
-            Rows = new SelectedRowsCollection(rows);
-        }
-
-        public SelectedRowsCollection Rows { get; private set; }
-    }
-
-    public class SelectedRowsCollection : IEnumerable<UltraGridRow>
-    {
-        private readonly List<UltraGridRow> m_rows;
-
-        internal SelectedRowsCollection(List<UltraGridRow> rows)
-        {
-            m_rows = rows;
-        }
-
-        public int Count
-        {
-            get { return m_rows.Count; }
-        }
-
-        public UltraGridRow this[int index]
-        {
-            get { return m_rows[index]; }
-        }
-
         public IEnumerator<UltraGridRow> GetEnumerator()
         {
-            return m_rows.GetEnumerator();
+            return SelectedList.GetEnumerator();
         }
 
         IEnumerator IEnumerable.GetEnumerator()
@@ -404,30 +149,6 @@ namespace Infragistics.Win.UltraWinGrid
             return GetEnumerator();
         }
     }
-
-    public class InitializeLayoutEventArgs : EventArgs
-    {
-        public InitializeLayoutEventArgs(UltraGridLayout layout)
-        {
-            Layout = layout;
-        }
-
-        public UltraGridLayout Layout { get; private set; }
-    }
-
-    public delegate void InitializeLayoutEventHandler(object sender, InitializeLayoutEventArgs e);
-
-    public class DoubleClickRowEventArgs : EventArgs
-    {
-        public DoubleClickRowEventArgs(UltraGridRow row)
-        {
-            Row = row;
-        }
-
-        public UltraGridRow Row { get; private set; }
-    }
-
-    public delegate void DoubleClickRowEventHandler(object sender, DoubleClickRowEventArgs e);
 
     public class AfterSelectChangeEventArgs : EventArgs
     {

@@ -48,6 +48,7 @@ namespace Infragistics.Win.UltraWinGrid
             m_view.CellFormatting += View_CellFormatting;
             m_view.CellClick += View_CellClick;
             Controls.Add(m_view);
+            AttachRowEvents();
         }
 
         public UltraGridLayout DisplayLayout { get; } = new UltraGridLayout();
@@ -61,7 +62,7 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 if (m_dataSource != null)
                     m_dataSource.Changed -= DataSource_Changed;
-                m_dataSource = value as UltraDataSource ?? TableSource(value);
+                m_dataSource = value as UltraDataSource ?? FromDataTable(value as System.Data.DataTable);
                 if (m_dataSource != null)
                     m_dataSource.Changed += DataSource_Changed;
                 m_schema = null;
@@ -108,7 +109,7 @@ namespace Infragistics.Win.UltraWinGrid
                     AddRows(m_dataSource.Rows, 0);
                 m_expanded.RemoveWhere(r => !m_rows.Any(d => d.Row == r));
                 if (m_view.ColumnCount > 0)
-                    m_view.RowCount = m_rows.Count;
+                    m_view.RowCount = m_rows.Count + (m_view.AllowUserToAddRows ? 1 : 0);
                 m_view.Invalidate();
             }
             finally
@@ -130,6 +131,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         private void BuildColumns()
         {
+            m_view.AllowUserToAddRows = false;
             m_view.RowCount = 0;
             m_view.Columns.Clear();
             m_columns.Clear();
@@ -163,6 +165,7 @@ namespace Infragistics.Win.UltraWinGrid
                 if (column.Visible)
                     m_visibleColumns.Add(m_view.Columns.Count - 1);
             }
+            AddUnboundColumns(layoutBand);
             if (DisplayLayout.AutoFitStyle == AutoFitStyle.ExtendLastColumn && m_visibleColumns.Count > 0)
                 m_view.Columns[m_visibleColumns[m_visibleColumns.Count - 1]].AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill;
         }
@@ -173,6 +176,8 @@ namespace Infragistics.Win.UltraWinGrid
                 return;
             DisplayRow shown = m_rows[e.RowIndex];
             int dataIndex = e.ColumnIndex - (m_bHasChildren ? 1 : 0);
+            if (dataIndex >= m_columns.Count)
+                return;
             if (dataIndex < 0)
             {
                 if (shown.Row.Band.ChildBands.Count > 0)

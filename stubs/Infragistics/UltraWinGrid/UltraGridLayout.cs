@@ -46,7 +46,7 @@ namespace Infragistics.Win.UltraWinGrid
     {
     }
 
-    public class GroupByBox
+    public partial class GroupByBox
     {
         public Appearance Appearance { get; set; }
         public Appearance BandLabelAppearance { get; set; }

@@ -6,19 +6,19 @@ namespace Infragistics.Win
 
     public enum Alpha { Default, Opaque, Transparent, UseAlphaLevel }
 
-    public enum AutoCompleteMode { }
+    public enum AutoCompleteMode { Default, None }
 
-    public enum GradientAlignment { Default, Element, Client, Container, Form }
+    public enum GradientAlignment { Default, Element }
 
-    public enum GradientStyle { Default, None, Vertical, Horizontal, VerticalBump, HorizontalBump }
+    public enum GradientStyle { Default, None, HorizontalBump, Horizontal, Vertical, Elliptical, VerticalBump }
 
-    public enum HeaderStyle { Default, Standard, WindowsXPCommand, XPThemed }
+    public enum HeaderStyle { Default, WindowsVista, WindowsXPCommand, Standard }
 
     public enum ImageBackgroundStyle { Default, Centered, Stretched, Tiled }
 
-    public enum TextTrimming { Default, None, Character, Word, EllipsisCharacter, EllipsisWord, EllipsisPath }
+    public enum TextTrimming { Default, None, EllipsisCharacter }
 
-    public enum UIElementBorderStyle { Default, None, Solid, Dotted, Dashed, Inset, Raised }
+    public enum UIElementBorderStyle { Default, None, Solid, Dotted, InsetSoft }
 
-    public enum UIElementButtonStyle { Default, Button, Button3D, ButtonSoft, Flat, FlatBorderless, Borderless, ToggleButton, Office2007CommandButton, Office2007RibbonButton, VistaButton, WindowsVista, WindowsVistaButton, WindowsVistaToolbarButton }
+    public enum UIElementButtonStyle { Default, Borderless, Button, Button3D, FlatBorderless, WindowsVistaButton, ButtonSoft, Flat, ToggleButton, Office2007CommandButton, Office2007RibbonButton, VistaButton, WindowsVista, WindowsVistaToolbarButton }
 }

@@ -7,13 +7,7 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win
 {
-    public enum HAlign { Default, Left, Center, Right }
-
-    public enum VAlign { Default, Top, Middle, Bottom }
-
     public enum ButtonDisplayStyle { Always, Never, OnMouseEnter, OnMouseEnterOrFocus, OnFocus }
-
-    public enum ToolTipImage { Default, None, Error, Info, Warning, Question }
 
     /// <summary>The base of the appearance types.</summary>
     public abstract class AppearanceBase
@@ -22,10 +16,6 @@ namespace Infragistics.Win
 
     public partial class Appearance : AppearanceBase
     {
-        /// <summary>The element's image: an Image, or an index or key into an image list.</summary>
-        public object Image { get; set; }
-        public HAlign ImageHAlign { get; set; }
-        public VAlign ImageVAlign { get; set; }
         public int AlphaLevel { get; set; }
         public string TextVAlignAsString { get; set; }
 
@@ -117,12 +107,3 @@ namespace Infragistics.Win.AppStyling.Runtime
     }
 }
 
-namespace Infragistics.Excel
-{
-    /// <summary>The Excel file formats.</summary>
-    public enum WorkbookFormat
-    {
-        Excel97To2003,
-        Excel2007,
-    }
-}

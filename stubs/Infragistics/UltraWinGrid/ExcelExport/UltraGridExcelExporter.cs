@@ -1,16 +1,59 @@
 // Stand-in for Infragistics.Win.UltraWinGrid.ExcelExport.UltraGridExcelExporter (Infragistics
-// NetAdvantage, not served): writes the grid's rows to an Excel 97-2003 workbook (.xls) through NPOI:
-// a header row of the visible columns' captions, then one row per row shown, each cell the value the
-// grid shows (numbers and dates as such).
+// NetAdvantage, not served): writes the grid's shown columns and rows to a workbook file with EPPlus
+// (an Office Open XML workbook, whatever the file's extension). BeginExport gets a copy of the grid's
+// layout; with its ViewStyle set to SingleBand only the root band's rows are written.
 using System;
+using System.ComponentModel;
+using System.Collections.Generic;
 using System.IO;
-using System.Linq;
 using System.Windows.Forms;
-using NPOI.HSSF.UserModel;
-using NPOI.SS.UserModel;
+using OfficeOpenXml;
 
 namespace Infragistics.Win.UltraWinGrid.ExcelExport
 {
+    public class UltraGridExcelExporter : Component
+    {
+        public UltraGridExcelExporter()
+        {
+        }
+
+        public UltraGridExcelExporter(IContainer container)
+        {
+            container?.Add(this);
+        }
+
+        public event BeginExportEventHandler BeginExport;
+
+        public void Export(UltraGrid grid, string fileName)
+        {
+            var layout = new UltraGridLayout { ViewStyle = grid.DisplayLayout.ViewStyle };
+            BeginExport?.Invoke(this, new BeginExportEventArgs(layout));
+
+            List<DataGridViewColumn> columns = grid.ShownColumns(true);
+            List<object[]> rows = grid.RowValues(columns, layout.ViewStyle == ViewStyle.SingleBand);
+            using (var package = new ExcelPackage())
+            {
+                ExcelWorksheet sheet = package.Workbook.Worksheets.Add("Sheet1");
+                for (int c = 0; c < columns.Count; c++)
+                {
+                    sheet.Cells[1, c + 1].Value = columns[c].HeaderText;
+                    sheet.Cells[1, c + 1].Style.Font.Bold = true;
+                }
+                for (int r = 0; r < rows.Count; r++)
+                {
+                    for (int c = 0; c < columns.Count; c++)
+                    {
+                        object value = rows[r][c];
+                        sheet.Cells[r + 2, c + 1].Value = value;
+                        if (value is DateTime)
+                            sheet.Cells[r + 2, c + 1].Style.Numberformat.Format = "yyyy-mm-dd hh:mm:ss";
+                    }
+                }
+                package.SaveAs(new FileInfo(fileName));
+            }
+        }
+    }
+
     public class BeginExportEventArgs : EventArgs
     {
         public BeginExportEventArgs(UltraGridLayout layout)
@@ -18,55 +61,9 @@ namespace Infragistics.Win.UltraWinGrid.ExcelExport
             Layout = layout;
         }
 
-        /// <summary>The layout the export uses; changing it does not change the grid.</summary>
-        public UltraGridLayout Layout { get; private set; }
+        /// <summary>The layout the export uses, a copy of the grid's.</summary>
+        public UltraGridLayout Layout { get; }
     }
 
     public delegate void BeginExportEventHandler(object sender, BeginExportEventArgs e);
-
-    public class UltraGridExcelExporter
-    {
-        public event BeginExportEventHandler BeginExport;
-
-        public void Export(UltraGrid grid, string fileName)
-        {
-            BeginExport?.Invoke(this, new BeginExportEventArgs(new UltraGridLayout()));
-            DataGridView view = grid.View;
-            var columns = view.Columns.Cast<DataGridViewColumn>().Where(c => c.Visible && c.Name.Length > 0).ToArray();
-            var workbook = new HSSFWorkbook();
-            ISheet sheet = workbook.CreateSheet(string.IsNullOrEmpty(grid.Text) ? "Sheet1" : grid.Text);
-            ICellStyle dateStyle = workbook.CreateCellStyle();
-            dateStyle.DataFormat = workbook.CreateDataFormat().GetFormat("yyyy-mm-dd hh:mm:ss");
-            IRow header = sheet.CreateRow(0);
-            for (int c = 0; c < columns.Length; c++)
-                header.CreateCell(c).SetCellValue(columns[c].HeaderText);
-            for (int r = 0; r < view.RowCount; r++)
-            {
-                IRow row = sheet.CreateRow(r + 1);
-                for (int c = 0; c < columns.Length; c++)
-                {
-                    DataGridViewCell viewCell = view.Rows[r].Cells[columns[c].Index];
-                    object value = viewCell.Value;
-                    object shown = viewCell.FormattedValue;
-                    ICell cell = row.CreateCell(c);
-                    if (value is DateTime time)
-                    {
-                        cell.SetCellValue(time);
-                        cell.CellStyle = dateStyle;
-                    }
-                    else if ((value is int || value is long || value is double || value is decimal || value is float || value is short || value is uint || value is ulong)
-                        && Convert.ToString(shown) == Convert.ToString(value))
-                    {
-                        cell.SetCellValue(Convert.ToDouble(value));
-                    }
-                    else
-                    {
-                        cell.SetCellValue(Convert.ToString(shown));
-                    }
-                }
-            }
-            using (var stream = File.Create(fileName))
-                workbook.Write(stream);
-        }
-    }
 }
