@@ -2,7 +2,7 @@
 // are created and committed into Rules.txt; the service's settings (rates, folders, filters, access
 // groups, heartbeat) are the Name=Value lines of Settings.txt, the network credentials those of
 // Login.txt and Login2.txt; credentials log on when Accounts.txt (lines "domain\user=password") lists
-// them; the event log is EventLog.txt; the group membership is the users of the audit records.
+// them; events are added to EventLog.txt; the group membership is the users of the audit records.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -68,11 +68,28 @@ namespace FileSureService
             }
         }
 
+        /// <summary>Adds an information entry (eventType 4) of this machine, source FileSure, to EventLog.txt.</summary>
         public void WriteEventInfo(string text)
         {
             Console.WriteLine("WriteEventInfo({0})", text);
             lock (m_rulesLock)
-                File.AppendAllText(DataFile("EventLog.txt"), DateTime.Now.ToString("s") + "\tInformation\t" + text + Environment.NewLine);
+            {
+                string file = DataFile("EventLog.txt");
+                if (!File.Exists(file))
+                    File.WriteAllText(file, string.Join("\t", ActivityStore.EventLogColumns.Select(c => c[0])) + Environment.NewLine);
+                var entry = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase)
+                {
+                    ["Machine"] = Environment.MachineName,
+                    ["eventType"] = 4,
+                    ["eventTime"] = DateTimeOffset.UtcNow.ToUnixTimeSeconds(),
+                    ["source"] = "FileSure",
+                    ["eventID"] = 0,
+                    ["eventText"] = text.Replace("\t", " ").Replace("\r", " ").Replace("\n", " "),
+                };
+                // The fields go in the order the file's header names its columns.
+                string[] header = File.ReadLines(file).First().Split('\t');
+                File.AppendAllText(file, string.Join("\t", header.Select(c => entry.TryGetValue(c.Trim(), out object v) ? v : "")) + Environment.NewLine);
+            }
         }
 
         /// <summary>A new rule with a fresh id and alert id (both unused by any rule); it is kept only once committed.</summary>

@@ -1,6 +1,6 @@
-// Stand-in for the Infragistics.Win types that the dialog library (007) uses besides the grid's:
-// alignment and image enums, the appearance's image and alignment members, and the editor data
-// filter that converts a cell's value for display.
+// Stand-in for the Infragistics.Win types that the dialog library (007) uses besides the other
+// parts': the spin-button display enum, the appearance base type and members, the editor data filter
+// that converts a cell's value for display, and namespaces the dialogs name in their usings.
 using System;
 using System.Drawing;
 using System.Windows.Forms;
@@ -18,29 +18,6 @@ namespace Infragistics.Win
     {
         public int AlphaLevel { get; set; }
         public string TextVAlignAsString { get; set; }
-
-        /// <summary>Where text drawn with this appearance goes in its element.</summary>
-        internal ContentAlignment TextAlign(ContentAlignment def)
-        {
-            string h = TextHAlignAsString ?? "";
-            string v = TextVAlignAsString ?? "";
-            if (h.Length == 0 && v.Length == 0)
-                return def;
-            int column = h == "Center" ? 1 : h == "Right" ? 2 : 0;
-            int row = v == "Middle" ? 1 : v == "Bottom" ? 2 : v == "Top" ? 0 : 1;
-            return (ContentAlignment)(1 << (row * 4 + column));
-        }
-
-        /// <summary>Gives the control the appearance's colours, font style and text alignment.</summary>
-        internal void ApplyTo(Control control)
-        {
-            if (!ForeColor.IsEmpty)
-                control.ForeColor = ForeColor;
-            if (!BackColor.IsEmpty && BackColor.A == 255)
-                control.BackColor = BackColor;
-            if (FontData.BoldAsString == "True")
-                control.Font = new Font(control.Font, FontStyle.Bold);
-        }
     }
 
     public enum ConversionDirection
