@@ -9,8 +9,8 @@ namespace FileSureCSharp.Generic_Dialogs
 {
     /// <summary>
     /// The half-hour slots of a week (7 days × 48, Sunday first): a cell a slot, coloured when it is
-    /// set; a click toggles it. Slots holds them as 42 bytes, slot day × 48 + half-hour in bit
-    /// (index % 8) of byte (index / 8).
+    /// set; a click toggles it. Slots holds them as 42 bytes, slot day × 48 + half-hour in the bit
+    /// 0x80 >> (index % 8) of byte index / 8 (as the rules' time cells).
     /// </summary>
     public partial class TimeSlotsDlg : Form
     {
@@ -25,7 +25,7 @@ namespace FileSureCSharp.Generic_Dialogs
             {
                 InitializeComponent();
                 for (int i = 0; i < SlotCount; i++)
-                    m_cells[i] = slots != null && i / 8 < slots.Count && (slots[i / 8] & (1 << (i % 8))) != 0;
+                    m_cells[i] = slots != null && i / 8 < slots.Count && (slots[i / 8] & (0x80 >> (i % 8))) != 0;
 
                 for (int slot = 0; slot < SlotsPerDay; slot++)
                 {
@@ -50,7 +50,7 @@ namespace FileSureCSharp.Generic_Dialogs
                 var bytes = new byte[SlotCount / 8];
                 for (int i = 0; i < SlotCount; i++)
                     if (m_cells[i])
-                        bytes[i / 8] |= (byte)(1 << (i % 8));
+                        bytes[i / 8] |= (byte)(0x80 >> (i % 8));
                 return new List<byte>(bytes);
             }
         }
