@@ -16,7 +16,7 @@ namespace FileSureCommon
     /// which days, and where it goes (mail recipients, output folder). Stored as a text file of
     /// Name=Value lines (see Load).
     /// </summary>
-    public class FileSureJob
+    public partial class FileSureJob
     {
         /// <summary>The name the report definitions' data set must have: the job hands its rows in under it.</summary>
         public const string DataSetName = "AuditRecords";
@@ -51,7 +51,7 @@ namespace FileSureCommon
         }
 
         /// <summary>
-        /// Reads a job file: one Name=Value line per setting (JobName, Enabled, Report, ReportNameOverRide,
+        /// Reads a job file: one Name=Value line per setting (JobName, Enabled, IgnoreNoData, Report, ReportNameOverRide,
         /// ReportType, Schedule, RangeType, QuickDateRange, PreviousRangeType, PreviousAmount,
         /// CustomRangeStart, CustomRangeEnd, Machines, Email, OutputFolder, UserFilter, SqlOverRide);
         /// blank lines and lines starting with # are skipped. Enum values are member names or numbers
@@ -78,6 +78,7 @@ namespace FileSureCommon
                 {
                     case "JobName": job.m_jobName = value; break;
                     case "Enabled": job.m_bEnabled = bool.Parse(value); break;
+                    case "IgnoreNoData": job.m_bIgnoreNoData = bool.Parse(value); break;
                     case "Report": job.m_reportPath = Path.Combine(FileSureConfiguration.GetReportsPath(), value); break;
                     case "ReportNameOverRide": job.m_reportNameOverRide = value; break;
                     case "ReportType": job.m_reportType = (ReportDataType)Enum.Parse(typeof(ReportDataType), value, true); break;
@@ -117,6 +118,7 @@ namespace FileSureCommon
                 .Append(Convert.ToString(value, CultureInfo.InvariantCulture).Replace("\r", " ").Replace("\n", " ")).Append("\r\n");
             add("JobName", m_jobName);
             add("Enabled", m_bEnabled);
+            add("IgnoreNoData", m_bIgnoreNoData);
             add("Report", m_reportPath);
             add("ReportNameOverRide", m_reportNameOverRide);
             add("ReportType", m_reportType);

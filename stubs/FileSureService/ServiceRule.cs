@@ -9,7 +9,7 @@ using FileSureInterface;
 
 namespace FileSureService
 {
-    public class ServiceRule : MarshalByRefObject, IFileSureRule
+    public partial class ServiceRule : MarshalByRefObject, IFileSureRule
     {
         private readonly Dictionary<string, string> m_properties;
 

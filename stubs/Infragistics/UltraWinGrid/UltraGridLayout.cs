@@ -7,7 +7,7 @@ using Infragistics.Win.UltraWinScrollBar;
 
 namespace Infragistics.Win.UltraWinGrid
 {
-    public class UltraGridLayout
+    public partial class UltraGridLayout
     {
         public Appearance Appearance { get; set; }
         public AutoFitStyle AutoFitStyle { get; set; }
@@ -46,7 +46,7 @@ namespace Infragistics.Win.UltraWinGrid
     {
     }
 
-    public class GroupByBox
+    public partial class GroupByBox
     {
         public Appearance Appearance { get; set; }
         public Appearance BandLabelAppearance { get; set; }

@@ -2,7 +2,7 @@
 // served): the behaviour and look settings of a layout or band, held as set.
 namespace Infragistics.Win.UltraWinGrid
 {
-    public class UltraGridOverride
+    public partial class UltraGridOverride
     {
         public Appearance ActiveCellAppearance { get; set; }
         public Appearance ActiveRowAppearance { get; set; }

@@ -4,21 +4,21 @@ namespace Infragistics.Win
 {
     public enum DefaultableBoolean { Default, True, False }
 
-    public enum Alpha { }
+    public enum Alpha { Default, Opaque, Transparent, UseAlphaLevel }
 
-    public enum AutoCompleteMode { }
+    public enum AutoCompleteMode { Default, None }
 
-    public enum GradientAlignment { }
+    public enum GradientAlignment { Default, Element }
 
-    public enum GradientStyle { Default, None, HorizontalBump }
+    public enum GradientStyle { Default, None, HorizontalBump, Horizontal, Vertical, Elliptical, VerticalBump }
 
-    public enum HeaderStyle { }
+    public enum HeaderStyle { Default, WindowsVista, WindowsXPCommand, Standard }
 
-    public enum ImageBackgroundStyle { }
+    public enum ImageBackgroundStyle { Default, Centered, Stretched, Tiled }
 
-    public enum TextTrimming { }
+    public enum TextTrimming { Default, None, EllipsisCharacter }
 
-    public enum UIElementBorderStyle { }
+    public enum UIElementBorderStyle { Default, None, Solid, Dotted, InsetSoft }
 
-    public enum UIElementButtonStyle { }
+    public enum UIElementButtonStyle { Default, Borderless, Button, Button3D, FlatBorderless, WindowsVistaButton, ButtonSoft, Flat, ToggleButton, Office2007CommandButton, Office2007RibbonButton, VistaButton, WindowsVista, WindowsVistaToolbarButton }
 }
