@@ -50,7 +50,7 @@ namespace FileSureCommon
 
         public static void SetStringValue(string name, string value)
         {
-            using (RegistryKey key = Registry.LocalMachine.CreateSubKey(ProductKeyName()))
+            using (RegistryKey key = GetFileSureKey())
                 key.SetValue(name, value);
         }
     }

@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.IO;
 using System.Xml.Serialization;
 
@@ -55,6 +56,29 @@ namespace FileSureCommon
                 config.m_path = path;
                 return config;
             }
+        }
+
+        /// <summary>The summaries of the Summaries folder; a file that can't be read is logged and left out.</summary>
+        public static List<SummaryConfig> LoadSummaryList()
+        {
+            var summaries = new List<SummaryConfig>();
+            foreach (string file in Directory.GetFiles(SummariesPath(), "*.summary"))
+            {
+                try
+                {
+                    summaries.Add(Load(file));
+                }
+                catch (Exception e)
+                {
+                    Utility.RALRAREXLog.Log.Error(e);
+                }
+            }
+            return summaries;
+        }
+
+        public override string ToString()
+        {
+            return m_summaryName;
         }
     }
 }

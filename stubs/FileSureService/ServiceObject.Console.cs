@@ -1,12 +1,11 @@
-// Part of the FileSure service stand-in: what the console's (006) dialogs hand the service. The managed
-// workstations, in ManagedMachines.txt of its data folder (a name a line), whose status it computes from
-// their audit records; the push and publish blackout slots, in Blackout.txt (lines Push=<hex> and
-// Publish=<hex>, 42 bytes each).
+// Part of the FileSure service stand-in: what the console's (006) dialogs hand the service, kept in
+// Settings.txt: the managed workstations (ManagedMachines, names separated by ';'), whose status it
+// computes from their audit records; the push and publish blackout slots (PushBlackoutCells and
+// PublishBlackoutCells, 42 bytes in hex).
 using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.Data;
-using System.IO;
 using System.Linq;
 using FileSureInterface;
 
@@ -14,21 +13,9 @@ namespace FileSureService
 {
     public partial class ServiceObject
     {
-        public string ManagedMachinesFile
-        {
-            get { return Path.Combine(m_dataFolder, "ManagedMachines.txt"); }
-        }
-
-        public string BlackoutFile
-        {
-            get { return Path.Combine(m_dataFolder, "Blackout.txt"); }
-        }
-
         private List<string> ReadManagedMachines()
         {
-            if (!File.Exists(ManagedMachinesFile))
-                return new List<string>();
-            return File.ReadAllLines(ManagedMachinesFile).Select(l => l.Trim()).Where(l => l.Length > 0).ToList();
+            return Setting("ManagedMachines").Split(';').Select(m => m.Trim()).Where(m => m.Length > 0).ToList();
         }
 
         public void AddManagedMachine(string machineName)
@@ -37,7 +24,7 @@ namespace FileSureService
             List<string> machines = ReadManagedMachines();
             if (!machines.Contains(machineName, StringComparer.OrdinalIgnoreCase))
                 machines.Add(machineName.Trim());
-            File.WriteAllLines(ManagedMachinesFile, machines);
+            SetSetting("ManagedMachines", string.Join(";", machines));
         }
 
         public void RemoveManagedMachine(string machineName)
@@ -45,7 +32,7 @@ namespace FileSureService
             Console.WriteLine("RemoveManagedMachine({0})", machineName);
             List<string> machines = ReadManagedMachines();
             machines.RemoveAll(m => string.Equals(m, machineName, StringComparison.OrdinalIgnoreCase));
-            File.WriteAllLines(ManagedMachinesFile, machines);
+            SetSetting("ManagedMachines", string.Join(";", machines));
         }
 
         /// <summary>
@@ -80,38 +67,26 @@ namespace FileSureService
 
         private List<byte> ReadBlackout(string name)
         {
-            if (File.Exists(BlackoutFile))
-            {
-                foreach (string line in File.ReadAllLines(BlackoutFile))
-                {
-                    if (line.StartsWith(name + "="))
-                    {
-                        string hex = line.Substring(name.Length + 1).Trim();
-                        return Enumerable.Range(0, hex.Length / 2).Select(i => Convert.ToByte(hex.Substring(i * 2, 2), 16)).ToList();
-                    }
-                }
-            }
-            return new List<byte>();
+            string hex = Setting(name);
+            return Enumerable.Range(0, hex.Length / 2).Select(i => Convert.ToByte(hex.Substring(i * 2, 2), 16)).ToList();
         }
 
         private void WriteBlackout(string name, List<byte> cells)
         {
-            Console.WriteLine("{0}BlackoutCells = {1} bytes", name, cells == null ? 0 : cells.Count);
-            var lines = File.Exists(BlackoutFile) ? File.ReadAllLines(BlackoutFile).Where(l => !l.StartsWith(name + "=")).ToList() : new List<string>();
-            lines.Add(name + "=" + string.Concat((cells ?? new List<byte>()).Select(b => b.ToString("X2"))));
-            File.WriteAllLines(BlackoutFile, lines);
+            Console.WriteLine("{0} = {1} bytes", name, cells == null ? 0 : cells.Count);
+            SetSetting(name, string.Concat((cells ?? new List<byte>()).Select(b => b.ToString("X2"))));
         }
 
         public List<byte> PushBlackoutCells
         {
-            get { return ReadBlackout("Push"); }
-            set { WriteBlackout("Push", value); }
+            get { return ReadBlackout("PushBlackoutCells"); }
+            set { WriteBlackout("PushBlackoutCells", value); }
         }
 
         public List<byte> PublishBlackoutCells
         {
-            get { return ReadBlackout("Publish"); }
-            set { WriteBlackout("Publish", value); }
+            get { return ReadBlackout("PublishBlackoutCells"); }
+            set { WriteBlackout("PublishBlackoutCells", value); }
         }
     }
 }

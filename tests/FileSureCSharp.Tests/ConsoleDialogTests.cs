@@ -10,18 +10,41 @@ using FileSureCSharp.Alert_dialogs;
 using FileSureCSharp.Generic_Dialogs;
 using FileSureCSharp.Wizards;
 using FileSureInterface;
+using Microsoft.Win32;
 using Utility;
 using Xunit;
 
 namespace Tests
 {
     /// <summary>The dialogs the console (006) opens, used as it uses them, against the service stand-in.</summary>
-    public class ConsoleDialogTests
+    public class ConsoleDialogTests : IDisposable
     {
+        private static readonly string[] SettingsTouched = { "SlaveMachines", "DataPath", "SMTPServer", "SMTPPort", "SMTPFrom", "SMTPUser", "SMTPPassword", "SMTPDomain", "SMTPUseSSL" };
+        private readonly Dictionary<string, object> m_settings = new Dictionary<string, object>();
+
         static ConsoleDialogTests()
         {
-            // The product's settings (HKEY_LOCAL_MACHINE) go to a registry store of these tests' own.
+            // The product's settings (HKEY_LOCAL_MACHINE) go to a registry store of these tests' own,
+            // unless an earlier test of the process opened the registry already.
             Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(TestSupport.NewTempFolder(), "registry"));
+        }
+
+        /// <summary>The settings the dialogs write are put back as they were after each test.</summary>
+        public ConsoleDialogTests()
+        {
+            using (RegistryKey key = FileSureConfiguration.GetFileSureKey())
+                foreach (string name in SettingsTouched)
+                    m_settings[name] = key.GetValue(name);
+        }
+
+        public void Dispose()
+        {
+            using (RegistryKey key = FileSureConfiguration.GetFileSureKey())
+                foreach (string name in SettingsTouched)
+                    if (m_settings[name] == null)
+                        key.DeleteValue(name, false);
+                    else
+                        key.SetValue(name, m_settings[name]);
         }
 
         private static IFileSureService Connect()
@@ -173,6 +196,36 @@ namespace Tests
                 string rules = File.ReadAllText(Path.Combine(standIn.DataFolder, "Rules.txt"));
                 Assert.Contains("RuleName=Watch a Users Activity", rules);
                 Assert.Contains(@"CORP\bob", rules);
+            }
+        }
+
+        [Fact]
+        public void EmailAlertSavesAnAlertOnTheChosenSummaryThatManageAlertsDisables()
+        {
+            using (var standIn = new ServiceStandIn())
+            {
+                IFileSureService service = Connect();
+                FileSureConfiguration.SetStringValue("DataPath", TestSupport.NewTempFolder());
+                new SummaryConfig { m_summaryName = "Budget reads", m_SQLQuery = "select 1 count, fileName from AuditRecords", m_ruleID = 77 }.Save();
+                using (var dlg = new EmailAlertDlg(service))
+                {
+                    dlg.Show();
+                    Application.DoEvents();
+                    ((ComboBox)Ui.Find(dlg, "cbSummary")).SelectedIndex = 0;
+                    Ui.Find(dlg, "tbEmailTo").Text = "security@example.com";
+                    Click(dlg, "bnOK");
+                }
+                EmailAlert alert = FileSureConfiguration.LoadAlerts().Single();
+                Assert.Equal(new object[] { "Budget reads", 77UL, "security@example.com", true }, new object[] { alert.m_summaryName, alert.m_ruleID, alert.m_emailAddresses, alert.m_bEnabled });
+                Assert.Contains("created the e-mail alert: Budget reads", File.ReadAllText(Path.Combine(standIn.DataFolder, "EventLog.txt")));
+
+                using (var dlg = new ManageAlertsDlg(service))
+                {
+                    dlg.Show();
+                    Application.DoEvents();
+                    ((ListView)Ui.Find(dlg, "lvAlerts")).Items[0].Checked = false;
+                }
+                Assert.False(FileSureConfiguration.LoadAlerts().Single().m_bEnabled);
             }
         }
     }
