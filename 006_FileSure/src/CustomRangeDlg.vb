@@ -139,4 +139,25 @@ Public Class CustomRangeDlg
     End Sub
 #End Region
 
+    ' m_startTime and m_endTime from the choice: the previous N hours/days/weeks/months/years up to
+    ' now, or the custom range of the pickers.
+    Private Sub FigureOutFilterTimes()
+        If Previous.Checked Then
+            m_endTime = DateTime.Now
+            Dim num As Integer = -Convert.ToInt32(PreviousNo.Value)
+            Select Case PreviousCombo.SelectedIndex
+                Case 1 : m_startTime = m_endTime.AddDays(num)
+                Case 2 : m_startTime = m_endTime.AddDays(7 * num)
+                Case 3 : m_startTime = m_endTime.AddMonths(num)
+                Case 4 : m_startTime = m_endTime.AddYears(num)
+                Case Else : m_startTime = m_endTime.AddHours(num)
+            End Select
+        Else
+            m_startTime = New Date(StartDate.Value.Year, StartDate.Value.Month, StartDate.Value.Day, _
+                StartTime.Value.Hour, StartTime.Value.Minute, StartTime.Value.Second)
+            m_endTime = New Date(EndDate.Value.Year, EndDate.Value.Month, EndDate.Value.Day, _
+                EndTime.Value.Hour, EndTime.Value.Minute, EndTime.Value.Second)
+        End If
+    End Sub
+
 End Class

@@ -124,9 +124,18 @@ Partial Public Class DefineRuleDlg
     ''' many characters. When the buffer is too short, the call fails and writes the needed length
     ''' in characters back into remoteSize, so the caller can enlarge the buffer and call again.
     ''' </summary>
-    Declare Auto Function WNetGetConnection Lib "mpr.dll" _
+    Private Declare Auto Function MprWNetGetConnection Lib "mpr.dll" Alias "WNetGetConnection" _
     (ByVal localName As String, _
     ByVal remoteName As System.Text.StringBuilder, _
     ByRef remoteSize As Integer) As Integer
+
+    ' mpr.dll exists only on Windows; where it can't be loaded no drive is a network mapping (ERROR_NOT_CONNECTED).
+    Public Shared Function WNetGetConnection(ByVal localName As String, ByVal remoteName As System.Text.StringBuilder, ByRef remoteSize As Integer) As Integer
+        Try
+            Return MprWNetGetConnection(localName, remoteName, remoteSize)
+        Catch ex As DllNotFoundException
+            Return 2250
+        End Try
+    End Function
 
 End Class

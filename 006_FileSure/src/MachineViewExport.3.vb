@@ -530,6 +530,7 @@ Partial Public Class MachineViewExport
     Private Sub LoadGroupMembership()
         Using Log.InfoCall()
             Me.bnExport.Enabled = True
+            Dim StatusWnd As New StatusWnd()
             StatusWnd.Show()
             StatusWnd.SetStatusText("Loading Group Membership")
             SoxCommon.LoadGroupMembershipFromSoxService()

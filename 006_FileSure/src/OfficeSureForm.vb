@@ -50,7 +50,28 @@ Public Class OfficeSureForm
         Public Redirect As Boolean
         Public BackColor As System.Drawing.Color
 
-
+        ' The '|'-separated fields of a pipe message, read as lvPipeResults_RetrieveVirtualItem reads them.
+        Public Sub New(ByVal sectn As String)
+            Dim lineItems As String() = sectn.Split("|")
+            Dim dt() As String = lineItems(0).Split(":")
+            EntryTime = New Date(Val(dt(0)), Val(dt(1)), Val(dt(2)), Val(dt(3)), Val(dt(4)), Val(dt(5)))
+            OperationName = lineItems(1)
+            User = lineItems(2)
+            FileName = Trim(lineItems(3))
+            OpNumber = Val(lineItems(4))
+            WasDeny = Val(lineItems(5)) <> 0
+            DeniedByWindows = Val(lineItems(6)) <> 0
+            RuleID = Val(lineItems(7))
+            Process = lineItems(8)
+            Redirect = Val(lineItems(9)) = 1
+            If WasDeny Then
+                If FileName.Length = 0 Then FileName = lineItems(4)
+                BackColor = If(DeniedByWindows, Color.Orange, Color.Red)
+            ElseIf Redirect Then
+                BackColor = Color.Yellow
+            End If
+            If lineItems(4).Trim = "18" Then BackColor = Color.LightBlue
+        End Sub
     End Class
     ''' <summary>
     ''' Backing store for the virtual real-time grid. The list index equals the grid row index, and

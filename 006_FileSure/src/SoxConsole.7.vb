@@ -233,7 +233,7 @@ Partial Public Class SoxConsole
         Public m_ruleName As String
         Public m_iRule As IFileSureRule
 
-        Public Sub New(ByVal name As String, ByVal id As Long, ByRef rule As IFileSureRule)
+        Public Sub New(ByVal name As String, ByVal id As Long, Optional ByRef rule As IFileSureRule = Nothing)
             m_ruleName = name
             m_id = id
             m_iRule = rule

@@ -1,5 +1,5 @@
 Imports FileSure
-Namespace Global.SyvaNix
+Namespace Global.FileSure
 Partial Class DefineRedirectRuleDlg
     Inherits System.Windows.Forms.Form
 
@@ -798,7 +798,7 @@ Partial Class DefineRedirectRuleDlg
         Me.Name = "DefineRedirectRuleDlg"
         Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Hide
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = SyvaNixCommon.SyvaNixConfiguration.SpoofProductName & " - Spoof Rule"
+        Me.Text = FileSureCommon.FileSureConfiguration.SpoofProductName & " - Spoof Rule"
         Me.UltraTabPageControl1.ResumeLayout(False)
         Me.UltraTabPageControl3.ResumeLayout(False)
         Me.UltraTabPageControl2.ResumeLayout(False)

@@ -1,15 +1,15 @@
 Imports FileSure
-Imports SyvaNixInterface
+Imports FileSureInterface
 Imports SoxCommon
 Imports SoxCommon.GlobalFuncs
 
-Namespace Global.SyvaNix
+Namespace Global.FileSure
 Public Class DefineRedirectRuleDlg
 
     ''' <summary>
     ''' This is the rule being edited in place, and it is written only by IDOK_Click.
     ''' </summary>
-    Private iRule As ISyvaNixRule
+    Private iRule As IFileSureRule
     Private EnableGroupRules As Boolean
     Private driveType As Integer
     Private eventType As Short
@@ -19,7 +19,7 @@ Public Class DefineRedirectRuleDlg
     ''' showGroupRule enables the group list and its Add, Edit and Delete buttons. HandleGrayItem
     ''' later recomputes Edit and Delete from the selection.
     ''' </summary>
-    Public Sub New(ByVal aRule As ISyvaNixRule, ByVal showGroupRule As Boolean)
+    Public Sub New(ByVal aRule As IFileSureRule, ByVal showGroupRule As Boolean)
         MyBase.New()
         'This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -104,8 +104,8 @@ Public Class DefineRedirectRuleDlg
         Comment.Text = iRule.Comment
 
         ' Both preview buttons depend on group membership being available in the global context.
-        bnShowMatchingUsers.Enabled = (gSyvaNixContext.m_bGroupMembership)
-        bnShowMatchingGroupMembers.Enabled = (gSyvaNixContext.m_bGroupMembership)
+        bnShowMatchingUsers.Enabled = (gFileSureContext.m_bGroupMembership)
+        bnShowMatchingGroupMembers.Enabled = (gFileSureContext.m_bGroupMembership)
 
         ' Event type is stored as the combo position (0 None, 1 Information, 2 Warning, 3 Error).
         ' A stored value above 3 makes this assignment throw.
