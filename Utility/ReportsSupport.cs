@@ -26,7 +26,7 @@ namespace Utility
         }
     }
 
-    public static class ReportsSupport
+    public static partial class ReportsSupport
     {
         /// <summary>The report definitions (*.rdlc) found in the folder; one that can't be read is logged and left out.</summary>
         public static List<ReportConfig> RefreshReports(string reportsPath)

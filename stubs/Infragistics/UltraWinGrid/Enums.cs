@@ -8,49 +8,49 @@ namespace Infragistics.Win.UltraWinGrid
 
     public enum SortIndicator { None, Ascending, Descending, Disabled }
 
-    public enum Activation { }
+    public enum Activation { AllowEdit, NoEdit, ActivateOnly, Disabled }
 
-    public enum AllowAddNew { }
+    public enum AllowAddNew { Default, No, Yes, TemplateOnBottom }
 
-    public enum AllowMultiCellOperation { }
+    public enum AllowMultiCellOperation { None, CopyWithHeaders, Copy }
 
-    public enum CellClickAction { }
+    public enum CellClickAction { Default, EditAndSelectText, RowSelect, Edit, CellSelect }
 
-    public enum ColumnAutoSizeMode { }
+    public enum ColumnAutoSizeMode { Default, None, VisibleRows, AllRowsInBand }
 
-    public enum FilterEvaluationTrigger { }
+    public enum FilterEvaluationTrigger { Default, OnCellValueChange, OnEnterKey, OnEnterKeyOrLeaveCell }
 
-    public enum FilterOperandStyle { }
+    public enum FilterOperandStyle { Default, None, Edit, Combo }
 
-    public enum FilterOperatorDefaultValue { }
-
-    [Flags]
-    public enum FilterOperatorDropDownItems { }
-
-    public enum FilterOperatorLocation { }
-
-    public enum FilterUIType { }
-
-    public enum GroupBySummaryDisplayStyle { }
-
-    public enum HeaderClickAction { }
-
-    public enum LoadStyle { }
-
-    public enum ScrollBounds { }
-
-    public enum ScrollStyle { }
-
-    public enum SelectType { }
-
-    public enum ShowExpansionIndicator { }
+    public enum FilterOperatorDefaultValue { Default, Equals, Contains }
 
     [Flags]
-    public enum SummaryDisplayAreas { }
+    public enum FilterOperatorDropDownItems { None = 0, StartsWith = 1, EndsWith = 2, Contains = 4, DoesNotStartWith = 8, DoesNotEndWith = 16, DoesNotContain = 32, NotLike = 64, Custom = 128, Default = 256, Equals = 512, StringDefaultSet = Equals | StartsWith | EndsWith | Contains | DoesNotStartWith | DoesNotEndWith | DoesNotContain }
 
-    public enum TabNavigation { }
+    public enum FilterOperatorLocation { Default, Hidden }
 
-    public enum ViewStyle { }
+    public enum FilterUIType { Default, FilterRow }
 
-    public enum ViewStyleBand { }
+    public enum GroupBySummaryDisplayStyle { Default, SummaryCells }
+
+    public enum HeaderClickAction { Default, Select, SortMulti, SortSingle }
+
+    public enum LoadStyle { PreloadRows, LoadOnDemand, Default }
+
+    public enum ScrollBounds { ScrollToLastItem, ScrollToFill, Default }
+
+    public enum ScrollStyle { Deferred, Immediate, Default }
+
+    public enum SelectType { Default, None, Extended, Single }
+
+    public enum ShowExpansionIndicator { Default, Never, Always, CheckOnDisplay }
+
+    [Flags]
+    public enum SummaryDisplayAreas { None=0 }
+
+    public enum TabNavigation { NextCell, NextControlOnLastCell, Default, NextControl }
+
+    public enum ViewStyle { MultiBand, SingleBand }
+
+    public enum ViewStyleBand { Vertical, OutlookGroupBy }
 }
