@@ -10,7 +10,7 @@ namespace FileSureCommon
     /// marks a move) and 21 a security change; driveType is the Windows drive type.
     /// </summary>
     [Serializable]
-    public class DataFilters
+    public partial class DataFilters
     {
         public bool m_bShowReads = true;
         public bool m_bShowWrites = true;

@@ -8,7 +8,7 @@ namespace FileSureCommon
     /// Brings this machine's configuration in line with the cloud folder that the product's setting
     /// CloudPath names (a local or shared folder): its Jobs folder holds the jobs this machine runs.
     /// </summary>
-    public static class FileSureCloudSupport
+    public static partial class FileSureCloudSupport
     {
         /// <summary>
         /// Copies each job of the cloud folder that is new, or newer than the local copy, into the local

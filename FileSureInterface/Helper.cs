@@ -7,7 +7,7 @@ using System.Runtime.Remoting.Channels.Tcp;
 namespace FileSureInterface
 {
     /// <summary>Opens the .NET Remoting link to the FileSure service on a machine.</summary>
-    public static class Helper
+    public static partial class Helper
     {
         /// <summary>The TCP port the service listens on: 9180, or the FILESURE_SERVICE_PORT environment variable.</summary>
         public static readonly int ServicePort =
@@ -30,6 +30,9 @@ namespace FileSureInterface
         /// </summary>
         public static IFileSureService ConnectToService(string machine, ref string error, int timeoutSeconds)
         {
+            // A negative time (the console's TimeOut setting when it is not set) is the default one.
+            if (timeoutSeconds < 0)
+                timeoutSeconds = 5;
             try
             {
                 using (var probe = new TcpClient())

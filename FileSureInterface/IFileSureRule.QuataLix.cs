@@ -4,7 +4,7 @@ namespace FileSureInterface
 {
     public partial interface IFileSureRule
     {
-        ulong NearlyUniqueId { get; }
+        ulong NearlyUniqueId { get; set; }
 
         /// <summary>How many program-name filters the rule has.</summary>
         int GetProgramNameFilterCount();

@@ -10,7 +10,10 @@ namespace Utility
     public partial class RALRAREXThreadManagment
     {
         public Thread m_thread;
-        public volatile bool m_bStop;
+        private volatile bool m_bStopFlag;
+
+        /// <summary>Set to ask the thread's loop to end (a property, so that VB callers can use it).</summary>
+        public bool m_bStop { get { return m_bStopFlag; } set { m_bStopFlag = value; } }
         public int m_iDelay;
         private readonly string m_name;
         private readonly ManualResetEvent m_stopEvent = new ManualResetEvent(false);

@@ -22,7 +22,7 @@ namespace Utility
         }
     }
 
-    public static class WinFormFunctions
+    public static partial class WinFormFunctions
     {
         /// <summary>Selects the IntString item whose value is value (none when there is no such item).</summary>
         public static void SelectIntString(ComboBox combo, int value)

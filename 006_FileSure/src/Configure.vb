@@ -62,7 +62,7 @@ Public Class Configure
     End Sub
 
     Private Sub LoadSettings()
-        Using Utility.BSSLog.Log.InfoCall()
+        Using Utility.RALRAREXLog.Log.InfoCall()
             Dim sFullAccess As String = ""
             Dim sViewExport As String = ""
             Dim sNetUseName As String = ""
@@ -174,7 +174,7 @@ Public Class Configure
         End Using
     End Sub
     Private Sub SaveSettings()
-        Using Utility.BSSLog.Log.InfoCall()
+        Using Utility.RALRAREXLog.Log.InfoCall()
             Dim bHeartBeatEnabled As Boolean
             Dim timeOutInSeconds As Integer
             Dim iConsolidationRate As Integer
@@ -307,7 +307,7 @@ Public Class Configure
     End Sub
 
     Private Sub IDOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnOK.Click
-        Using Utility.BSSLog.Log.InfoCall()
+        Using Utility.RALRAREXLog.Log.InfoCall()
             Dim passed As Boolean
 
             Dim sDomainName As String = DomainName.Text
@@ -365,7 +365,7 @@ GetOnWithIt:
     End Sub
 
     Private Sub bnAdvancedServerOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnAdvancedServerOptions.Click
-        Using Utility.BSSLog.Log.InfoCall()
+        Using Utility.RALRAREXLog.Log.InfoCall()
             Dim dlg As AdvancedServerOptionsDlg
 
             Me.Cursor = Cursors.WaitCursor
@@ -573,7 +573,7 @@ GetOnWithIt:
     ''' is later cancelled.
     ''' </summary>
     Private Sub bnPushBlackout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnPushBlackout.Click
-        Using Utility.BSSLog.Log.InfoCall()
+        Using Utility.RALRAREXLog.Log.InfoCall()
             Dim slots As List(Of Byte)
             slots = m_iService.PushBlackoutCells
             Dim dlg As New FileSureCSharp.Generic_Dialogs.TimeSlotsDlg(slots)
@@ -588,7 +588,7 @@ GetOnWithIt:
     ''' this dialog's OK or Cancel.
     ''' </summary>
     Private Sub bnPublishBlackout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnPublishBlackout.Click
-        Using Utility.BSSLog.Log.InfoCall()
+        Using Utility.RALRAREXLog.Log.InfoCall()
             Dim slots As List(Of Byte)
             slots = m_iService.PublishBlackoutCells
             Dim dlg As New FileSureCSharp.Generic_Dialogs.TimeSlotsDlg(slots)

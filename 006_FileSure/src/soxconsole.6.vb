@@ -1,5 +1,5 @@
 Imports Utility
-Imports Utility.BSSLog
+Imports Utility.RALRAREXLog
 
 Imports FileSureCSharp
 Imports FileSureCSharp.Wizards

@@ -22,7 +22,7 @@ namespace DevExpress.Utils
         Default,
     }
 
-    public class ToolTipController : Component
+    public partial class ToolTipController : Component
     {
         private readonly ToolTip m_toolTip = new ToolTip();
         private Control m_shownOn;

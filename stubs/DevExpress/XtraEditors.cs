@@ -136,7 +136,7 @@ namespace DevExpress.XtraEditors
 
         public new CheckedListBoxItemCollection Items { get; }
 
-        public new event ItemCheckEventHandler ItemCheck;
+        public new event Controls.ItemCheckEventHandler ItemCheck;
 
         public event ItemCheckingEventHandler ItemChecking;
 

@@ -125,12 +125,12 @@ namespace FileSureService
 
         public int GetLocalRuleCount()
         {
-            return m_rules.Count;
+            return m_rules.Count(r => !new ServiceRule(r).IsMasterRule);
         }
 
         public IFileSureRule GetLocalRule(int index)
         {
-            return new ServiceRule(m_rules[index]);
+            return new ServiceRule(m_rules.Where(r => !new ServiceRule(r).IsMasterRule).ElementAt(index));
         }
 
         /// <summary>True when Accounts.txt lists domain\user with this password.</summary>

@@ -18,6 +18,7 @@ namespace FileSureService
         {
             m_dataFolder = dataFolder;
             m_audit = new AuditStore(dataFolder);
+            Current = this;
         }
 
         public string RulesFile

@@ -13,6 +13,7 @@ namespace FileSureService
         public ulong NearlyUniqueId
         {
             get { return ulong.TryParse(Get("NearlyUniqueId"), out ulong id) ? id : 0; }
+            set { Set("NearlyUniqueId", value); }
         }
 
         private List<string> ProgramNameFilters

@@ -41,6 +41,7 @@ namespace Infragistics.Win.Misc
         Office2007,
         XP,
         VisualStudio2005,
+        OutlookGroup,
     }
 
     public partial class UltraGroupBox

@@ -14,7 +14,11 @@ namespace Infragistics.Win.Misc
             get { return m_appearance; }
             set
             {
+                if (m_appearance != null)
+                    m_appearance.ImageChanged -= AppearanceImageChanged;
                 m_appearance = value as Appearance;
+                if (m_appearance != null)
+                    m_appearance.ImageChanged += AppearanceImageChanged;
                 Image = m_appearance?.Image as Image;
             }
         }

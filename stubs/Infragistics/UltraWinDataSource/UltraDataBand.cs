@@ -24,7 +24,7 @@ namespace Infragistics.Win.UltraWinDataSource
         public UltraDataBandsCollection ChildBands { get; }
     }
 
-    public class UltraDataColumn
+    public partial class UltraDataColumn
     {
         public UltraDataColumn(string key)
         {

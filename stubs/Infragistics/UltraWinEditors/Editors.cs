@@ -73,7 +73,7 @@ namespace Infragistics.Win.UltraWinEditors
         }
     }
 
-    public class UltraNumericEditor : NumericUpDown, ISupportInitialize
+    public partial class UltraNumericEditor : NumericUpDown, ISupportInitialize
     {
         public UltraNumericEditor()
         {

@@ -20,16 +20,16 @@ namespace Infragistics.Win.UltraWinGrid
 
     public enum FilterEvaluationTrigger { Default, OnCellValueChange, OnEnterKey, OnEnterKeyOrLeaveCell }
 
-    public enum FilterOperandStyle { Default, None, Edit, Combo }
+    public enum FilterOperandStyle { Default, None, Edit, Combo, Disabled }
 
     public enum FilterOperatorDefaultValue { Default, Equals, Contains }
 
     [Flags]
-    public enum FilterOperatorDropDownItems { None = 0, StartsWith = 1, EndsWith = 2, Contains = 4, DoesNotStartWith = 8, DoesNotEndWith = 16, DoesNotContain = 32, NotLike = 64, Custom = 128, Default = 256, Equals = 512, StringDefaultSet = Equals | StartsWith | EndsWith | Contains | DoesNotStartWith | DoesNotEndWith | DoesNotContain }
+    public enum FilterOperatorDropDownItems { None = 0, StartsWith = 1, EndsWith = 2, Contains = 4, DoesNotStartWith = 8, DoesNotEndWith = 16, DoesNotContain = 32, NotLike = 64, Custom = 128, Default = 256, Equals = 512, StringDefaultSet = Equals | StartsWith | EndsWith | Contains | DoesNotStartWith | DoesNotEndWith | DoesNotContain, Match = 1024, DoesNotMatch = 2048, NotEquals = 4096 }
 
-    public enum FilterOperatorLocation { Default, Hidden }
+    public enum FilterOperatorLocation { Default, Hidden, WithOperand }
 
-    public enum FilterUIType { Default, FilterRow }
+    public enum FilterUIType { Default, FilterRow, HeaderIcons }
 
     public enum GroupBySummaryDisplayStyle { Default, SummaryCells }
 
@@ -46,9 +46,9 @@ namespace Infragistics.Win.UltraWinGrid
     public enum ShowExpansionIndicator { Default, Never, Always, CheckOnDisplay }
 
     [Flags]
-    public enum SummaryDisplayAreas { None=0 }
+    public enum SummaryDisplayAreas { None=0, Default = 1 }
 
-    public enum TabNavigation { NextCell, NextControlOnLastCell, Default, NextControl }
+    public enum TabNavigation { NextCell, NextControlOnLastCell, Default, NextControl, NextRow }
 
     public enum ViewStyle { MultiBand, SingleBand }
 

@@ -90,6 +90,13 @@ namespace Infragistics.Win.UltraWinGrid
                 int index = m_view.CurrentCell == null ? -1 : m_view.CurrentCell.RowIndex;
                 return index >= 0 && index < m_rows.Count ? ShownRow(index) : null;
             }
+            set
+            {
+                int index = value == null ? -1 : ShownIndex(value);
+                DataGridViewColumn column = m_view.Columns.GetFirstColumn(DataGridViewElementStates.Visible);
+                if (index >= 0 && index < m_view.RowCount && column != null)
+                    m_view.CurrentCell = m_view.Rows[index].Cells[column.Index];
+            }
         }
 
         internal UltraGridRow[] ShownRootRows()

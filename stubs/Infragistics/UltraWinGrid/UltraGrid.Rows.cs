@@ -61,6 +61,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (!m_gridRows.TryGetValue(shown, out UltraGridRow row))
             {
                 row = new UltraGridRow(shown.Row.Index, shown.Row.Index);
+                row.ParentRow = ParentGridRow(shownIndex);
                 m_gridRows.Add(shown, row);
                 InitializeRow?.Invoke(this, new InitializeRowEventArgs(row));
             }

@@ -6,7 +6,7 @@ using System.Collections.Generic;
 
 namespace Infragistics.Win.UltraWinGrid
 {
-    public class UltraGridBand
+    public partial class UltraGridBand
     {
         public UltraGridBand(string key, int parentIndex)
         {

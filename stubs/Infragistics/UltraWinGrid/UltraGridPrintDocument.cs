@@ -27,6 +27,11 @@ namespace Infragistics.Win.UltraWinGrid
         protected override void OnBeginPrint(PrintEventArgs e)
         {
             base.OnBeginPrint(e);
+            if (!Grid.OnInitializePrint())
+            {
+                e.Cancel = true;
+                return;
+            }
             m_columns = Grid.ShownColumns(true);
             m_rows = Grid.RowValues(m_columns, true);
             m_nextRow = 0;

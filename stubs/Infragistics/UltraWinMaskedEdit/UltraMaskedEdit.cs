@@ -5,7 +5,7 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinMaskedEdit
 {
-    public enum EditAsType { UseSpecifiedMask, Integer, UnsignedInt }
+    public enum EditAsType { UseSpecifiedMask, Integer, UnsignedInt, UnsignedInteger, Int16, Double, Decimal }
 
     public partial class UltraMaskedEdit : NumericUpDown
     {

@@ -17,6 +17,7 @@ namespace Infragistics.Win.UltraWinTabControl
         Office2003,
         Office2007,
         VisualStudio2005,
+        VisualStudio,
     }
 
     public class UltraTabPageControl : Panel
@@ -27,7 +28,7 @@ namespace Infragistics.Win.UltraWinTabControl
     {
     }
 
-    public class UltraTab
+    public partial class UltraTab
     {
         private bool m_bVisible = true;
         private string m_text = "";
@@ -80,13 +81,13 @@ namespace Infragistics.Win.UltraWinTabControl
         }
     }
 
-    public class UltraTabControl : Control, ISupportInitialize
+    public partial class UltraTabControl : Control, ISupportInitialize
     {
         private readonly FlowLayoutPanel m_strip;
         private readonly List<Control> m_sharedControls = new List<Control>();
         private UltraTab m_selectedTab;
 
-        public event EventHandler SelectedTabChanged;
+        public event SelectedTabChangedEventHandler SelectedTabChanged;
 
         public UltraTabControl()
         {
@@ -139,6 +140,7 @@ namespace Infragistics.Win.UltraWinTabControl
             if (tab == null)
                 return;
             bool changed = tab != m_selectedTab;
+            UltraTab previous = m_selectedTab;
             m_selectedTab = tab;
             foreach (UltraTab other in Tabs)
             {
@@ -158,7 +160,7 @@ namespace Infragistics.Win.UltraWinTabControl
             foreach (RadioButton button in m_strip.Controls)
                 button.Checked = button.Text == tab.Text;
             if (changed)
-                SelectedTabChanged?.Invoke(this, EventArgs.Empty);
+                SelectedTabChanged?.Invoke(this, new SelectedTabChangedEventArgs(tab, previous));
         }
     }
 }

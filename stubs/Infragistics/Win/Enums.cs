@@ -10,7 +10,7 @@ namespace Infragistics.Win
 
     public enum GradientAlignment { Default, Element }
 
-    public enum GradientStyle { Default, None, HorizontalBump, Horizontal, Vertical, Elliptical, VerticalBump }
+    public enum GradientStyle { Default, None, HorizontalBump, Horizontal, Vertical, Elliptical, VerticalBump, ForwardDiagonal, BackwardDiagonal, VerticalBumpy, GlassTop }
 
     public enum HeaderStyle { Default, WindowsVista, WindowsXPCommand, Standard }
 
@@ -18,7 +18,7 @@ namespace Infragistics.Win
 
     public enum TextTrimming { Default, None, EllipsisCharacter }
 
-    public enum UIElementBorderStyle { Default, None, Solid, Dotted, InsetSoft }
+    public enum UIElementBorderStyle { Default, None, Solid, Dotted, InsetSoft, Rounded4 }
 
-    public enum UIElementButtonStyle { Default, Borderless, Button, Button3D, FlatBorderless, WindowsVistaButton, ButtonSoft, Flat, ToggleButton, Office2007CommandButton, Office2007RibbonButton, VistaButton, WindowsVista, WindowsVistaToolbarButton }
+    public enum UIElementButtonStyle { Default, Borderless, Button, Button3D, FlatBorderless, WindowsVistaButton, ButtonSoft, Flat, ToggleButton, Office2007CommandButton, Office2007RibbonButton, VistaButton, WindowsVista, WindowsVistaToolbarButton, Office2003Button, Office2007GlassButton, OfficeXPButton, VisualStudio2005ToolbarButton, WindowsXPButton, WindowsXPCommandButton }
 }

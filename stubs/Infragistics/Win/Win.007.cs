@@ -12,6 +12,20 @@ namespace Infragistics.Win
     /// <summary>The base of the appearance types.</summary>
     public abstract class AppearanceBase
     {
+        private object m_image;
+
+        /// <summary>An index into the owner's image list, or an Image.</summary>
+        public object Image
+        {
+            get { return m_image; }
+            set
+            {
+                m_image = value;
+                ImageChanged?.Invoke(this, EventArgs.Empty);
+            }
+        }
+
+        internal event EventHandler ImageChanged;
     }
 
     public partial class Appearance : AppearanceBase
