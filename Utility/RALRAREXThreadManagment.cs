@@ -33,6 +33,9 @@ namespace Utility
             m_bStop = false;
             m_stopEvent.Reset();
             m_thread.Name = m_name;
+            // A worker never keeps the program alive once its windows are gone (under Mono an
+            // Application.Exit during a form's Load raises no FormClosed, where its owner stops it).
+            m_thread.IsBackground = true;
             m_thread.Start();
         }
 

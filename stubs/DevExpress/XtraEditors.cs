@@ -123,7 +123,7 @@ namespace DevExpress.XtraEditors
         }
     }
 
-    public class CheckedListBoxControl : CheckedListBox
+    public class CheckedListBoxControl : CheckedListBox, System.ComponentModel.ISupportInitialize
     {
         private SortOrder m_sortOrder = SortOrder.None;
         internal bool m_bAdding;
@@ -148,6 +148,14 @@ namespace DevExpress.XtraEditors
                 m_sortOrder = value;
                 Sorted = value != SortOrder.None;
             }
+        }
+
+        public void BeginInit()
+        {
+        }
+
+        public void EndInit()
+        {
         }
 
         /// <summary>The CheckedListBoxItem at the index.</summary>
