@@ -172,12 +172,12 @@ namespace FileSureService
             WriteValues("Login2.txt", values);
         }
 
-        /// <summary>Writes "UserName:&lt;name&gt;" for each user of the audit records.</summary>
+        /// <summary>Writes a title line, then "UserName:&lt;name&gt;" for each user of the audit records.</summary>
         public void DumpGroupMembership(string file)
         {
             IEnumerable<string> users = m_audit.Load().Select(r => AuditStore.Field(r, "userName")).Where(u => u.Length > 0)
                 .Distinct(StringComparer.OrdinalIgnoreCase).OrderBy(u => u, StringComparer.OrdinalIgnoreCase);
-            File.WriteAllLines(file, users.Select(u => "UserName:" + u));
+            File.WriteAllLines(file, new[] { "Group membership" }.Concat(users.Select(u => "UserName:" + u)));
         }
 
         /// <summary>Records in the event log and in Settings.txt (LicenseCode) that a licence was applied.</summary>

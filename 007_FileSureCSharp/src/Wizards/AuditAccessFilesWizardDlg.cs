@@ -81,7 +81,7 @@ namespace FileSureCSharp.Wizards
                             foreach (var item in clbItems.CheckedItems)
                             {
                                 var item1 = (string) item;
-                                locations.Add(item1 + @"\");
+                                locations.Add(item1.EndsWith(@"\") ? item1 : item1 + @"\");
                             }
                             break;
                         }

@@ -50,8 +50,8 @@ namespace FileSureCSharp.Wizards
             using (Log.InfoCall())
             {
                 string folder = tbFolder.Text.Trim();
-                if (!folder.EndsWith("\\") && !folder.EndsWith("/"))
-                    folder += Path.DirectorySeparatorChar;
+                if (!folder.EndsWith("\\"))
+                    folder += "\\";
 
                 IFileSureRule rule = m_iService.CreateRule();
                 rule.RuleName = tbRuleName.Text.Trim();

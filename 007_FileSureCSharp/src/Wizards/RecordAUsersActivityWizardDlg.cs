@@ -52,7 +52,11 @@ namespace FileSureCSharp.Wizards
                 rule.Active = true;
                 rule.RuleLocation = 3;          // servers and endpoints
                 rule.AddFileNameFilter("*", true);
-                rule.AddUserFilter(cbUser.Text.Trim(), true);
+                // A user of the group membership comes without its domain, which the rule matches as "*\".
+                string user = cbUser.Text.Trim();
+                if (!user.Contains("\\"))
+                    user = "*\\" + user;
+                rule.AddUserFilter(user, true);
                 m_ruleID = rule.NearlyUniqueId;
                 m_iService.CommitRule(rule.NearlyUniqueId);
 
