@@ -49,6 +49,8 @@ Public Class WizardJobsTests
         SoxCommon.gFileSureContext.m_iFileSureService = service
         GetType(SoxConsole).GetMethod("LoadRulesListBox", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m_console, Nothing)
         SoxCommon.LoadGroupMembershipFromSoxService()
+        ' A quit that an earlier test's Application.Exit left in the queue would end the next modal loop at once.
+        Application.DoEvents()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
