@@ -1,5 +1,7 @@
 // Stand-in for Infragistics.Win.UltraWinMaskedEdit.UltraMaskedEdit: a spin box for an integer between
-// MinValue and MaxValue (EditAs Integer); Value is the number, Text its digits.
+// MinValue and MaxValue (EditAs Integer); Value is the number, Text its digits. As in the control, a
+// value the code sets outside MinValue and MaxValue is held and shown until the user edits it; only
+// what the user enters is kept within them.
 using System;
 using System.Windows.Forms;
 
@@ -27,10 +29,30 @@ namespace Infragistics.Win.UltraWinMaskedEdit
             set { Maximum = Convert.ToDecimal(value); }
         }
 
+        private decimal? m_heldValue;
+
         public new object Value
         {
-            get { return (int)base.Value; }
-            set { base.Value = Convert.ToDecimal(value); }
+            get { return (int)(m_heldValue ?? base.Value); }
+            set
+            {
+                decimal number = Convert.ToDecimal(value);
+                m_heldValue = number < Minimum || number > Maximum ? number : (decimal?)null;
+                if (m_heldValue.HasValue)
+                    base.Text = number.ToString();
+                else
+                {
+                    base.Value = number;
+                    UpdateEditText();
+                }
+            }
+        }
+
+        protected override void OnTextChanged(EventArgs e)
+        {
+            if (m_heldValue.HasValue && base.Text != m_heldValue.Value.ToString())
+                m_heldValue = null;
+            base.OnTextChanged(e);
         }
 
         public override string Text

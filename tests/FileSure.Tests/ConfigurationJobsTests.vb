@@ -1,0 +1,216 @@
+Imports System.IO
+Imports System.Linq
+Imports System.Reflection
+Imports FileSureCommon
+Imports FileSureInterface
+Imports Microsoft.Win32
+
+''' <summary>
+''' Issue 14: the console's configuration, workstation, licence and help jobs, each started from its
+''' menu item, button or link of SoxConsole or OfficeSureForm (created as the program creates them
+''' behind its licence check, with the service link its Load would make), against the service stand-in.
+''' </summary>
+Public Class ConfigurationJobsTests
+    Implements IDisposable
+
+    Private Shared ReadOnly SettingsTouched() As String = {"DataPath", "SlaveMachines", "ShowRuleStateWarning", "HideSplashScreen",
+        "HideDomainInRealtime", "ProxyEnabled", "ProxyAddress", "ProxyPort", "SkipPing", "PathTransformation", "DefaultEmail",
+        "InstallHelperServer", "TitleBarAddition", "SMTPServer", "SMTPPort", "SMTPFrom", "SMTPUser", "SMTPPassword", "SMTPDomain", "SMTPUseSSL"}
+    Private ReadOnly m_settings As New Dictionary(Of String, Object)
+    Private ReadOnly m_dataPath As String = ServiceStandIn.NewTempFolder()
+
+    Shared Sub New()
+        ' The product's settings (HKEY_LOCAL_MACHINE) go to a registry store of these tests' own,
+        ' unless an earlier test of the process opened the registry already.
+        If Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH") Is Nothing Then
+            Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(ServiceStandIn.NewTempFolder(), "registry"))
+        End If
+    End Sub
+
+    ''' <summary>The settings the jobs write are put back as they were after each test.</summary>
+    Public Sub New()
+        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
+            For Each name As String In SettingsTouched
+                m_settings(name) = key.GetValue(name)
+            Next
+            key.SetValue("DataPath", m_dataPath)
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
+            For Each name As String In SettingsTouched
+                If m_settings(name) Is Nothing Then
+                    key.DeleteValue(name, False)
+                Else
+                    key.SetValue(name, m_settings(name))
+                End If
+            Next
+        End Using
+    End Sub
+
+#Region "Helpers"
+
+    Private Shared Function Connect() As IFileSureService
+        Dim err As String = ""
+        Dim service As IFileSureService = Helper.ConnectToService("127.0.0.1", err)
+        Assert.True(service IsNot Nothing, err)
+        Return service
+    End Function
+
+    ''' <summary>A form's member (a designer's Friend control, a private field) by name.</summary>
+    Private Shared Function Member(ByVal owner As Object, ByVal name As String) As Object
+        Const flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim t As Type = owner.GetType()
+        While t IsNot Nothing
+            Dim p As PropertyInfo = t.GetProperty(name, flags Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return p.GetValue(owner)
+            Dim f As FieldInfo = t.GetField(name, flags Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return f.GetValue(owner)
+            t = t.BaseType
+        End While
+        Throw New MissingMemberException(owner.GetType().Name, name)
+    End Function
+
+    ''' <summary>
+    ''' A main form (SoxConsole or OfficeSureForm) as the program has it once its Load has connected to
+    ''' the service, asked it for the caller's access and set the controls by it.
+    ''' </summary>
+    Private Shared Function Behind(Of T As Form)(ByVal form As T, ByVal service As IFileSureService) As T
+        Const flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim fullAccess As Boolean, viewExport As Boolean
+        service.GetCallerAccess(fullAccess, viewExport)
+        form.GetType().GetField("iFileSureService", flags).SetValue(form, service)
+        form.GetType().GetField("bFullaccess", flags).SetValue(form, fullAccess)
+        Dim field As FieldInfo = form.GetType().GetField("bViewExport", flags)
+        If field IsNot Nothing Then field.SetValue(form, viewExport)
+        SoxCommon.gFileSureContext.m_iFileSureService = service
+        form.GetType().GetMethod("HandleGreyItems", flags).Invoke(form, Nothing)
+        Return form
+    End Function
+
+    Private Shared Function Find(ByVal parent As Control, ByVal name As String) As Control
+        Dim found As Control = parent.Controls.Find(name, True).FirstOrDefault()
+        Assert.True(found IsNot Nothing, "No control " & name)
+        Return found
+    End Function
+
+    ''' <summary>Clicks a button, on its tab of the dialog as the user would.</summary>
+    Private Shared Sub Click(ByVal parent As Control, ByVal name As String)
+        Dim button As Control = Find(parent, name)
+        Dim page As Control = button
+        While page IsNot Nothing
+            Dim tabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = TryCast(page.Parent, Infragistics.Win.UltraWinTabControl.UltraTabControl)
+            If tabs IsNot Nothing Then tabs.SelectedTab = tabs.Tabs.FirstOrDefault(Function(t) t.TabPage Is page)
+            page = page.Parent
+        End While
+        DirectCast(button, Button).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' When a form of type T (that the filter accepts) opens, hands it to act and then closes it
+    ''' (unless act closed it). The timer runs on the test's thread, inside the modal loop of the window.
+    ''' </summary>
+    Private Shared Sub WhenOpen(Of T As Form)(ByVal act As Action(Of T), Optional ByVal filter As Func(Of T, Boolean) = Nothing)
+        Dim timer As New Timer With {.Interval = 100}
+        Dim giveUp As DateTime = DateTime.Now.AddSeconds(30)
+        AddHandler timer.Tick,
+            Sub()
+                Dim form As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (filter Is Nothing OrElse filter(f)))
+                If form Is Nothing AndAlso DateTime.Now < giveUp Then Return
+                timer.Stop()
+                timer.Dispose()
+                If form Is Nothing Then Return
+                Try
+                    If act IsNot Nothing Then act(form)
+                Finally
+                    If form.Visible Then form.Close()
+                End Try
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Waits for the end of the program's threads of that name (Mono names the system's threads after them).</summary>
+    Private Shared Sub WaitForThreads(ByVal name As String)
+        Dim giveUp As DateTime = DateTime.Now.AddSeconds(30)
+        While DateTime.Now < giveUp AndAlso Directory.GetDirectories("/proc/self/task").Any(Function(t) File.Exists(Path.Combine(t, "comm")) AndAlso name.StartsWith(File.ReadAllText(Path.Combine(t, "comm")).Trim()))
+            Threading.Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>When a MessageBox opens, keeps its text and answers it with the given button.</summary>
+    Private Shared Sub AnswerMessage(ByVal texts As List(Of String), Optional ByVal answer As DialogResult = DialogResult.OK)
+        WhenOpen(Of Form)(
+            Sub(f)
+                Dim field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                texts.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
+                f.DialogResult = answer
+            End Sub, Function(f) f.GetType().Name = "MessageBoxForm")
+    End Sub
+
+#End Region
+
+    <Fact>
+    Public Sub ConfigureReadsChangesAndSavesTheSettingsAndKeepsOpenOnAFailingLogin()
+        Using standIn As New ServiceStandIn(ServiceStandIn.NewTempFolder())
+            File.WriteAllLines(Path.Combine(standIn.DataFolder, "Settings.txt"), {"PullRate=15", "MasterMachineName=MASTER1", "FileFilters=*.tmp", "IgnoreSystem=True", "CollaspeTime=7"})
+            File.WriteAllLines(Path.Combine(standIn.DataFolder, "Login.txt"), {"Domain=CORP", "User=ann", "Password=old", "RefreshRate=5400", "DontLoadGroups=False"})
+            File.WriteAllLines(Path.Combine(standIn.DataFolder, "Accounts.txt"), {"CORP\ann=secret"})
+            Dim service As IFileSureService = Connect()
+            Dim messages As New List(Of String)
+            Dim shown As New List(Of String)
+            Using console As SoxConsole = Behind(New SoxConsole(), service)
+                WhenOpen(Of Configure)(
+                    Sub(dlg)
+                        shown.AddRange({Find(dlg, "tbMasterComputer").Text, Find(dlg, "RefreshRate").Text, Find(dlg, "Username").Text, Find(dlg, "ntbCollaspeRate").Text})
+                        Find(dlg, "tbSyslogAddress").Text = "syslog.example"
+                        DirectCast(Find(dlg, "cbEnableProxy"), CheckBox).Checked = True
+                        Find(dlg, "tbProxyAddress").Text = "proxy.example"
+                        Find(dlg, "Password").Text = "wrong"
+                        AnswerMessage(messages)
+                        Click(dlg, "bnOK")
+                        shown.Add(dlg.Visible.ToString())
+
+                        WhenOpen(Of AdvancedServerOptionsDlg)(
+                            Sub(adv)
+                                shown.Add(Find(adv, "tbFileFilters").Text)
+                                Find(adv, "tbFileFilters").Text = "*.tmp,*.log"
+                                DirectCast(Find(adv, "cbIgnoreOSFiles"), CheckBox).Checked = False
+                                Click(adv, "bnOK")
+                            End Sub)
+                        Click(dlg, "bnAdvancedServerOptions")
+
+                        WhenOpen(Of FileSureCSharp.Generic_Dialogs.TimeSlotsDlg)(
+                            Sub(slots)
+                                GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find(slots, "dgvSlots"), {New DataGridViewCellEventArgs(18, 1)})
+                                Click(slots, "bnOK")
+                            End Sub)
+                        DirectCast(Find(dlg, "cbPushMaster"), CheckBox).Checked = True
+                        Find(dlg, "tbPushFolder").Text = "/srv/push"
+                        Click(dlg, "bnPushBlackout")
+
+                        Find(dlg, "Password").Text = "secret"
+                        Click(dlg, "bnOK")
+                    End Sub)
+                DirectCast(Member(console, "ConfigureToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+                WaitForThreads("LoadGroupMembership")
+                Assert.True(DirectCast(Member(console, "ViewRemoteMachineRulesToolStripMenuItem"), ToolStripMenuItem).Enabled)
+            End Using
+
+            Assert.Equal({"MASTER1", "90", "ann", "7", "True", "*.tmp"}, shown)
+            Assert.Equal({"Invalid Login Credentials. Login test failed."}, messages)
+            Assert.Equal("syslog.example", service.SyslogAddress)
+            Assert.Equal("*.tmp;*.log", service.FileFilters)
+            Assert.False(service.IgnoreSystem)
+            Assert.Equal(15, service.PullRate)
+            Assert.Equal(&H20, service.PushBlackoutCells((48 + 18) \ 8))
+            Assert.True(service.PushToFolder)
+            Assert.Equal("/srv/push", service.PushFolder)
+            Assert.Equal(60, service.PushRate)
+            Assert.Contains("Password=secret", File.ReadAllLines(Path.Combine(standIn.DataFolder, "Login.txt")))
+            Assert.Equal("True", FileSureConfiguration.GetStringValue("ProxyEnabled", ""))
+            Assert.Equal("proxy.example", FileSureConfiguration.GetStringValue("ProxyAddress", ""))
+        End Using
+    End Sub
+
+End Class
