@@ -12,6 +12,12 @@ namespace FileSureInterface
         public bool InAlert;
         public DataSet StatusSummary = new DataSet();
 
+        /// <summary>The machine's name (the consoles order their gauges by it).</summary>
+        public override string ToString()
+        {
+            return MachineName;
+        }
+
         /// <summary>How long ago the machine last reported, e.g. "3 minutes ago"; "Never" when it has not.</summary>
         public string LastContactSpanAsString
         {

@@ -79,7 +79,7 @@ Public Class ConfigurationJobsTests
     Private Shared Function Behind(Of T As Form)(ByVal form As T, ByVal service As IFileSureService) As T
         Const flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
         Dim fullAccess As Boolean, viewExport As Boolean
-        service.GetCallerAccess(fullAccess, viewExport)
+        If service IsNot Nothing Then service.GetCallerAccess(fullAccess, viewExport)
         form.GetType().GetField("iFileSureService", flags).SetValue(form, service)
         form.GetType().GetField("bFullaccess", flags).SetValue(form, fullAccess)
         Dim field As FieldInfo = form.GetType().GetField("bViewExport", flags)
@@ -93,6 +93,11 @@ Public Class ConfigurationJobsTests
         Dim found As Control = parent.Controls.Find(name, True).FirstOrDefault()
         Assert.True(found IsNot Nothing, "No control " & name)
         Return found
+    End Function
+
+    ''' <summary>Whether the control is set to show (its form, never shown here, is not).</summary>
+    Private Shared Function Shows(ByVal control As Control) As Boolean
+        Return CBool(GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(control))
     End Function
 
     ''' <summary>Clicks a button, on its tab of the dialog as the user would.</summary>
@@ -210,6 +215,113 @@ Public Class ConfigurationJobsTests
             Assert.Contains("Password=secret", File.ReadAllLines(Path.Combine(standIn.DataFolder, "Login.txt")))
             Assert.Equal("True", FileSureConfiguration.GetStringValue("ProxyEnabled", ""))
             Assert.Equal("proxy.example", FileSureConfiguration.GetStringValue("ProxyAddress", ""))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManageWorkstationsAsksForCredentialsKeepsTheMachinesUpToTheLimitAndTheirGaugesShowDetails()
+        Using standIn As New ServiceStandIn(ServiceStandIn.NewTempFolder())
+            File.WriteAllLines(Path.Combine(standIn.DataFolder, "Settings.txt"), {"EndpointLimit=2"})
+            File.WriteAllLines(Path.Combine(standIn.DataFolder, "Accounts.txt"), {"CORP\ann=secret"})
+            File.WriteAllLines(Path.Combine(standIn.DataFolder, "AuditRecords.txt"), {"eventTime" & vbTab & "machineName" & vbTab & "userName" & vbTab & "fileName" & vbTab & "alertID",
+                DateTimeOffset.UtcNow.ToUnixTimeSeconds() & vbTab & "WS2" & vbTab & "CORP\bob" & vbTab & "/srv/budget.xls" & vbTab & "5"})
+            FileSureConfiguration.SetManagedMachines(New List(Of String))
+            Dim service As IFileSureService = Connect()
+            Dim messages As New List(Of String)
+            Dim shown As New List(Of String)
+            Using console As SoxConsole = Behind(New SoxConsole(), service)
+                AnswerMessage(messages, DialogResult.Yes)
+                WhenOpen(Of FileSureCSharp.Generic_Dialogs.NetworkCrediDlg)(
+                    Sub(dlg)
+                        Find(dlg, "DomainName").Text = "CORP"
+                        Find(dlg, "Username").Text = "ann"
+                        Find(dlg, "Password").Text = "wrong"
+                        AnswerMessage(messages)
+                        Click(dlg, "bnOK")
+                        Find(dlg, "Password").Text = "secret"
+                        Click(dlg, "bnOK")
+                    End Sub)
+                WhenOpen(Of FileSureCSharp.ManageWorkStationDlg)(
+                    Sub(dlg)
+                        For Each machine As String In {"WS2", "WS1", "WS3"}
+                            Find(dlg, "tbMachine").Text = machine
+                            shown.Add(Find(dlg, "bnAdd").Enabled.ToString())
+                            Click(dlg, "bnAdd")
+                        Next
+                        Click(dlg, "bnOK")
+                    End Sub)
+                DirectCast(Member(console, "ManageToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+
+                Assert.Equal({"Managing Workstations requires credentials be set up." & vbLf & "Would you like to do that now?", "Login credentials are invalid. Please try again."}, messages)
+                Assert.Equal({"True", "True", "False"}, shown)
+                Assert.Equal({"WS1", "WS2"}, service.GetRemoteMachineStatuses().Cast(Of ManagedMachineStatus)().Select(Function(s) s.MachineName).OrderBy(Function(s) s))
+                Assert.Contains("User=ann", File.ReadAllLines(Path.Combine(standIn.DataFolder, "Login.txt")))
+                Dim machines As ComboBox = DirectCast(Member(console, "comboMachinePipe"), ComboBox)
+                Assert.Equal({"WS1", "WS2", Environment.MachineName}.OrderBy(Function(m) m), machines.Items.Cast(Of Object)().Select(Function(m) m.ToString()).OrderBy(Function(m) m))
+                Dim gauges As DevExpress.XtraGauges.Win.GaugeControl = DirectCast(Member(console, "GaugeControl1"), DevExpress.XtraGauges.Win.GaugeControl)
+                Assert.Equal(2, gauges.Gauges.Count)
+
+                ' The second gauge is WS2's, which published a summary of its alert.
+                WhenOpen(Of FileSureCSharp.Endpoint_management.MachineStatusDetailsDlg)(
+                    Sub(dlg) shown.AddRange({dlg.Text, Find(dlg, "lbAlert").Text, DirectCast(Find(dlg, "tcSummaries"), TabControl).TabPages(0).Text}))
+                gauges.DoLayout()
+                Dim bounds As Drawing.Rectangle = gauges.Gauges.Cast(Of DevExpress.XtraGauges.Base.IGauge)().ElementAt(1).Bounds
+                GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(gauges, {New MouseEventArgs(MouseButtons.Left, 1, bounds.X + 10, bounds.Y + 10, 0)})
+                Assert.Equal({"Status of WS2", "In alert", "Alert 5"}, shown.Skip(3))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OfficeSureNetworkCredentialsAreHeldOnlyOnceTheyLogOn()
+        Using standIn As New ServiceStandIn(ServiceStandIn.NewTempFolder())
+            File.WriteAllLines(Path.Combine(standIn.DataFolder, "Login.txt"), {"Domain=CORP", "User=old", "Password=x", "RefreshRate=600"})
+            File.WriteAllLines(Path.Combine(standIn.DataFolder, "Accounts.txt"), {"CORP\ann=secret"})
+            Dim service As IFileSureService = Connect()
+            Dim messages As New List(Of String)
+            Using form As OfficeSureForm = Behind(New OfficeSureForm(), service)
+                WhenOpen(Of FileSureCSharp.Generic_Dialogs.NetworkCredNoGroupDlg)(
+                    Sub(dlg)
+                        messages.Add(Find(dlg, "Username").Text)
+                        Find(dlg, "Username").Text = "ann"
+                        Find(dlg, "Password").Text = "wrong"
+                        AnswerMessage(messages)
+                        Click(dlg, "bnOK")
+                        Find(dlg, "Password").Text = "secret"
+                        Click(dlg, "bnOK")
+                    End Sub)
+                DirectCast(Member(form, "NetworkCredentialsToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+            End Using
+            Assert.Equal({"old", "Login credentials are invalid. Please try again."}, messages)
+            Assert.Equal({"Domain=CORP", "User=ann", "Password=secret", "RefreshRate=600", "DontLoadGroups=False"}, File.ReadAllLines(Path.Combine(standIn.DataFolder, "Login.txt")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OfficeSureEmailAddressSetsTheDefaultEmailAndTheWarningFollowsIt()
+        FileSureConfiguration.SetStringValue("DefaultEmail", "")
+        Using form As OfficeSureForm = Behind(New OfficeSureForm(), Nothing)
+            Dim warning As Control = DirectCast(Member(form, "llWarning"), Control)
+            Assert.True(Shows(warning))
+            WhenOpen(Of FileSureCSharp.Generic_Dialogs.GetSingleString)(
+                Sub(dlg)
+                    Find(dlg, "tbText").Text = " admin@example.com "
+                    Click(dlg, "bnOK")
+                End Sub)
+            DirectCast(Member(form, "tsmiEmailAddress"), ToolStripMenuItem).PerformClick()
+            Assert.Equal("admin@example.com", FileSureConfiguration.GetStringValue("DefaultEmail", ""))
+            Assert.False(Shows(warning))
+
+            ' The warning's link edits the same address; emptied, the warning shows again.
+            WhenOpen(Of FileSureCSharp.Generic_Dialogs.GetSingleString)(
+                Sub(dlg)
+                    Assert.Equal("admin@example.com", Find(dlg, "tbText").Text)
+                    Find(dlg, "tbText").Text = ""
+                    Click(dlg, "bnOK")
+                End Sub)
+            GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(warning, {New LinkLabelLinkClickedEventArgs(DirectCast(warning, LinkLabel).Links(0))})
+            Assert.Equal("", FileSureConfiguration.GetStringValue("DefaultEmail", Nothing))
+            Assert.True(Shows(warning))
         End Using
     End Sub
 
