@@ -135,6 +135,26 @@ Public Class ConfigurationJobsTests
         timer.Start()
     End Sub
 
+    ''' <summary>
+    ''' When a save-file dialog opens, types the path as its file name and presses Save (Mono's dialog is
+    ''' a form with a file-name combo box).
+    ''' </summary>
+    Private Shared Sub AnswerSaveFileDialog(ByVal path As String)
+        WhenOpen(Of Form)(
+            Sub(f)
+                Dim all As New List(Of Control)
+                Dim add As Action(Of Control) = Sub(c)
+                                                    all.Add(c)
+                                                    For Each child As Control In c.Controls
+                                                        add(child)
+                                                    Next
+                                                End Sub
+                add(f)
+                all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+            End Sub, Function(f) f.Text = "Save As")
+    End Sub
+
     ''' <summary>Waits for the end of the program's threads of that name (Mono names the system's threads after them).</summary>
     Private Shared Sub WaitForThreads(ByVal name As String)
         Dim giveUp As DateTime = DateTime.Now.AddSeconds(30)
@@ -323,6 +343,30 @@ Public Class ConfigurationJobsTests
             Assert.Equal("", FileSureConfiguration.GetStringValue("DefaultEmail", Nothing))
             Assert.True(Shows(warning))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub DisconnectedAndManualDeploymentConfigurationsAreRegistryFilesOfTheSettings()
+        FileSureConfiguration.SetStringValue("ProxyAddress", "proxy.example")
+        FileSureConfiguration.SetIntValue("PathTransformation", 2)
+        Dim folder As String = ServiceStandIn.NewTempFolder()
+        Using console As New SoxConsole()
+            AnswerSaveFileDialog(Path.Combine(folder, "disconnected.reg"))
+            DirectCast(Member(console, "BuildDisconnectedConfigurationToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+            AnswerSaveFileDialog(Path.Combine(folder, "manual.reg"))
+            DirectCast(Member(console, "BuildManualDeploymentConfigurationToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+        End Using
+
+        For Each name As String In {"disconnected.reg", "manual.reg"}
+            Dim lines() As String = File.ReadAllLines(Path.Combine(folder, name))
+            Assert.Equal("Windows Registry Editor Version 5.00", lines(0))
+            Dim keys = lines.Where(Function(l) l.StartsWith("[")).ToList()
+            Assert.Equal("[HKEY_LOCAL_MACHINE\SOFTWARE\FileSure]", keys(0))
+            Assert.Contains("""ProxyAddress""=""proxy.example""", lines)
+            Assert.Contains("""PathTransformation""=dword:00000002", lines)
+            ' Only the manual deployment gives the settings to every user as well.
+            Assert.Equal(name = "manual.reg", keys.Contains("[HKEY_USERS\.DEFAULT\SOFTWARE\FileSure]"))
+        Next
     End Sub
 
 End Class
