@@ -95,6 +95,11 @@ Public Class ConfigurationJobsTests
         Return found
     End Function
 
+    ''' <summary>Clicks a control of a main form (never shown here, so its buttons can't be pressed through PerformClick).</summary>
+    Private Shared Sub Press(ByVal owner As Form, ByVal name As String)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Member(owner, name), {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Whether the control is set to show (its form, never shown here, is not).</summary>
     Private Shared Function Shows(ByVal control As Control) As Boolean
         Return CBool(GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(control))
@@ -367,6 +372,111 @@ Public Class ConfigurationJobsTests
             ' Only the manual deployment gives the settings to every user as well.
             Assert.Equal(name = "manual.reg", keys.Contains("[HKEY_USERS\.DEFAULT\SOFTWARE\FileSure]"))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub ViewRemoteMachineRulesGoesAsFarAsTheDirectoryAndTheRemoteRegistryAllow()
+        Using standIn As New ServiceStandIn(ServiceStandIn.NewTempFolder())
+            File.WriteAllLines(Path.Combine(standIn.DataFolder, "Login.txt"), {"Domain=CORP", "User=ann", "Password=secret"})
+            Dim service As IFileSureService = Connect()
+            Dim shown As New List(Of String)
+            Using console As SoxConsole = Behind(New SoxConsole(), service)
+                Dim item As ToolStripMenuItem = DirectCast(Member(console, "ViewRemoteMachineRulesToolStripMenuItem"), ToolStripMenuItem)
+                ' Load enables the item when the service holds credentials.
+                item.Enabled = CBool(console.GetType().GetMethod("HasCredentials", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(console, Nothing))
+                Assert.True(item.Enabled)
+                ' No directory lists the workstations here, and no remote registry answers for the one picked.
+                WhenOpen(Of PickComputerDlg)(
+                    Sub(dlg)
+                        Dim list As ListBox = DirectCast(Find(dlg, "lbComputers"), ListBox)
+                        shown.AddRange({dlg.Text, list.Items.Count.ToString()})
+                        list.Items.Add("WS1")
+                        list.SelectedIndex = 0
+                        AnswerMessage(shown)
+                        Click(dlg, "bnOK")
+                    End Sub)
+                WhenOpen(Of FileSureCSharp.Endpoint_management.ViewWorkstationConfigurationDlg)(Sub(dlg) shown.Add(dlg.Text))
+                item.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal({"Select workstation", "0", "Viewing remote rules requires the Remote Registry service" & Environment.NewLine & "to be running on WS1"}, shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SetUpInstallHelperKeepsTheServerWorkstationsReportTo()
+        Using console As New SoxConsole()
+            WhenOpen(Of FileSureCSharp.Endpoint_management.RegsterWithInstallHelperDlg)(
+                Sub(dlg)
+                    Assert.Equal(Environment.MachineName, Find(dlg, "tbServer").Text)
+                    Find(dlg, "tbServer").Text = "helper.example"
+                    Click(dlg, "bnOK")
+                End Sub)
+            DirectCast(Member(console, "SetUpInstallHelperToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+        End Using
+        Assert.Equal("helper.example", FileSureConfiguration.GetStringValue("InstallHelperServer", ""))
+    End Sub
+
+    <Fact>
+    Public Sub AnEmailAlertWithoutMailSettingsOffersTheSmtpSettingsThatSmtpPoolThenReads()
+        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
+            key.DeleteValue("SMTPServer", False)
+        End Using
+        Dim messages As New List(Of String)
+        Dim opened As Integer = 0
+        Using console As New SoxConsole()
+            AnswerMessage(messages, DialogResult.Yes)
+            WhenOpen(Of FileSureCSharp.Generic_Dialogs.ConfigureSMTPDlg)(
+                Sub(dlg)
+                    Find(dlg, "tbServer").Text = "mail.example.com"
+                    DirectCast(Find(dlg, "nudPort"), NumericUpDown).Value = 2525
+                    Find(dlg, "tbFrom").Text = "filesure@example.com"
+                    Find(dlg, "tbUser").Text = "mailer"
+                    Find(dlg, "tbPassword").Text = "pw"
+                    Click(dlg, "bnOK")
+                    WhenOpen(Of FileSureCSharp.Alert_dialogs.EmailAlertDlg)(Sub(alert) opened += 1)
+                End Sub)
+            Press(console, "bnSetupAnEmailAlert")
+            ' Once they are set, the alert opens straight away.
+            WhenOpen(Of FileSureCSharp.Alert_dialogs.EmailAlertDlg)(Sub(alert) opened += 1)
+            Press(console, "bnSetupAnEmailAlert")
+        End Using
+        Assert.Equal({"The SMTP settings are invalid so emails can't be sent." & vbLf & "Would you like to correct the SMTP setting now?"}, messages)
+        Assert.Equal(2, opened)
+        Dim server As String = "", from As String = "", user As String = "", password As String = "", domain As String = ""
+        Dim port As Integer, ssl As Boolean
+        Utility.SMTPPool.GetMailSetup(FileSureConfiguration.ProductKeyName(), server, port, from, user, password, domain, ssl)
+        Assert.Equal(New Object() {"mail.example.com", 2525, "filesure@example.com", "mailer", "pw"}, New Object() {server, port, from, user, password})
+    End Sub
+
+    <Fact>
+    Public Sub ManageAlertsListsTheAlertsAndKeepsThemDisabledOrDeleted()
+        For Each name As String In {"Budget reads", "Payroll deletes"}
+            Dim alert As New EmailAlert With {.m_summaryName = name, .m_emailAddresses = "security@example.com"}
+            alert.Save(FileSureConfiguration.GenerateAlertFileName())
+        Next
+        Dim shown As New List(Of String)
+        Using standIn As New ServiceStandIn(ServiceStandIn.NewTempFolder())
+        Using console As SoxConsole = Behind(New SoxConsole(), Connect())
+            WhenOpen(Of FileSureCSharp.Alert_dialogs.ManageAlertsDlg)(
+                Sub(dlg)
+                    Dim list As ListView = DirectCast(Find(dlg, "lvAlerts"), ListView)
+                    shown.AddRange(list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & "," & i.Checked).OrderBy(Function(t) t))
+                    list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "Budget reads").Checked = False
+                    list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "Payroll deletes").Selected = True
+                    AnswerMessage(shown, DialogResult.Yes)
+                    Click(dlg, "bnDelete")
+                    shown.Add(list.Items.Count.ToString())
+                End Sub)
+            Press(console, "bnManageAlerts")
+            shown.AddRange({DirectCast(Member(console, "ulbTotalAlerts"), Control).Text, DirectCast(Member(console, "ulbActiveAlerts"), Control).Text})
+        End Using
+            Assert.Contains("deleted the e-mail alert: Payroll deletes", File.ReadAllText(Path.Combine(standIn.DataFolder, "EventLog.txt")))
+        End Using
+        Assert.Equal({"Budget reads,True", "Payroll deletes,True", "Delete the e-mail alert ""Payroll deletes""?", "1", "1", "0"}, shown)
+        Dim kept As EmailAlert = FileSureConfiguration.LoadAlerts().Single()
+        Assert.Equal("Budget reads", kept.m_summaryName)
+        Assert.False(kept.m_bEnabled)
     End Sub
 
 End Class
