@@ -457,26 +457,64 @@ Public Class ConfigurationJobsTests
         Next
         Dim shown As New List(Of String)
         Using standIn As New ServiceStandIn(ServiceStandIn.NewTempFolder())
-        Using console As SoxConsole = Behind(New SoxConsole(), Connect())
-            WhenOpen(Of FileSureCSharp.Alert_dialogs.ManageAlertsDlg)(
-                Sub(dlg)
-                    Dim list As ListView = DirectCast(Find(dlg, "lvAlerts"), ListView)
-                    shown.AddRange(list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & "," & i.Checked).OrderBy(Function(t) t))
-                    list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "Budget reads").Checked = False
-                    list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "Payroll deletes").Selected = True
-                    AnswerMessage(shown, DialogResult.Yes)
-                    Click(dlg, "bnDelete")
-                    shown.Add(list.Items.Count.ToString())
-                End Sub)
-            Press(console, "bnManageAlerts")
-            shown.AddRange({DirectCast(Member(console, "ulbTotalAlerts"), Control).Text, DirectCast(Member(console, "ulbActiveAlerts"), Control).Text})
-        End Using
+            Using console As SoxConsole = Behind(New SoxConsole(), Connect())
+                WhenOpen(Of FileSureCSharp.Alert_dialogs.ManageAlertsDlg)(
+                    Sub(dlg)
+                        Dim list As ListView = DirectCast(Find(dlg, "lvAlerts"), ListView)
+                        shown.AddRange(list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & "," & i.Checked).OrderBy(Function(t) t))
+                        list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "Budget reads").Checked = False
+                        list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "Payroll deletes").Selected = True
+                        AnswerMessage(shown, DialogResult.Yes)
+                        Click(dlg, "bnDelete")
+                        shown.Add(list.Items.Count.ToString())
+                    End Sub)
+                Press(console, "bnManageAlerts")
+                shown.AddRange({DirectCast(Member(console, "ulbTotalAlerts"), Control).Text, DirectCast(Member(console, "ulbActiveAlerts"), Control).Text})
+            End Using
             Assert.Contains("deleted the e-mail alert: Payroll deletes", File.ReadAllText(Path.Combine(standIn.DataFolder, "EventLog.txt")))
         End Using
         Assert.Equal({"Budget reads,True", "Payroll deletes,True", "Delete the e-mail alert ""Payroll deletes""?", "1", "1", "0"}, shown)
         Dim kept As EmailAlert = FileSureConfiguration.LoadAlerts().Single()
         Assert.Equal("Budget reads", kept.m_summaryName)
         Assert.False(kept.m_bEnabled)
+    End Sub
+
+    <Fact>
+    Public Sub RegisterRefusesATypedLicenceKeyAndSaysSo()
+        Using standIn As New ServiceStandIn(ServiceStandIn.NewTempFolder())
+            Dim messages As New List(Of String)
+            Using console As SoxConsole = Behind(New SoxConsole(), Connect())
+                WhenOpen(Of FileSureCSharp.License.EnterLicenseDlg)(
+                    Sub(dlg)
+                        Find(dlg, "tbLicenseKey").Text = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("CompanyName=Acme#ContactName=Ann#Servers=1"))
+                        AnswerMessage(messages)
+                        Click(dlg, "bnActivate")
+                    End Sub)
+                DirectCast(Member(console, "RegisterFileSureToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+            End Using
+            Assert.Equal({"The license is invalid.  Details: SignatureInvalid"}, messages)
+            ' Nothing was applied: the service was not told and the console still runs as an evaluation.
+            Assert.False(File.Exists(Path.Combine(standIn.DataFolder, "Settings.txt")) AndAlso File.ReadAllText(Path.Combine(standIn.DataFolder, "Settings.txt")).Contains("LicenseCode"))
+            Dim license As New FileSureCryptoLicense With {.StorageMode = CType(2, LogicNP.CryptoLicensing.LicenseStorageMode), .ValidationKey = "YOUR_VALIDATION_KEY"}
+            license.Load()
+            Assert.NotEqual(LogicNP.CryptoLicensing.LicenseStatus.Valid, license.Status)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersionAndTheLicenceStateAndTheResellersWhenThereIsOne()
+        Dim shown As New List(Of String)
+        Dim version() As String = Application.ProductVersion.Split("."c)
+        Using console As New SoxConsole()
+            Dim about As ToolStripMenuItem = DirectCast(Member(console, "AboutFileSureToolStripMenuItem"), ToolStripMenuItem)
+            WhenOpen(Of About)(Sub(dlg) shown.AddRange({DirectCast(Member(dlg, "lblVersion"), Control).Text, DirectCast(Member(dlg, "lblLicense"), Control).Text}))
+            about.PerformClick()
+            FileSureConfiguration.SetStringValue("TitleBarAddition", "Acme Resellers")
+            WhenOpen(Of ResellerAbout)(Sub(dlg) shown.AddRange({Find(dlg, "lblVersion").Text, Find(dlg, "LicensedTo").Text}))
+            about.PerformClick()
+        End Using
+        Assert.Equal({String.Format("FileSure {0}.{1} build {2}", version(0), version(1), version(2)), "Trial Version. 0 days left in trial.",
+                      String.Format("FileSure {0}.{1}", version(0), version(1)), "Trial Version. 0 days left in trial."}, shown)
     End Sub
 
 End Class
