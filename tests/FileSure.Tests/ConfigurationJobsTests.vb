@@ -517,4 +517,25 @@ Public Class ConfigurationJobsTests
                       String.Format("FileSure {0}.{1}", version(0), version(1)), "Trial Version. 0 days left in trial."}, shown)
     End Sub
 
+    <Fact>
+    Public Sub HelpAndHowToItemsStartTheShellAndItsFailureHereIsHandled()
+        ' No shell handler (xdg-open) opens documents or links here, so Process.Start fails.
+        Dim messages As New List(Of String)
+        Dim noReader As String = "Viewing the documentation require the Adobe reader to be installed." & vbCr & vbCr & "Press Yes if you would like to download the Adobe Reader."
+        Using console As New SoxConsole()
+            For Each item As String In {"ViewQuickStartGuideToolStripMenuItem", "ViewUserGuideToolStripMenuItem"}
+                AnswerMessage(messages, DialogResult.No)
+                DirectCast(Member(console, item), ToolStripMenuItem).PerformClick()
+            Next
+
+            ' Load builds the How-to menu from the resource; its items start their links.
+            console.GetType().GetMethod("BuildHowToMenu", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(console, Nothing)
+            Dim howTo As ToolStripMenuItem = DirectCast(Member(console, "msMainMenu"), MenuStrip).Items.OfType(Of ToolStripMenuItem)().Last()
+            Dim guide As ToolStripMenuItem = DirectCast(DirectCast(howTo.DropDownItems(0), ToolStripMenuItem).DropDownItems(0), ToolStripMenuItem)
+            Assert.Equal({"Videos and How-to", "Quick Start Guide", "https://www.example.com/QuickStart.pdf"}, {howTo.Text, guide.Text, guide.Tag})
+            guide.PerformClick()
+        End Using
+        Assert.Equal({noReader, noReader}, messages)
+    End Sub
+
 End Class
