@@ -84,19 +84,8 @@ namespace FileSureService
         private DataTable Load(string name, string[][] columns, DateTime start, DateTime end, HashSet<string> machines)
         {
             DataTable table = NewTable(name, columns);
-            string file = Path.Combine(m_dataFolder, name + ".txt");
-            if (!File.Exists(file))
-                return table;
-            string[] lines = File.ReadAllLines(file);
-            if (lines.Length == 0)
-                return table;
-            string[] header = lines[0].Split('\t');
-            foreach (string line in lines.Skip(1).Where(l => l.Trim().Length > 0))
+            foreach (Dictionary<string, string> record in AuditStore.ReadRecords(Path.Combine(m_dataFolder, name + ".txt")))
             {
-                string[] fields = line.Split('\t');
-                var record = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
-                for (int i = 0; i < header.Length && i < fields.Length; i++)
-                    record[header[i].Trim()] = fields[i];
                 DateTime time = AuditStore.EventTime(record);
                 if (time >= start && time <= end && (machines.Count == 0 || machines.Contains(AuditStore.Field(record, "Machine"))))
                     AddRow(table, record);

@@ -47,10 +47,16 @@ namespace FileSureService
         /// </summary>
         public List<Dictionary<string, string>> Load()
         {
+            return ReadRecords(m_file);
+        }
+
+        /// <summary>The records of a tab-separated data file whose first line names its columns; none when it is missing.</summary>
+        public static List<Dictionary<string, string>> ReadRecords(string file)
+        {
             var records = new List<Dictionary<string, string>>();
-            if (!File.Exists(m_file))
+            if (!File.Exists(file))
                 return records;
-            string[] lines = File.ReadAllLines(m_file);
+            string[] lines = File.ReadAllLines(file);
             if (lines.Length == 0)
                 return records;
             string[] header = lines[0].Split('\t');
