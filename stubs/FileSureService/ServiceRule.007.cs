@@ -1,7 +1,8 @@
 // Part of the FileSure service stand-in's rule: the members the dialog library's wizards and reports
 // use. Numbers and texts are the rule's Name=Value properties; the file-name and user filters are
 // '|'-separated lists like the program-name filters, each filter '+' (include) or '-' (exclude)
-// followed by its wildcards; the time cells are hexadecimal bytes. A locked rule refuses changes.
+// followed by its wildcards; the time cells are hexadecimal bytes. A client changes a rule between
+// LockRule and UnlockRule.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -31,8 +32,6 @@ namespace FileSureService
 
         private void Set(string name, object value)
         {
-            if (GetBool("Locked"))
-                throw new InvalidOperationException("The rule " + RuleName + " is locked.");
             m_properties[name] = Convert.ToString(value, CultureInfo.InvariantCulture);
         }
 
