@@ -22,6 +22,7 @@ namespace FileSureService
             service.LoadRules();
             service.ServeRealTimePipe();
             service.StartPublishingSummaries();
+            service.PublishRuleMatches();
 
             var serverProvider = new BinaryServerFormatterSinkProvider { TypeFilterLevel = TypeFilterLevel.Full };
             var properties = new Hashtable { ["port"] = Helper.ServicePort, ["name"] = "FileSureService" };

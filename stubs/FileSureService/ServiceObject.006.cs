@@ -255,7 +255,12 @@ namespace FileSureService
         }
 
         public bool MonitorEventLog { get { return BoolSetting("MonitorEventLog"); } set { SetSetting("MonitorEventLog", value); } }
-        public string EventLogMonitorFiltersXML { get { return Setting("EventLogMonitorFiltersXML"); } set { SetSetting("EventLogMonitorFiltersXML", value); } }
+        /// <summary>Kept on its Settings.txt line with its line breaks as XML character references.</summary>
+        public string EventLogMonitorFiltersXML
+        {
+            get { return Setting("EventLogMonitorFiltersXML").Replace("&#xD;", "\r").Replace("&#xA;", "\n"); }
+            set { SetSetting("EventLogMonitorFiltersXML", (value ?? "").Replace("\r", "&#xD;").Replace("\n", "&#xA;")); }
+        }
         public int PathTransformation { get { return IntSetting("PathTransformation"); } set { SetSetting("PathTransformation", value); } }
     }
 }
