@@ -96,7 +96,8 @@ namespace FileSureService
                 conn.Open();
                 using (var create = conn.CreateCommand())
                 {
-                    create.CommandText = "CREATE TABLE AuditRecords (rowId INTEGER PRIMARY KEY AUTOINCREMENT, "
+                    // rowId is SQLite's own row number: a table made from a selection of these rows numbers them from 1 again.
+                    create.CommandText = "CREATE TABLE AuditRecords ("
                         + string.Join(", ", Columns.Select(c => c[0] + " " + c[1])) + ")";
                     create.ExecuteNonQuery();
                 }

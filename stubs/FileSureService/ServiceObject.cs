@@ -53,7 +53,9 @@ namespace FileSureService
         public int GenerateReportAcrossMachines(DateTime start, DateTime end, string databaseFile, string logPath, string machines)
         {
             Console.WriteLine("GenerateReportAcrossMachines({0}, {1}, {2}, {3})", start, end, databaseFile, machines);
-            return AuditStore.WriteDatabase(databaseFile, m_audit.Select(start, end, (machines ?? "").Split(';')));
+            int count = AuditStore.WriteDatabase(databaseFile, m_audit.Select(start, end, (machines ?? "").Split(';')));
+            WriteActivityTables(databaseFile, start, end, (machines ?? "").Split(';'));
+            return count;
         }
 
         /// <summary>

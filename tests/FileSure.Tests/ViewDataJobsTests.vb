@@ -1,0 +1,222 @@
+Imports System.IO
+Imports System.Reflection
+Imports FileSure
+Imports FileSureCommon
+Imports Microsoft.Win32
+
+''' <summary>
+''' The console's (006) view data, report and research jobs, started behind the licence gate from
+''' SoxConsole's buttons and menu items, on the stand-in's records of this machine and WS-02.
+''' </summary>
+Public Class ViewDataJobsTests
+    Implements IDisposable
+
+    Private Const Remote As String = "WS-02"
+    Private Shared ReadOnly Touched() As String = {"DataPath", "SlaveMachines"}
+    Private ReadOnly m_saved As New Dictionary(Of String, Object)
+    Private ReadOnly m_service As ServiceStandIn
+    Private ReadOnly m_console As SoxConsole
+
+    Shared Sub New()
+        ' The product's settings go to a registry store of these tests' own, unless an earlier test
+        ' of the process opened the registry already (the values touched are put back anyway).
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(ServiceStandIn.NewTempFolder(), "registry"))
+        Environment.SetEnvironmentVariable("FILESURE_SERVICE_PORT", If(Environment.GetEnvironmentVariable("FILESURE_SERVICE_PORT"), "9180"))
+    End Sub
+
+    Public Sub New()
+        s_failure = Nothing
+        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
+            For Each name As String In Touched
+                m_saved(name) = key.GetValue(name)
+            Next
+        End Using
+        ' An installed product's data folder, with the service's log folder.
+        FileSureConfiguration.SetStringValue("DataPath", ServiceStandIn.NewTempFolder())
+        Directory.CreateDirectory(FileSureConfiguration.GetLogPath())
+        FileSureConfiguration.SetStringValue("SlaveMachines", Remote)
+
+        Dim folder As String = ServiceStandIn.NewTempFolder()
+        Dim host As String = Environment.MachineName
+        Dim now As Long = DateTimeOffset.UtcNow.ToUnixTimeSeconds()
+        File.WriteAllText(Path.Combine(folder, "Rules.txt"), String.Join(vbLf,
+            "[Rule]", "RuleName=Block USB copies", "Active=True", "NearlyUniqueId=1", "ResponseType=2", "AlertID=7", "DriveType=4", "FilenameFilters=+*.xls",
+            "[Rule]", "RuleName=Misdirect notes", "Active=True", "NearlyUniqueId=2", "ResponseType=16", "AlertID=8", "RedirectTo=C:\decoy"))
+        File.WriteAllLines(Path.Combine(folder, "AuditRecords.txt"), {
+            "eventTime	machineName	userName	fileName	renameTo	operationName	majorFunction	readAccess	writeAccess	exeName	driveType	alertID",
+            (now - 40) & "	" & host & "	alice	/docs/plan.doc		Read	0	1	0	winword.exe	3	0",
+            (now - 30) & "	" & Remote & "	bob	/docs/budget.xls		Write	0	0	1	excel.exe	3	0",
+            (now - 20) & "	" & Remote & "	bob	/media/stick/budget.xls		Write	0	0	1	excel.exe	2	7",
+            (now - 10) & "	" & host & "	carol	/docs/notes.txt	/docs/old/notes.txt	Rename	6	0	0	notepad.exe	3	8",
+            (now - 4 * 86400) & "	" & host & "	alice	/docs/old.doc		Read	0	1	0	winword.exe	3	0"})
+        File.WriteAllLines(Path.Combine(folder, "SystemEvents.txt"), {"Machine	eventTime	category	eventText", host & "	" & (now - 50) & "	1	Backup failed"})
+        File.WriteAllLines(Path.Combine(folder, "EventLog.txt"), {"Machine	eventTime	eventType	source	eventID	eventText", Remote & "	" & (now - 50) & "	2	Disk	15	Disk nearly full"})
+        m_service = New ServiceStandIn(folder)
+
+        ' As SoxConsole_Load leaves it after the licence gate: connected, and the service published.
+        Dim err As String = ""
+        Dim service = FileSureInterface.Helper.ConnectToService("127.0.0.1", err)
+        m_console = New SoxConsole()
+        Field(m_console, "iFileSureService").SetValue(m_console, service)
+        SoxCommon.gFileSureContext.m_iFileSureService = service
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_console.Dispose()
+        m_service.Dispose()
+        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
+            For Each name As String In Touched
+                If m_saved(name) Is Nothing Then key.DeleteValue(name, False) Else key.SetValue(name, m_saved(name))
+            Next
+        End Using
+    End Sub
+
+#Region "Helpers"
+
+    Private Shared s_failure As Exception
+
+    ''' <summary>Throws what went wrong in the forms the timers of WhenOpen acted on.</summary>
+    Private Shared Sub CheckActions()
+        If s_failure IsNot Nothing Then Throw New Exception("In a dialog: " & s_failure.Message, s_failure)
+    End Sub
+
+    Private Shared Function Field(ByVal obj As Object, ByVal name As String) As FieldInfo
+        Dim type As Type = obj.GetType()
+        While type IsNot Nothing
+            ' A WithEvents field is kept in "_" & its name.
+            Dim f As FieldInfo = If(type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance),
+                                    type.GetField("_" & name, BindingFlags.NonPublic Or BindingFlags.Instance))
+            If f IsNot Nothing Then Return f
+            type = type.BaseType
+        End While
+        Throw New MissingFieldException(obj.GetType().Name, name)
+    End Function
+
+    ''' <summary>A control of the form (or component, such as a menu item) by its field or control name.</summary>
+    Private Shared Function Ctl(Of T)(ByVal form As Control, ByVal name As String) As T
+        Dim found() As Control = form.Controls.Find(name, True)
+        If found.Length > 0 Then Return DirectCast(CObj(found(0)), T)
+        Return DirectCast(Field(form, name).GetValue(form), T)
+    End Function
+
+    ''' <summary>Raises the Click of a button or menu item, through its own OnClick as a click of the user does.</summary>
+    Private Shared Sub Click(ByVal form As Control, ByVal name As String)
+        Dim target As Object = Ctl(Of Object)(form, name)
+        target.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(target, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub CallPrivate(ByVal obj As Object, ByVal name As String, ParamArray args() As Object)
+        obj.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(obj, args)
+    End Sub
+
+    ''' <summary>
+    ''' When a visible form of type T opens, hands it to act (from a timer on this thread, so inside
+    ''' the modal loop that shows it) and then closes it; gives up after 30 s.
+    ''' </summary>
+    Private Shared Sub WhenOpen(Of T As Form)(ByVal act As Action(Of T), Optional ByVal filter As Func(Of T, Boolean) = Nothing)
+        Dim timer As New Timer With {.Interval = 100}
+        Dim giveUp As Date = Date.Now.AddSeconds(30)
+        AddHandler timer.Tick,
+            Sub()
+                Dim form As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (filter Is Nothing OrElse filter(f)))
+                If form Is Nothing AndAlso Date.Now < giveUp Then Return
+                timer.Dispose()
+                If form Is Nothing Then Return
+                Try
+                    If act IsNot Nothing Then act(form)
+                Catch ex As Exception
+                    ' Kept for the test (thrown on the UI thread it would open Mono's exception dialog).
+                    If s_failure Is Nothing Then s_failure = ex
+                Finally
+                    form.Close()
+                End Try
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Answers the next save-file dialog with the path and, when given, the file type of its filter.</summary>
+    Private Shared Sub AnswerSaveAs(ByVal path As String, Optional ByVal filterIndex As Integer = 1)
+        WhenOpen(Of Form)(
+            Sub(f)
+                Dim combos = AllControls(f).OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
+                combos.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).SelectedIndex = filterIndex - 1
+                combos.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+            End Sub, Function(f) f.Text = "Save As")
+    End Sub
+
+    Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        For Each child As Control In parent.Controls
+            Yield child
+            For Each grandChild As Control In AllControls(child)
+                Yield grandChild
+            Next
+        Next
+    End Function
+
+    ''' <summary>The texts a grid stand-in shows in a column, row by row.</summary>
+    Private Shared Function Column(ByVal grid As Control, ByVal name As String) As String()
+        Dim view As DataGridView = grid.Controls.OfType(Of DataGridView)().First()
+        Return view.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(name).FormattedValue)).ToArray()
+    End Function
+
+#End Region
+
+    <Fact>
+    Public Sub ViewRecordedDataPagesTheFilteredRecordsOfBothMachinesAndExportsThem()
+        Dim folder As String = ServiceStandIn.NewTempFolder()
+        Dim files As New List(Of String)
+        Dim eventRows As Integer = -1, eventLogRows As Integer = -1
+        Dim record As String = Nothing
+        WhenOpen(Of MachineViewExport)(
+            Sub(view)
+                For Each box As String In {"ucbOpen", "ucbRead", "ucbWrite", "ucbRename", "ucbDelete", "ucbSetSecurity", "ucbShowCreations", "ucbShowOpens",
+                                           "ucbShowFiles", "ucbShowFolders", "ucbShowSuccessful", "ucbShowDenied",
+                                           "ucbFixedDrives", "ucbRemovableDrives", "ucbCDDVDDrives", "ucbNetworkDrives", "cbAllComputers"}
+                    Ctl(Of Object)(view, box).Checked = True
+                Next
+                Ctl(Of RadioButton)(view, "rbPrevious").Checked = True
+                Ctl(Of ComboBox)(view, "comboPrevious").SelectedIndex = 0
+                ' Reads and what is on removable drives are left out, and the grid is read a record a page.
+                For Each box As String In {"ucbOpen", "ucbRead", "ucbRemovableDrives"}
+                    Ctl(Of Object)(view, box).Checked = False
+                Next
+                Ctl(Of Object)(view, "umePageSize").Value = 1
+                Click(view, "bnApply")
+                Application.DoEvents()
+                Dim grid = Ctl(Of Control)(view, "uAuditGrid")
+                files.AddRange(Column(grid, "Filename"))
+                eventRows = Ctl(Of Infragistics.Win.UltraWinDataSource.UltraDataSource)(view, "udsEvents").Rows.Count
+                eventLogRows = Ctl(Of Infragistics.Win.UltraWinDataSource.UltraDataSource)(view, "udsEventLogData").Rows.Count
+
+                WhenOpen(Of FileSureCSharp.Generic_Dialogs.FileAuditRecordDlg)(
+                    Sub(dlg) record = String.Join("|", AllControls(dlg).OfType(Of ListView)().First().Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text)))
+                Dim gridView As DataGridView = grid.Controls.OfType(Of DataGridView)().First()
+                GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(gridView, {New DataGridViewCellEventArgs(1, 1)})
+
+                For Each type As Integer In {1, 2, 3, 4}
+                    AnswerSaveAs(Path.Combine(folder, "export" & type), type)
+                    Click(view, "bnExport")
+                Next
+            End Sub)
+        Click(m_console, "bnViewExport")
+        CheckActions()
+
+        Assert.Equal({"/docs/budget.xls", "/docs/notes.txt"}, files.ToArray())
+        Assert.Equal(1, eventRows)
+        Assert.Equal(1, eventLogRows)
+        Assert.Equal({Environment.MachineName, "carol", "/docs/notes.txt", "/docs/old/notes.txt", "Rename"}, record.Split("|"c).Skip(1).Take(5).ToArray())
+        Assert.Equal({"export1.csv", "export2.xml", "export3.htm", "export4.xls"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray())
+        For Each export As String In Directory.GetFiles(folder, "export*.*[lv]")
+            Dim text As String = File.ReadAllText(export)
+            Assert.True(text.Contains("/docs/budget.xls") AndAlso text.Contains("/docs/notes.txt") AndAlso Not text.Contains("/docs/plan.doc") AndAlso Not text.Contains("/media/stick"), export)
+        Next
+        Using excel As New OfficeOpenXml.ExcelPackage(New FileInfo(Path.Combine(folder, "export4.xls")))
+            Dim sheet = excel.Workbook.Worksheets(1)
+            Assert.Equal(3, sheet.Dimension.End.Row)
+            Dim fileColumn As Integer = Enumerable.Range(1, sheet.Dimension.End.Column).First(Function(c) CStr(sheet.Cells(1, c).Value) = "fileName")
+            Assert.Equal({"/docs/budget.xls", "/docs/notes.txt"}, {sheet.Cells(2, fileColumn).Value, sheet.Cells(3, fileColumn).Value})
+        End Using
+    End Sub
+
+End Class
