@@ -177,7 +177,7 @@ namespace FileSureService
         {
             IEnumerable<string> users = m_audit.Load().Select(r => AuditStore.Field(r, "userName")).Where(u => u.Length > 0)
                 .Distinct(StringComparer.OrdinalIgnoreCase).OrderBy(u => u, StringComparer.OrdinalIgnoreCase);
-            File.WriteAllLines(file, users.Select(u => "UserName:" + u));
+            File.WriteAllLines(LocalPath(file), users.Select(u => "UserName:" + u));
         }
 
         /// <summary>Records in the event log and in Settings.txt (LicenseCode) that a licence was applied.</summary>

@@ -219,4 +219,53 @@ Public Class ViewDataJobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DebugViewReachesTheService()
+        ' SoxConsole opens it for Ctrl+Alt on View data (RunSliceDiceDlg), which Xvfb can't hold down.
+        Dim data As String = m_service.DataFolder
+        Dim settings As Func(Of String) = Function() File.ReadAllText(Path.Combine(data, "Settings.txt"))
+        Using dlg As New DebugDlg(Field(m_console, "iFileSureService").GetValue(m_console))
+            dlg.Show()
+            Assert.Equal("5", Ctl(Of Control)(dlg, "AuditingRecordCount").Text)
+            For Each button As String In {"StopProcessing", "StopFiltering"}
+                Click(dlg, button)
+            Next
+            Assert.Contains("Processing=False", settings())
+            Assert.Contains("Filtering=False", settings())
+            Click(dlg, "StartFiltering")
+            Assert.Contains("Filtering=True", settings())
+
+            ' Saved requests come back after new records arrived.
+            Click(dlg, "SaveRequests")
+            File.AppendAllText(Path.Combine(data, "AuditRecords.txt"), DateTimeOffset.UtcNow.ToUnixTimeSeconds() & vbTab & "PC9" & vbTab & "dave" & vbLf)
+            Click(dlg, "GetStats")
+            Assert.Equal("6", Ctl(Of Control)(dlg, "AuditingRecordCount").Text)
+            Click(dlg, "LoadRequests")
+            Click(dlg, "GetStats")
+            Assert.Equal("5", Ctl(Of Control)(dlg, "AuditingRecordCount").Text)
+
+            Click(dlg, "DumpMembership")
+            Assert.Equal({"UserName:alice", "UserName:bob", "UserName:carol"}, File.ReadAllLines(Path.Combine(data, "groups.txt")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StatusTabCountsTheAlertsMachinesJobsAndTodaysEvents()
+        Dim alert As New EmailAlert With {.m_machines = Environment.MachineName & ";" & Remote, .m_summaryName = "USB"}
+        alert.Save(FileSureConfiguration.GenerateAlertFileName())
+        alert = New EmailAlert With {.m_machines = "PC9", .m_bEnabled = False}
+        alert.Save(FileSureConfiguration.GenerateAlertFileName())
+        Dim job As New FileSureJob With {.m_jobName = "Weekly", .m_emailList = New List(Of String) From {"a@example.com", "B@example.com"}}
+        job.Save(FileSureConfiguration.GenerateJobFileName())
+        job = New FileSureJob With {.m_jobName = "Daily", .m_bEnabled = False, .m_emailList = New List(Of String) From {"c@example.com"}}
+        job.Save(Path.Combine(FileSureJobSet.JobsFolder, "Daily.job"))
+
+        Dim tasks = Ctl(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(m_console, "utbTasks")
+        tasks.SelectedTab = tasks.Tabs(2)
+        Dim counts = {"ulbTotalAlerts", "ulbActiveAlerts", "ulbMonitoredMachines", "ulbManagedMachines", "ulbTotalScheduledReports",
+                      "ulbActiveScheduledReports", "ulbScheduledReportsRecipients", "ulbEventsToday", "ulbDeniedEventsToday", "ulbSpoofedEventsToday"}
+        ' The enabled alert watches two machines; WS-02 is managed; the old record is not today's.
+        Assert.Equal({"2", "1", "2", "1", "2", "1", "2", "4", "1", "1"}, counts.Select(Function(c) Ctl(Of Control)(m_console, c).Text).ToArray())
+    End Sub
+
 End Class
