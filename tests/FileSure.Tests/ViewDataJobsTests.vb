@@ -77,7 +77,7 @@ Public Class ViewDataJobsTests
 
     ''' <summary>Throws what went wrong in the forms the timers of WhenOpen acted on.</summary>
     Private Shared Sub CheckActions()
-        If s_failure IsNot Nothing Then Throw New Exception("In a dialog: " & s_failure.Message, s_failure)
+        If s_failure IsNot Nothing Then Throw New Exception("In a dialog: " & s_failure.ToString(), s_failure)
     End Sub
 
     Private Shared Function Field(ByVal obj As Object, ByVal name As String) As FieldInfo
@@ -95,7 +95,8 @@ Public Class ViewDataJobsTests
     ''' <summary>A control of the form (or component, such as a menu item) by its field or control name.</summary>
     Private Shared Function Ctl(Of T)(ByVal form As Control, ByVal name As String) As T
         Dim found() As Control = form.Controls.Find(name, True)
-        If found.Length > 0 Then Return DirectCast(CObj(found(0)), T)
+        If found.Length > 0 AndAlso TypeOf found(0) Is T Then Return DirectCast(CObj(found(0)), T)
+        If found.Length > 0 Then Throw New InvalidCastException(name & " is a " & found(0).GetType().FullName)
         Return DirectCast(Field(form, name).GetValue(form), T)
     End Function
 
@@ -158,6 +159,23 @@ Public Class ViewDataJobsTests
     Private Shared Function Column(ByVal grid As Control, ByVal name As String) As String()
         Dim view As DataGridView = grid.Controls.OfType(Of DataGridView)().First()
         Return view.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(name).FormattedValue)).ToArray()
+    End Function
+
+    ''' <summary>Runs 004 JobProcessing on the job file, with the product's data folder and workstations in a registry store of its own.</summary>
+    Private Shared Function RunJobProcessing(ByVal jobFile As String) As String
+        Dim registry As String = Path.Combine(ServiceStandIn.NewTempFolder(), "registry")
+        Dim key As String = Directory.CreateDirectory(Path.Combine(registry, "LocalMachine", "software", "filesure")).FullName
+        File.WriteAllText(Path.Combine(key, "values.xml"), New XElement("values", Touched.Select(
+            Function(name) New XElement("value", New XAttribute("name", name), New XAttribute("type", "string"), FileSureConfiguration.GetStringValue(name, "")))).ToString())
+        Dim info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JobProcessing.exe") & """ """ & Path.GetFileName(jobFile) & """")
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        info.EnvironmentVariables("MONO_REGISTRY_PATH") = registry
+        Using process As Process = Process.Start(info)
+            Dim output As String = process.StandardOutput.ReadToEnd()
+            Assert.True(process.WaitForExit(60000))
+            Return output
+        End Using
     End Function
 
 #End Region
@@ -266,6 +284,49 @@ Public Class ViewDataJobsTests
                       "ulbActiveScheduledReports", "ulbScheduledReportsRecipients", "ulbEventsToday", "ulbDeniedEventsToday", "ulbSpoofedEventsToday"}
         ' The enabled alert watches two machines; WS-02 is managed; the old record is not today's.
         Assert.Equal({"2", "1", "2", "1", "2", "1", "2", "4", "1", "1"}, counts.Select(Function(c) Ctl(Of Control)(m_console, c).Text).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub RunAReportShowsTheRecordsInRangeAndSchedulesAJobThatJobProcessingRuns()
+        Dim output As String = ServiceStandIn.NewTempFolder()
+        Dim shown As New List(Of String)
+        Dim caption As String = Nothing
+        WhenOpen(Of FileSureCSharp.Report_dialogs.RunReportDlg)(
+            Sub(dlg)
+                Dim reports = Ctl(Of ComboBox)(dlg, "comboReports")
+                reports.SelectedItem = reports.Items.Cast(Of Object)().First(Function(r) r.ToString() = "Files touched by user")
+                Dim range = Ctl(Of ComboBox)(dlg, "comboQuickRange")
+                range.SelectedItem = range.Items.Cast(Of Object)().First(Function(r) r.ToString() = "Previous day")
+                Ctl(Of RadioButton)(dlg, "rbAllComputers").Checked = True
+                Click(dlg, "bnRunReport")
+                Dim viewer = Ctl(Of Microsoft.Reporting.WinForms.ReportViewer)(dlg, "rvTabular")
+                caption = viewer.LocalReport.DisplayName
+                shown.AddRange(viewer.Grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("userName").Value) & " " & CStr(r.Cells("fileName").Value)))
+
+                ' Schedule Recurring Reports: the job as run, to a folder, as CSV, on today's weekday.
+                WhenOpen(Of FileSureCSharp.Report_dialogs.EditJobDlg)(
+                    Sub(edit)
+                        Ctl(Of Control)(edit, "uteJobName").Text = "Daily files"
+                        Ctl(Of Control)(edit, "tbSaveToFolder").Text = output
+                        Ctl(Of RadioButton)(edit, "rbCSV").Checked = True
+                        Ctl(Of CheckBox)(edit, "cb" & Date.Today.DayOfWeek.ToString()).Checked = True
+                        Ctl(Of Button)(edit, "bnOK").PerformClick()
+                    End Sub)
+                Click(dlg, "ubnRecurringReport")
+            End Sub)
+        Click(m_console, "bnReports")
+        CheckActions()
+
+        Assert.Equal("TouchedFilesByUser", caption)
+        Assert.Equal({"alice /docs/plan.doc", "bob /docs/budget.xls", "bob /media/stick/budget.xls", "carol /docs/notes.txt"}, shown.ToArray())
+        Dim job As String = Directory.GetFiles(FileSureJobSet.JobsFolder, "*.job").Single()
+        Dim printed As String = RunJobProcessing(job)
+        Dim report As String = Directory.GetFiles(output).Single()
+        Assert.True(report.EndsWith(".csv"), printed)
+        Dim lines() As String = File.ReadAllLines(report)
+        Assert.Equal(5, lines.Length)
+        Assert.Contains(Remote, lines(3))
+        Assert.Contains("/media/stick/budget.xls", lines(3))
     End Sub
 
 End Class
