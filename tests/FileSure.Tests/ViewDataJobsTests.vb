@@ -329,4 +329,43 @@ Public Class ViewDataJobsTests
         Assert.Contains("/media/stick/budget.xls", lines(3))
     End Sub
 
+    <Fact>
+    Public Sub ScheduledReportsAddsEditsAndDeletesTheJobsThatFileSureJobSetReads()
+        Dim weekly As New FileSureJob With {.m_jobName = "Weekly", .m_reportPath = "TouchedFilesByUser.rdlc", .m_outputFolder = "/srv/reports"}
+        weekly.Save(FileSureConfiguration.GenerateJobFileName())
+        Dim listed As New List(Of String)
+        Dim editJob As Action(Of String, Boolean) =
+            Sub(name, enabled) WhenOpen(Of FileSureCSharp.Report_dialogs.EditJobDlg)(
+                Sub(edit)
+                    Ctl(Of Control)(edit, "uteJobName").Text = name
+                    Ctl(Of CheckBox)(edit, "cbEnabled").Checked = enabled
+                    If Ctl(Of Control)(edit, "tbSaveToFolder").Text = "" Then Ctl(Of Control)(edit, "tbSaveToFolder").Text = "/srv/usb"
+                    Ctl(Of Button)(edit, "bnOK").PerformClick()
+                End Sub)
+        WhenOpen(Of FileSureCSharp.Report_dialogs.ScheduleReportsDlg)(
+            Sub(dlg)
+                Dim jobs = Ctl(Of ListBox)(dlg, "lbJobs")
+                editJob("USB copies", True)
+                Click(dlg, "bnNew")
+                jobs.SelectedIndex = jobs.Items.Cast(Of Object)().ToList().FindIndex(Function(j) j.ToString() = "Weekly")
+                editJob("Weekly files", False)
+                Click(dlg, "bnEdit")
+                listed.AddRange(jobs.Items.Cast(Of Object)().Select(Function(j) j.ToString()))
+
+                jobs.SelectedIndex = 0
+                WhenOpen(Of Form)(Sub(box) AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick(),
+                                  Function(f) f.GetType().Name = "MessageBoxForm")
+                Click(dlg, "bnDelete")
+                listed.AddRange(jobs.Items.Cast(Of Object)().Select(Function(j) j.ToString()))
+            End Sub)
+        Click(m_console, "bnManageJobs")
+        CheckActions()
+
+        Assert.Equal({"USB copies", "Weekly files", "Weekly files"}, listed.ToArray())
+        Dim saved = New FileSureJobSet().GetJobs().Single()
+        Assert.Equal({"Weekly files", weekly.m_jobPath, "False", "/srv/reports"}, {saved.m_jobName, saved.m_jobPath, saved.m_bEnabled.ToString(), saved.m_outputFolder})
+        ' The status tab is counted again when the dialog closes.
+        Assert.Equal("1", Ctl(Of Control)(m_console, "ulbTotalScheduledReports").Text)
+    End Sub
+
 End Class
