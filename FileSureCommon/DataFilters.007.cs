@@ -32,7 +32,10 @@ namespace FileSureCommon
         public string BuildWhereClauseWithoutWhereKeyword()
         {
             var operations = new List<string>();
-            if (m_bShowOpens) operations.Add("majorFunction = 0");
+            // Creations and other opens split the opens; reads, writes and deletes are shown as they are.
+            if (m_bShowOpens && m_bShowCreations && m_bShowNonCreations) operations.Add("majorFunction = 0");
+            else if (m_bShowOpens && m_bShowCreations) operations.Add("(majorFunction = 0 and operationContext & 2 = 2)");
+            else if (m_bShowOpens && m_bShowNonCreations) operations.Add("(majorFunction = 0 and operationContext & 2 = 0)");
             if (m_bShowReads) operations.Add("(majorFunction = 0 and readAccess = 1)");
             if (m_bShowWrites) operations.Add("(majorFunction = 0 and writeAccess = 1)");
             if (m_bShowDeletes) operations.Add("(majorFunction = 0 and deleteAccess = 1)");
@@ -50,17 +53,12 @@ namespace FileSureCommon
             if (m_bShowFiles) kinds.Add("0");
             if (m_bShowFolders) kinds.Add("1");
 
-            if (operations.Count == 0 || drives.Count == 0 || kinds.Count == 0 || !(m_bShowCreations || m_bShowNonCreations))
+            if (operations.Count == 0 || drives.Count == 0 || kinds.Count == 0)
                 return "0";
 
-            string where = "(" + string.Join(" or ", operations.ToArray()) + ")"
+            return "(" + string.Join(" or ", operations.ToArray()) + ")"
                 + " and driveType in (" + string.Join(", ", drives.ToArray()) + ")"
                 + " and isDirectory in (" + string.Join(", ", kinds.ToArray()) + ")";
-            if (!m_bShowCreations)
-                where += " and operationContext & 2 = 0";
-            if (!m_bShowNonCreations)
-                where += " and operationContext & 2 = 2";
-            return where;
         }
     }
 }

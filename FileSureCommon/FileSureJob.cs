@@ -5,6 +5,7 @@ using System.Data.SQLite;
 using System.Globalization;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Text;
 using Microsoft.Reporting.WinForms;
 using Utility;
@@ -53,7 +54,8 @@ namespace FileSureCommon
         /// <summary>
         /// Reads a job file: one Name=Value line per setting (JobName, Enabled, IgnoreNoData, Report, ReportNameOverRide,
         /// ReportType, Schedule, RangeType, QuickDateRange, PreviousRangeType, PreviousAmount,
-        /// CustomRangeStart, CustomRangeEnd, Machines, Email, OutputFolder, UserFilter, SqlOverRide);
+        /// CustomRangeStart, CustomRangeEnd, Machines, Email, OutputFolder, UserFilter, SqlOverRide,
+        /// FileFilters, FolderFilters);
         /// blank lines and lines starting with # are skipped. Enum values are member names or numbers
         /// (flags joined with ','), lists are separated by ';', dates are yyyy-MM-dd HH:mm:ss.
         /// </summary>
@@ -94,6 +96,8 @@ namespace FileSureCommon
                     case "OutputFolder": job.m_outputFolder = value; break;
                     case "UserFilter": job.m_userFilter = value; break;
                     case "SqlOverRide": job.m_sqlOverRide = value; break;
+                    case "FileFilters": job.m_fileFilters = FiltersFromString(value); break;
+                    case "FolderFilters": job.m_folderFilters = FiltersFromString(value); break;
                     default: throw new InvalidDataException("Unknown job setting: " + line);
                 }
             }
@@ -103,6 +107,28 @@ namespace FileSureCommon
         private static List<string> SplitList(string value)
         {
             return value.Split(';').Select(s => s.Trim()).Where(s => s.Length > 0).ToList();
+        }
+
+        /// <summary>The records a customized report's filter shows: the names of its m_bShow flags that are set (Reads;Writes;FixedDrive...).</summary>
+        private static string FiltersToString(DataFilters filters)
+        {
+            return string.Join(";", ShowFlags().Where(f => (bool)f.GetValue(filters)).Select(f => f.Name.Substring("m_bShow".Length)));
+        }
+
+        private static DataFilters FiltersFromString(string value)
+        {
+            DataFilters filters = new DataFilters();
+            List<string> set = SplitList(value);
+            foreach (FieldInfo flag in ShowFlags())
+            {
+                flag.SetValue(filters, set.Contains(flag.Name.Substring("m_bShow".Length)));
+            }
+            return filters;
+        }
+
+        private static IEnumerable<FieldInfo> ShowFlags()
+        {
+            return typeof(DataFilters).GetFields(BindingFlags.Public | BindingFlags.Instance).Where(f => f.FieldType == typeof(bool) && f.Name.StartsWith("m_bShow"));
         }
 
         public void Save()
@@ -134,6 +160,8 @@ namespace FileSureCommon
             add("OutputFolder", m_outputFolder);
             add("UserFilter", m_userFilter);
             add("SqlOverRide", m_sqlOverRide);
+            add("FileFilters", FiltersToString(m_fileFilters));
+            add("FolderFilters", FiltersToString(m_folderFilters));
             File.WriteAllText(path, text.ToString());
             m_jobPath = path;
         }

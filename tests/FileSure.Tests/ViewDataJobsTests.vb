@@ -12,7 +12,7 @@ Public Class ViewDataJobsTests
     Implements IDisposable
 
     Private Const Remote As String = "WS-02"
-    Private Shared ReadOnly Touched() As String = {"DataPath", "SlaveMachines"}
+    Private Shared ReadOnly Touched() As String = {"DataPath", "SlaveMachines", "ReportsPath"}
     Private ReadOnly m_saved As New Dictionary(Of String, Object)
     Private ReadOnly m_service As ServiceStandIn
     Private ReadOnly m_console As SoxConsole
@@ -165,7 +165,7 @@ Public Class ViewDataJobsTests
     Private Shared Function RunJobProcessing(ByVal jobFile As String) As String
         Dim registry As String = Path.Combine(ServiceStandIn.NewTempFolder(), "registry")
         Dim key As String = Directory.CreateDirectory(Path.Combine(registry, "LocalMachine", "software", "filesure")).FullName
-        File.WriteAllText(Path.Combine(key, "values.xml"), New XElement("values", Touched.Select(
+        File.WriteAllText(Path.Combine(key, "values.xml"), New XElement("values", Touched.Where(Function(name) FileSureConfiguration.GetStringValue(name, "") <> "").Select(
             Function(name) New XElement("value", New XAttribute("name", name), New XAttribute("type", "string"), FileSureConfiguration.GetStringValue(name, "")))).ToString())
         Dim info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JobProcessing.exe") & """ """ & Path.GetFileName(jobFile) & """")
         info.UseShellExecute = False
@@ -366,6 +366,56 @@ Public Class ViewDataJobsTests
         Assert.Equal({"Weekly files", weekly.m_jobPath, "False", "/srv/reports"}, {saved.m_jobName, saved.m_jobPath, saved.m_bEnabled.ToString(), saved.m_outputFolder})
         ' The status tab is counted again when the dialog closes.
         Assert.Equal("1", Ctl(Of Control)(m_console, "ulbTotalScheduledReports").Text)
+    End Sub
+
+    <Fact>
+    Public Sub CustomizeAReportFiltersTheJobsRecordsByTheTickedOperationsAndDrives()
+        ' A report that allows customizing, beside the shipped ones.
+        Dim reports As String = ServiceStandIn.NewTempFolder()
+        Dim shipped As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "TouchedFilesByUser.rdlc"))
+        File.WriteAllText(Path.Combine(reports, "CustomFiles.rdlc"), shipped.Replace("Files touched by user", "Custom file report") _
+            .Replace("<Value>false</Value>", "<Value>true</Value>").Replace("ORDER BY userName, eventTime", "ORDER BY fileName"))
+        FileSureConfiguration.SetStringValue("ReportsPath", reports)
+        Dim output As String = ServiceStandIn.NewTempFolder()
+
+        WhenOpen(Of FileSureCSharp.Report_dialogs.ScheduleReportsDlg)(
+            Sub(dlg)
+                WhenOpen(Of FileSureCSharp.Report_dialogs.EditJobDlg)(
+                    Sub(edit)
+                        Ctl(Of ComboBox)(edit, "comboReports").SelectedIndex = 0
+                        ' Writes and renames of files on fixed drives; no folders.
+                        WhenOpen(Of FileSureCSharp.Report_dialogs.CustomizeReportDlg)(
+                            Sub(customize)
+                                For Each box As String In {"uceFileRead", "uceFileDeleted", "uceFileMoved", "uceFileCreated", "ucbFileRemovableDrives", "ucbFileCDDVDDrives",
+                                                           "ucbFileNetworkDrives", "uceFolderRenamed", "uceFolderDeleted", "uceFolderMoved", "uceFolderCreated"}
+                                    Ctl(Of Object)(customize, box).Checked = False
+                                Next
+                                For Each box As String In {"uceFileWrite", "uceFileRenames", "ucbFileFixedDrives"}
+                                    Ctl(Of Object)(customize, box).Checked = True
+                                Next
+                                Click(customize, "bnOK")
+                            End Sub)
+                        Assert.True(Ctl(Of Control)(edit, "ubnCustomize").Visible)
+                        Click(edit, "ubnCustomize")
+                        Ctl(Of Control)(edit, "uteJobName").Text = "Changed files"
+                        Ctl(Of Control)(edit, "tbSaveToFolder").Text = output
+                        Ctl(Of RadioButton)(edit, "rbCSV").Checked = True
+                        Ctl(Of Button)(edit, "bnOK").PerformClick()
+                    End Sub)
+                Click(dlg, "bnNew")
+            End Sub)
+        Click(m_console, "bnManageJobs")
+        CheckActions()
+
+        Dim job As String = Directory.GetFiles(FileSureJobSet.JobsFolder, "*.job").Single()
+        Dim printed As String = RunJobProcessing(job)
+        Dim lines() As String = File.ReadAllLines(Directory.GetFiles(output).Single())
+        Assert.Equal({"""bob"",""/docs/budget.xls"",""Write""", """carol"",""/docs/notes.txt"",""Rename"""},
+                     lines.Skip(1).Select(Function(l) String.Join(",", l.Split(","c).Where(Function(f, i) i = 0 OrElse i = 3 OrElse i = 4))).ToArray())
+        ' The ticks are kept with the job, for the next customizing.
+        Dim saved As FileSureJob = FileSureJob.Load(job)
+        Assert.Equal({False, True, True, True, False}, {saved.m_fileFilters.m_bShowReads, saved.m_fileFilters.m_bShowWrites, saved.m_fileFilters.m_bShowRenames,
+                                                        saved.m_fileFilters.m_bShowFixedDrive, saved.m_folderFilters.m_bShowRenames})
     End Sub
 
 End Class
