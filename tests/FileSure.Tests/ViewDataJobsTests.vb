@@ -418,4 +418,59 @@ Public Class ViewDataJobsTests
                                                         saved.m_fileFilters.m_bShowFixedDrive, saved.m_folderFilters.m_bShowRenames})
     End Sub
 
+    <Fact>
+    Public Sub SearchForTrendsPivotsTheRecordsAndDrillsIntoThem()
+        Dim counts As New Dictionary(Of String, Double)
+        Dim level2Users As New List(Of String)
+        Dim details As New List(Of String)
+        Dim previewed As String = Nothing
+        Dim excel As String = Path.Combine(ServiceStandIn.NewTempFolder(), "Level2.xls")
+        WhenOpen(Of FileSureCSharp.OLAP.OLAPMainDlg)(
+            Sub(dlg)
+                Ctl(Of Object)(dlg, "cbAllComputers").Checked = True
+                Ctl(Of RadioButton)(dlg, "rbPrevious").Checked = True
+                Ctl(Of Object)(dlg, "unePreviousNumber").Value = 1
+                Ctl(Of ComboBox)(dlg, "comboPrevious").SelectedIndex = 1
+                Click(dlg, "bnApply")
+                ' Users by file type (the last row and column are the totals).
+                Dim pivot = Ctl(Of DevExpress.XtraPivotGrid.PivotGridControl)(dlg, "pgcFileData")
+                Dim view As DataGridView = pivot.Grid
+                For row As Integer = 0 To pivot.Cells.RowCount - 2
+                    For column As Integer = 0 To pivot.Cells.ColumnCount - 2
+                        counts(CStr(view.Rows(row).Cells(0).FormattedValue) & " " & view.Columns(column + 1).HeaderText) = pivot.Cells.GetCellValue(column, row)
+                    Next
+                Next
+
+                ' Its pages can't be drawn here: CUPS has no printer.
+                WhenOpen(Of PrintPreviewDialog)(Sub(preview) previewed = preview.Document.DocumentName)
+                Click(dlg, "bnPrintSaveData")
+
+                ' bob's .xls files: on two kinds of drive, so two rows; the first row's record.
+                WhenOpen(Of FileSureCSharp.OLAP.DrillInLevel1Dlg)(
+                    Sub(level2)
+                        Dim grid = Ctl(Of Control)(level2, "ugLevel1Data")
+                        level2Users.AddRange(Column(grid, "Machine"))
+                        WhenOpen(Of FileSureCSharp.OLAP.DetailsDlg)(Sub(level3) details.AddRange(Column(Ctl(Of Control)(level3, "uAuditGrid"), "Filename")))
+                        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(
+                            grid.Controls.OfType(Of DataGridView)().First(), {New DataGridViewCellEventArgs(0, 0)})
+                        AnswerSaveAs(excel)
+                        Click(level2, "bnExportToExcel")
+                    End Sub)
+                pivot.PerformCellDoubleClick(1, 2)
+            End Sub)
+        Click(m_console, "bnResearch")
+        CheckActions()
+
+        Assert.Equal(1.0, counts("alice doc"))
+        Assert.Equal(2.0, counts("bob xls"))
+        Assert.Equal(1.0, counts("carol txt"))
+        Assert.Equal(4.0, counts.Values.Sum())
+        Assert.Equal("pgcFileData", previewed)
+        Assert.Equal({Remote, Remote}, level2Users.ToArray())
+        Assert.Single(details)
+        Using package As New OfficeOpenXml.ExcelPackage(New FileInfo(excel))
+            Assert.Equal(3, package.Workbook.Worksheets(1).Dimension.End.Row)
+        End Using
+    End Sub
+
 End Class
