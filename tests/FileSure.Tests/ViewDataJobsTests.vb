@@ -473,4 +473,27 @@ Public Class ViewDataJobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ConfigurationReportIsAPdfOfTheServiceSettingsAndEveryRule()
+        File.WriteAllLines(Path.Combine(m_service.DataFolder, "Settings.txt"), {"MasterMachineName=HQ-01", "PullFromMaster=True", "SyslogAddress=10.0.0.5", "FullAccessGroup=Auditors"})
+        Dim pdf As String = Path.Combine(ServiceStandIn.NewTempFolder(), "Configuration.pdf")
+        AnswerSaveAs(pdf)
+        Click(m_console, "ConfigurationReportToolStripMenuItem")
+        CheckActions()
+
+        Dim info As New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -")
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        Dim text As String
+        Using process As Process = Process.Start(info)
+            text = process.StandardOutput.ReadToEnd()
+            process.WaitForExit()
+        End Using
+        For Each expected As String In {"FileSure Configuration", "Computer name: " & Environment.MachineName, "Master name: HQ-01", "Pull rules and configuration: Yes",
+                                        "Broadcast to Syslog address: 10.0.0.5", "Full access: Auditors", "Block USB copies", "FilenameFilters: +*.xls",
+                                        "Misdirect notes", "RedirectTo: C:\decoy"}
+            Assert.Contains(expected, text)
+        Next
+    End Sub
+
 End Class
