@@ -496,4 +496,35 @@ Public Class ViewDataJobsTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub SummaryDefinedAndTestedShowsItsRowsAndIsSaved()
+        Const Query As String = "select count(*) total, userName from AuditRecords where eventTime > OldestRecordAge group by userName"
+        Dim sample As New List(Of String)
+        Dim listed As New List(Of String)
+        WhenOpen(Of FileSureCSharp.Summary_Dialogs.ManageSummariesDlg)(
+            Sub(dlg)
+                WhenOpen(Of FileSureCSharp.Summary_Dialogs.DefineEditSummary)(
+                    Sub(edit)
+                        Ctl(Of Control)(edit, "uteName").Text = "Users today"
+                        Ctl(Of Control)(edit, "uteSQL").Text = Query
+                        Ctl(Of Object)(edit, "uneDays").Value = 1
+                        Click(edit, "bnTestSQL")
+                        Dim grid = Ctl(Of Control)(edit, "ugSampleData")
+                        sample.AddRange(Column(grid, "total").Zip(Column(grid, "userName"), Function(n, u) n & " " & u))
+                        Click(edit, "bnOK")
+                    End Sub)
+                Click(dlg, "bnNew")
+                listed.AddRange(Ctl(Of ListView)(dlg, "lvSummaries").Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+            End Sub)
+        ' No button or menu item opens it (bnManageSummaries_Click has no Handles): called as a click would.
+        CallPrivate(m_console, "bnManageSummaries_Click", m_console, EventArgs.Empty)
+        CheckActions()
+
+        ' The test reads this machine's records of the day.
+        Assert.Equal({"1 alice", "1 carol"}, sample.ToArray())
+        Assert.Equal({"Users today"}, listed.ToArray())
+        Dim saved As SummaryConfig = SummaryConfig.LoadSummaryList().Single()
+        Assert.Equal({"Users today", Query, "1440", "True"}, {saved.m_summaryName, saved.m_SQLQuery, saved.m_AgeInMins.ToString(), saved.m_bEnabled.ToString()})
+    End Sub
+
 End Class
