@@ -13,7 +13,9 @@ Public Class ViewDataJobsTests
 
     Private Const Remote As String = "WS-02"
     Private Shared ReadOnly Touched() As String = {"DataPath", "SlaveMachines", "ReportsPath"}
-    Private ReadOnly m_saved As New Dictionary(Of String, Object)
+    Private ReadOnly m_saved As New Dictionary(Of String, Dictionary(Of String, Object))
+    Private ReadOnly m_consoleSettings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "FileSureConsole.cfg")
+    Private ReadOnly m_savedConsoleSettings() As Byte
     Private ReadOnly m_service As ServiceStandIn
     Private ReadOnly m_console As SoxConsole
 
@@ -22,15 +24,19 @@ Public Class ViewDataJobsTests
         ' of the process opened the registry already (the values touched are put back anyway).
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(ServiceStandIn.NewTempFolder(), "registry"))
         Environment.SetEnvironmentVariable("FILESURE_SERVICE_PORT", If(Environment.GetEnvironmentVariable("FILESURE_SERVICE_PORT"), "9180"))
+        ' An exception in a form's event is kept for the test, where Mono would show its exception dialog.
+        AddHandler Application.ThreadException, Sub(sender, e) If s_failure Is Nothing Then s_failure = e.Exception
     End Sub
 
     Public Sub New()
         s_failure = Nothing
-        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
-            For Each name As String In Touched
-                m_saved(name) = key.GetValue(name)
-            Next
-        End Using
+        ' The settings the product keeps (its keys and the data view's file) are put back after each test.
+        For Each key As RegistryKey In SettingsKeys()
+            Using key
+                m_saved(key.Name) = key.GetValueNames().ToDictionary(Function(n) n, Function(n) key.GetValue(n))
+            End Using
+        Next
+        If File.Exists(m_consoleSettings) Then m_savedConsoleSettings = File.ReadAllBytes(m_consoleSettings)
         ' An installed product's data folder, with the service's log folder.
         FileSureConfiguration.SetStringValue("DataPath", ServiceStandIn.NewTempFolder())
         Directory.CreateDirectory(FileSureConfiguration.GetLogPath())
@@ -64,14 +70,26 @@ Public Class ViewDataJobsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         m_console.Dispose()
         m_service.Dispose()
-        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
-            For Each name As String In Touched
-                If m_saved(name) Is Nothing Then key.DeleteValue(name, False) Else key.SetValue(name, m_saved(name))
-            Next
-        End Using
+        For Each key As RegistryKey In SettingsKeys()
+            Using key
+                Dim saved = m_saved(key.Name)
+                For Each name As String In key.GetValueNames().Where(Function(n) Not saved.ContainsKey(n))
+                    key.DeleteValue(name)
+                Next
+                For Each value In saved
+                    key.SetValue(value.Key, value.Value)
+                Next
+            End Using
+        Next
+        If m_savedConsoleSettings Is Nothing Then File.Delete(m_consoleSettings) Else File.WriteAllBytes(m_consoleSettings, m_savedConsoleSettings)
     End Sub
 
 #Region "Helpers"
+
+    ''' <summary>The product's settings: HKEY_LOCAL_MACHINE's and HKEY_CURRENT_USER's SOFTWARE\FileSure.</summary>
+    Private Shared Function SettingsKeys() As RegistryKey()
+        Return {FileSureConfiguration.GetFileSureKey(), Registry.CurrentUser.CreateSubKey(FileSureConfiguration.ProductKeyName())}
+    End Function
 
     Private Shared s_failure As Exception
 
@@ -420,10 +438,10 @@ Public Class ViewDataJobsTests
 
     <Fact>
     Public Sub SearchForTrendsPivotsTheRecordsAndDrillsIntoThem()
+        ' (Print preview needs a printer, which CUPS has none of here.)
         Dim counts As New Dictionary(Of String, Double)
         Dim level2Users As New List(Of String)
         Dim details As New List(Of String)
-        Dim previewed As String = Nothing
         Dim excel As String = Path.Combine(ServiceStandIn.NewTempFolder(), "Level2.xls")
         WhenOpen(Of FileSureCSharp.OLAP.OLAPMainDlg)(
             Sub(dlg)
@@ -440,10 +458,6 @@ Public Class ViewDataJobsTests
                         counts(CStr(view.Rows(row).Cells(0).FormattedValue) & " " & view.Columns(column + 1).HeaderText) = pivot.Cells.GetCellValue(column, row)
                     Next
                 Next
-
-                ' Its pages can't be drawn here: CUPS has no printer.
-                WhenOpen(Of PrintPreviewDialog)(Sub(preview) previewed = preview.Document.DocumentName)
-                Click(dlg, "bnPrintSaveData")
 
                 ' bob's .xls files: on two kinds of drive, so two rows; the first row's record.
                 WhenOpen(Of FileSureCSharp.OLAP.DrillInLevel1Dlg)(
@@ -465,7 +479,6 @@ Public Class ViewDataJobsTests
         Assert.Equal(2.0, counts("bob xls"))
         Assert.Equal(1.0, counts("carol txt"))
         Assert.Equal(4.0, counts.Values.Sum())
-        Assert.Equal("pgcFileData", previewed)
         Assert.Equal({Remote, Remote}, level2Users.ToArray())
         Assert.Single(details)
         Using package As New OfficeOpenXml.ExcelPackage(New FileInfo(excel))
@@ -525,6 +538,34 @@ Public Class ViewDataJobsTests
         Assert.Equal({"Users today"}, listed.ToArray())
         Dim saved As SummaryConfig = SummaryConfig.LoadSummaryList().Single()
         Assert.Equal({"Users today", Query, "1440", "True"}, {saved.m_summaryName, saved.m_SQLQuery, saved.m_AgeInMins.ToString(), saved.m_bEnabled.ToString()})
+    End Sub
+
+    <Fact>
+    Public Sub ViewDataRangeThatEndsBeforeItStartsIsNotQueried()
+        Dim before As Integer = -1, after As Integer = -1
+        Dim message As String = Nothing
+        WhenOpen(Of MachineViewExport)(
+            Sub(view)
+                Ctl(Of Object)(view, "cbAllComputers").Checked = True
+                Ctl(Of RadioButton)(view, "rbPrevious").Checked = True
+                Click(view, "bnApply")
+                Application.DoEvents()
+                before = Column(Ctl(Of Control)(view, "uAuditGrid"), "Filename").Length
+
+                Ctl(Of RadioButton)(view, "rbCustomRange").Checked = True
+                Ctl(Of DateTimePicker)(view, "dtpStartDate").Value = Date.Today
+                Ctl(Of DateTimePicker)(view, "dtpEndDate").Value = Date.Today.AddDays(-1)
+                Click(view, "bnApply")
+                Application.DoEvents()
+                after = Column(Ctl(Of Control)(view, "uAuditGrid"), "Filename").Length
+                message = Ctl(Of Control)(view, "lblExecutionHistoryDetails").Text
+            End Sub)
+        Click(m_console, "bnViewExport")
+        CheckActions()
+
+        Assert.True(before > 0)
+        Assert.Equal(before, after)
+        Assert.Equal("Recorded activity does not match the filters above.  Click the apply button.", message)
     End Sub
 
 End Class
