@@ -12,7 +12,8 @@ Public Class ViewDataJobsTests
     Implements IDisposable
 
     Private Const Remote As String = "WS-02"
-    Private Shared ReadOnly Touched() As String = {"DataPath", "SlaveMachines", "ReportsPath"}
+    '' <summary>The settings 004 JobProcessing is given when a test runs it.</summary>
+    Private Shared ReadOnly JobSettings() As String = {"DataPath", "SlaveMachines", "ReportsPath"}
     Private ReadOnly m_saved As New Dictionary(Of String, Dictionary(Of String, Object))
     Private ReadOnly m_consoleSettings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "FileSureConsole.cfg")
     Private ReadOnly m_savedConsoleSettings() As Byte
@@ -48,15 +49,19 @@ Public Class ViewDataJobsTests
         File.WriteAllText(Path.Combine(folder, "Rules.txt"), String.Join(vbLf,
             "[Rule]", "RuleName=Block USB copies", "Active=True", "NearlyUniqueId=1", "ResponseType=2", "AlertID=7", "DriveType=4", "FilenameFilters=+*.xls",
             "[Rule]", "RuleName=Misdirect notes", "Active=True", "NearlyUniqueId=2", "ResponseType=16", "AlertID=8", "RedirectTo=C:\decoy"))
-        File.WriteAllLines(Path.Combine(folder, "AuditRecords.txt"), {
-            "eventTime	machineName	userName	fileName	renameTo	operationName	majorFunction	readAccess	writeAccess	exeName	driveType	alertID",
-            (now - 40) & "	" & host & "	alice	/docs/plan.doc		Read	0	1	0	winword.exe	3	0",
-            (now - 30) & "	" & Remote & "	bob	/docs/budget.xls		Write	0	0	1	excel.exe	3	0",
-            (now - 20) & "	" & Remote & "	bob	/media/stick/budget.xls		Write	0	0	1	excel.exe	2	7",
-            (now - 10) & "	" & host & "	carol	/docs/notes.txt	/docs/old/notes.txt	Rename	6	0	0	notepad.exe	3	8",
-            (now - 4 * 86400) & "	" & host & "	alice	/docs/old.doc		Read	0	1	0	winword.exe	3	0"})
-        File.WriteAllLines(Path.Combine(folder, "SystemEvents.txt"), {"Machine	eventTime	category	eventText", host & "	" & (now - 50) & "	1	Backup failed"})
-        File.WriteAllLines(Path.Combine(folder, "EventLog.txt"), {"Machine	eventTime	eventType	source	eventID	eventText", Remote & "	" & (now - 50) & "	2	Disk	15	Disk nearly full"})
+        ' The records of the last minute on both machines (bob's second write on a removable drive,
+        ' matched by the deny rule; carol's rename by the misdirect rule) and one of four days ago.
+        Dim lines As Func(Of Object()(), String()) = Function(rows) rows.Select(Function(r) String.Join(vbTab, r)).ToArray()
+        File.WriteAllLines(Path.Combine(folder, "AuditRecords.txt"), lines({
+            New Object() {"eventTime", "machineName", "userName", "fileName", "renameTo", "operationName", "majorFunction", "readAccess", "writeAccess", "exeName", "driveType", "alertID"},
+            New Object() {now - 40, host, "alice", "/docs/plan.doc", "", "Read", 0, 1, 0, "winword.exe", 3, 0},
+            New Object() {now - 30, Remote, "bob", "/docs/budget.xls", "", "Write", 0, 0, 1, "excel.exe", 3, 0},
+            New Object() {now - 20, Remote, "bob", "/media/stick/budget.xls", "", "Write", 0, 0, 1, "excel.exe", 2, 7},
+            New Object() {now - 10, host, "carol", "/docs/notes.txt", "/docs/old/notes.txt", "Rename", 6, 0, 0, "notepad.exe", 3, 8},
+            New Object() {now - 4 * 86400, host, "alice", "/docs/old.doc", "", "Read", 0, 1, 0, "winword.exe", 3, 0}}))
+        File.WriteAllLines(Path.Combine(folder, "SystemEvents.txt"), lines({New Object() {"Machine", "eventTime", "category", "eventText"}, New Object() {host, now - 50, 1, "Backup failed"}}))
+        File.WriteAllLines(Path.Combine(folder, "EventLog.txt"), lines({New Object() {"Machine", "eventTime", "eventType", "source", "eventID", "eventText"},
+                                                                       New Object() {Remote, now - 50, 2, "Disk", 15, "Disk nearly full"}}))
         m_service = New ServiceStandIn(folder)
 
         ' As SoxConsole_Load leaves it after the licence gate: connected, and the service published.
@@ -183,7 +188,7 @@ Public Class ViewDataJobsTests
     Private Shared Function RunJobProcessing(ByVal jobFile As String) As String
         Dim registry As String = Path.Combine(ServiceStandIn.NewTempFolder(), "registry")
         Dim key As String = Directory.CreateDirectory(Path.Combine(registry, "LocalMachine", "software", "filesure")).FullName
-        File.WriteAllText(Path.Combine(key, "values.xml"), New XElement("values", Touched.Where(Function(name) FileSureConfiguration.GetStringValue(name, "") <> "").Select(
+        File.WriteAllText(Path.Combine(key, "values.xml"), New XElement("values", JobSettings.Where(Function(name) FileSureConfiguration.GetStringValue(name, "") <> "").Select(
             Function(name) New XElement("value", New XAttribute("name", name), New XAttribute("type", "string"), FileSureConfiguration.GetStringValue(name, "")))).ToString())
         Dim info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JobProcessing.exe") & """ """ & Path.GetFileName(jobFile) & """")
         info.UseShellExecute = False
@@ -440,7 +445,7 @@ Public Class ViewDataJobsTests
     Public Sub SearchForTrendsPivotsTheRecordsAndDrillsIntoThem()
         ' (Print preview needs a printer, which CUPS has none of here.)
         Dim counts As New Dictionary(Of String, Double)
-        Dim level2Users As New List(Of String)
+        Dim level2Machines As New List(Of String)
         Dim details As New List(Of String)
         Dim excel As String = Path.Combine(ServiceStandIn.NewTempFolder(), "Level2.xls")
         WhenOpen(Of FileSureCSharp.OLAP.OLAPMainDlg)(
@@ -463,7 +468,7 @@ Public Class ViewDataJobsTests
                 WhenOpen(Of FileSureCSharp.OLAP.DrillInLevel1Dlg)(
                     Sub(level2)
                         Dim grid = Ctl(Of Control)(level2, "ugLevel1Data")
-                        level2Users.AddRange(Column(grid, "Machine"))
+                        level2Machines.AddRange(Column(grid, "Machine"))
                         WhenOpen(Of FileSureCSharp.OLAP.DetailsDlg)(Sub(level3) details.AddRange(Column(Ctl(Of Control)(level3, "uAuditGrid"), "Filename")))
                         GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(
                             grid.Controls.OfType(Of DataGridView)().First(), {New DataGridViewCellEventArgs(0, 0)})
@@ -479,7 +484,7 @@ Public Class ViewDataJobsTests
         Assert.Equal(2.0, counts("bob xls"))
         Assert.Equal(1.0, counts("carol txt"))
         Assert.Equal(4.0, counts.Values.Sum())
-        Assert.Equal({Remote, Remote}, level2Users.ToArray())
+        Assert.Equal({Remote, Remote}, level2Machines.ToArray())
         Assert.Single(details)
         Using package As New OfficeOpenXml.ExcelPackage(New FileInfo(excel))
             Assert.Equal(3, package.Workbook.Worksheets(1).Dimension.End.Row)
