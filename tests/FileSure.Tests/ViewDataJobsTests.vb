@@ -12,7 +12,7 @@ Public Class ViewDataJobsTests
     Implements IDisposable
 
     Private Const Remote As String = "WS-02"
-    '' <summary>The settings 004 JobProcessing is given when a test runs it.</summary>
+    ''' <summary>The settings 004 JobProcessing is given when a test runs it.</summary>
     Private Shared ReadOnly JobSettings() As String = {"DataPath", "SlaveMachines", "ReportsPath"}
     Private ReadOnly m_saved As New Dictionary(Of String, Dictionary(Of String, Object))
     Private ReadOnly m_consoleSettings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "FileSureConsole.cfg")
@@ -286,7 +286,7 @@ Public Class ViewDataJobsTests
             Assert.Equal("5", Ctl(Of Control)(dlg, "AuditingRecordCount").Text)
 
             Click(dlg, "DumpMembership")
-            Assert.Equal({"UserName:alice", "UserName:bob", "UserName:carol"}, File.ReadAllLines(Path.Combine(data, "groups.txt")))
+            Assert.Equal({"Group membership", "UserName:alice", "UserName:bob", "UserName:carol"}, File.ReadAllLines(Path.Combine(data, "groups.txt")))
         End Using
     End Sub
 
