@@ -105,6 +105,8 @@ Public Class ConsoleTests
             tasks.SelectedTab = tasks.Tabs(2)
             Assert.Equal("2", Find(Of Control)(console, "ulbEventsToday").Text)
             Assert.Equal("1", Find(Of Control)(console, "ulbDeniedEventsToday").Text)
+            ' The pipe's reader thread ends here: one left running can hang the unloading of the tests' domain under Mono.
+            CallPrivate(console, "StopMonitoring")
             console.Dispose()
         End Using
     End Sub

@@ -87,6 +87,14 @@ Public Class RuleJobsTests
         Return console
     End Function
 
+    ''' <summary>Disposes the console and ends its message thread (which its FormClosed would stop), so that no thread outlives the test.</summary>
+    Private Shared Sub CloseConsole(ByVal console As SoxConsole)
+        Dim messages As Utility.RALRAREXThreadManagment = DirectCast(console.GetType().GetField("GetMessagesThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(console), Utility.RALRAREXThreadManagment)
+        messages.Stop()
+        messages.m_thread.Join()
+        console.Dispose()
+    End Sub
+
     Private Shared Function Connect() As IFileSureService
         Dim err As String = ""
         Return Helper.ConnectToService("127.0.0.1", err)
@@ -274,7 +282,7 @@ Public Class RuleJobsTests
                 Assert.Equal({"CORP\fin*", "CORP\old*"}, {key.GetValue(" 0"), key.GetValue(" 1")})
             End Using
             Assert.Contains("Auditing rule - Finance reads", Find(Of CheckedListBox)(console, "clbRulesList").Items.Cast(Of Object)().Select(Function(i) i.ToString()))
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -302,7 +310,7 @@ Public Class RuleJobsTests
             Assert.Equal({"Blank Rule names are not allowed.  Please try again.", "A rule must have at least one file name filter. Please try again."}, messages.ToArray())
             Assert.Equal({3, 3, 3}, counts.Concat({Connect().GetLocalRuleCount()}).ToArray())
             Assert.DoesNotContain("No files", File.ReadAllText(Path.Combine(service.DataFolder, "Rules.txt")))
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -346,7 +354,7 @@ Public Class RuleJobsTests
             Dim rule As IFileSureRule = LocalRule("No USB copies")
             Assert.Equal(New Object() {2UI, 2UI Or 128UI, 1UI, 2UI}, New Object() {rule.ResponseType, rule.Operations, rule.DriveType, rule.RuleLocation})
             Assert.Contains("Deny rule - No USB copies", RuleList(console).Items.Cast(Of Object)().Select(Function(i) i.ToString()))
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -379,7 +387,7 @@ Public Class RuleJobsTests
             GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 2, 40, 4, 0)})
             Assert.Equal("edited twice", LocalRule("Watch documents").Comment)
             Assert.Contains("Comment=edited twice", File.ReadAllText(Path.Combine(service.DataFolder, "Rules.txt")))
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -433,7 +441,7 @@ Public Class RuleJobsTests
             Assert.Equal("Payroll vault", editorName)
             vault = LocalRule("Payroll vault")
             Assert.Equal(New Object() {"payroll staff only", 34UI, "CORP\*"}, New Object() {vault.Comment, vault.ResponseType, vault.GetUsernameFilter(0, include)})
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -458,7 +466,7 @@ Public Class RuleJobsTests
             Assert.False(okEnabled)
             ' Nothing was committed: the service did not save its rules.
             Assert.False(File.Exists(Path.Combine(service.DataFolder, "Rules.txt")))
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -495,7 +503,7 @@ Public Class RuleJobsTests
                 Assert.Equal({"*\*.fs11a", "*\*.fs11b"}, Enumerable.Range(0, rule.GetFilenameFilterCount()).Select(Function(i) rule.GetFilenameFilter(i, include)).OrderBy(Function(f) f).ToArray())
                 Assert.Equal("*", rule.GetUsernameFilter(0, include))
                 Assert.Equal(New Object() {True, 1UI, 935UI}, New Object() {rule.Active, rule.ResponseType, rule.Operations})
-                console.Dispose()
+                CloseConsole(console)
             End Using
         Finally
             For Each ext As String In types
@@ -522,7 +530,7 @@ Public Class RuleJobsTests
             Assert.Equal("Are you sure that you want to turn the ""Watch documents"" rule off?", messages(1))
             Assert.False(LocalRule("Watch documents").Active)
             Assert.Contains("Active=False", File.ReadAllText(Path.Combine(service.DataFolder, "Rules.txt")).Split({"[Rule]"}, StringSplitOptions.None)(1))
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -538,7 +546,7 @@ Public Class RuleJobsTests
             Assert.Equal({"Decoy shares", "Payroll vault"}, RuleNames())
             Assert.DoesNotContain("Watch documents", File.ReadAllText(Path.Combine(service.DataFolder, "Rules.txt")))
             Assert.Equal(2, RuleList(console).Items.Count)
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -568,7 +576,7 @@ Public Class RuleJobsTests
             Dim description() As String = File.ReadAllLines(Path.Combine(folder, "watch.txt"))
             Assert.Equal("Rule: Watch documents", description(0))
             Assert.Contains("FilenameFilters: +C:\Docs\*", description)
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -604,7 +612,7 @@ Public Class RuleJobsTests
             Assert.Single(lines)
             Assert.EndsWith(" CORP\ann FILE_READ" & vbTab & "C:\Docs\plan.doc", lines(0))
             Assert.False(LocalRule("Watch documents").MatchLogging)
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -674,7 +682,7 @@ Public Class RuleJobsTests
             Assert.Equal(1048576L, size)
             Assert.Equal({"C:\Docs\*", "C:\Docs\Temp\*"}, Enumerable.Range(0, rule.GetFilenameFilterCount()).Select(Function(i) rule.GetFilenameFilter(i, include)).ToArray())
             Assert.False(include)
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 
@@ -700,7 +708,7 @@ Public Class RuleJobsTests
             Dim saved As New DataSet()
             saved.ReadXml(New StringReader(Connect().EventLogMonitorFiltersXML))
             Assert.Equal({"System", "Security"}, saved.Tables("Filter").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Log"))).ToArray())
-            console.Dispose()
+            CloseConsole(console)
         End Using
     End Sub
 End Class
