@@ -281,7 +281,7 @@ Public Class RuleJobsTests
             Using key As RegistryKey = FileSureConfiguration.GetFileSureKey().OpenSubKey("UsernameFilters")
                 Assert.Equal({"CORP\fin*", "CORP\old*"}, {key.GetValue(" 0"), key.GetValue(" 1")})
             End Using
-            Assert.Contains("Auditing rule - Finance reads", Find(Of CheckedListBox)(console, "clbRulesList").Items.Cast(Of Object)().Select(Function(i) i.ToString()))
+            Assert.Contains("Auditing rule - Finance reads", RuleList(console).Items.Cast(Of Object)().Select(Function(i) i.ToString()))
             CloseConsole(console)
         End Using
     End Sub
