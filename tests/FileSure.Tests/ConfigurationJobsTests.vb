@@ -18,6 +18,7 @@ Public Class ConfigurationJobsTests
         "InstallHelperServer", "TitleBarAddition", "SMTPServer", "SMTPPort", "SMTPFrom", "SMTPUser", "SMTPPassword", "SMTPDomain", "SMTPUseSSL"}
     Private ReadOnly m_settings As New Dictionary(Of String, Object)
     Private ReadOnly m_dataPath As String = ServiceStandIn.NewTempFolder()
+    Private Shared ReadOnly m_timers As New List(Of Timer)
 
     Shared Sub New()
         ' The product's settings (HKEY_LOCAL_MACHINE) go to a registry store of these tests' own,
@@ -35,9 +36,20 @@ Public Class ConfigurationJobsTests
             Next
             key.SetValue("DataPath", m_dataPath)
         End Using
+        ' A modal loop of the test's own takes a quit that an Application.Exit of an earlier test left
+        ' for the thread's next modal loop (under Mono it would end one of the dialogs below at once).
+        Using form As New Form With {.ShowInTaskbar = False}
+            WhenOpen(Of Form)(Nothing, Function(f) f Is form)
+            form.ShowDialog()
+        End Using
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The answers a test waits for end with it.
+        For Each timer As Timer In m_timers
+            timer.Dispose()
+        Next
+        m_timers.Clear()
         Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
             For Each name As String In SettingsTouched
                 If m_settings(name) Is Nothing Then
@@ -123,6 +135,7 @@ Public Class ConfigurationJobsTests
     ''' </summary>
     Private Shared Sub WhenOpen(Of T As Form)(ByVal act As Action(Of T), Optional ByVal filter As Func(Of T, Boolean) = Nothing)
         Dim timer As New Timer With {.Interval = 100}
+        m_timers.Add(timer)
         Dim giveUp As DateTime = DateTime.Now.AddSeconds(30)
         AddHandler timer.Tick,
             Sub()
