@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Runtime.CompilerServices;
 using Utility;
 
 namespace EnterpriseMonitor
@@ -39,11 +40,15 @@ namespace EnterpriseMonitor
             
         }
 
+        // The live feed and the catch-up thread can both offer the newest message; it is counted once.
+        [MethodImpl(MethodImplOptions.Synchronized)]
         public bool NewMessage(Dictionary<string, string> dic, int index)
         {
             // The high-water mark records every index offered, matched or not, so it shows how far
             // the source list has been scanned.
             m_highWater = index;
+            if (m_indexes != null && m_indexes.Count > 0 && m_indexes[m_indexes.Count - 1] == index)
+                return true;
             if (DataFilter.Compare(dic))
             {
                 if (m_indexes == null)

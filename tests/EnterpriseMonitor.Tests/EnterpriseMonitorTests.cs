@@ -295,7 +295,12 @@ namespace Tests
                 "2024-05-01 10:00:00|C:\\c.txt|Read|bob|PC1|x.exe|Fixed|2||R|0|0",
             };
             for (int i = 0; i < texts.Length; i++)
-                fm.NewMessage(new RALRAREXFileMessage(new BSSysLogMessage(DateTime.Now, 13, "pc", texts[i])).ToDict(), i);
+            {
+                // Offered twice, as the live feed and the catch-up thread can both do.
+                var message = new RALRAREXFileMessage(new BSSysLogMessage(DateTime.Now, 13, "pc", texts[i])).ToDict();
+                fm.NewMessage(message, i);
+                fm.NewMessage(message, i);
+            }
 
             Assert.Equal(new[] { 0, 1 }, fm.ItemIndexes);
             Assert.Equal(2, fm.HiWaterMark);
