@@ -619,7 +619,7 @@ Public Class RuleJobsTests
     <Fact>
     Public Sub SignatureSizeAndFilterListEditorsFillTheRuleDialog()
         Using service As ServiceStandIn = StartService()
-            File.WriteAllText(Path.Combine(service.DataFolder, "Login.txt"), "Domain=CORP" & vbLf & "User=admin" & vbLf & "RefreshRate=3600")
+            File.WriteAllText(Path.Combine(service.DataFolder, "Login.txt"), "Domain=CORP" & vbLf & "User=admin" & vbLf & "RefreshRate=0")
             File.WriteAllText(Path.Combine(service.DataFolder, "AuditRecords.txt"), "eventTime" & vbTab & "userName" & vbLf & "1" & vbTab & "finance1" & vbLf & "1" & vbTab & "bob" & vbLf & "1" & vbTab & "finance2" & vbLf)
             Dim console As SoxConsole = OpenConsole()
             SelectRule(console, "Watch documents")
