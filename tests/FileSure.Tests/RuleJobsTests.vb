@@ -14,6 +14,7 @@ Public Class RuleJobsTests
     Private ReadOnly m_history As New Dictionary(Of String, Dictionary(Of String, Object))
     Private ReadOnly m_dataPath As Object
     Private Shared ReadOnly s_shown As New List(Of Form)
+    Private Shared ReadOnly s_timers As New List(Of Timer)
 
     Private Const Rules As String =
         "[Rule]" & vbLf & "RuleName=Watch documents" & vbLf & "Active=True" & vbLf & "NearlyUniqueId=1" & vbLf & "AlertID=1" & vbLf & "ResponseType=1" & vbLf &
@@ -40,6 +41,13 @@ Public Class RuleJobsTests
             Next
             key.SetValue("DataPath", ServiceStandIn.NewTempFolder())
         End Using
+        ' A modal loop of the test's own takes a quit that an Application.Exit of an earlier test left
+        ' for the thread's next modal loop (under Mono it would end the test's first dialog at once).
+        Using form As New Form With {.ShowInTaskbar = False}, closer As New Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub() form.Close()
+            closer.Start()
+            form.ShowDialog()
+        End Using
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -48,6 +56,11 @@ Public Class RuleJobsTests
             form.Dispose()
         Next
         s_shown.Clear()
+        ' The answers a test waited for in vain end with it.
+        For Each timer As Timer In s_timers
+            timer.Dispose()
+        Next
+        s_timers.Clear()
         Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
             If m_dataPath Is Nothing Then key.DeleteValue("DataPath", False) Else key.SetValue("DataPath", m_dataPath)
             For Each name As String In HistoryKeys
@@ -187,6 +200,7 @@ Public Class RuleJobsTests
     ''' </summary>
     Private Shared Sub WhenOpen(Of T As Form)(ByVal act As Action(Of T), Optional ByVal filter As Func(Of T, Boolean) = Nothing)
         Dim timer As New Timer With {.Interval = 100}
+        s_timers.Add(timer)
         Dim giveUp As DateTime = DateTime.Now.AddSeconds(20)
         AddHandler timer.Tick,
             Sub()
