@@ -65,6 +65,8 @@ Public Class ConsoleTests
                 ' Under Mono the Application.Exit that follows Exit has disposed the form by the time Show raises Shown.
             End Try
             timer.Dispose()
+            ' The quit that Application.Exit posted is taken off the queue, else it would end the next test's first modal loop.
+            Application.DoEvents()
 
             Assert.True(reminderShown)
             Assert.False(continueEnabled)

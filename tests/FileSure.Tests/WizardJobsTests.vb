@@ -20,6 +20,7 @@ Public Class WizardJobsTests
     Private ReadOnly m_console As SoxConsole
     Private ReadOnly m_timers As New List(Of Timer)
     Private ReadOnly m_failures As New List(Of String)
+    Private ReadOnly m_groupMembership As Dictionary(Of String, ArrayList) = SoxCommon.gFileSureContext.m_dGroupMembership
 
     Shared Sub New()
         ' The product's settings and file types go to a registry store of these tests' own, unless the
@@ -56,6 +57,8 @@ Public Class WizardJobsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         m_console.Dispose()
         m_service.Dispose()
+        ' The group membership loaded here is not left for the next test to take as fresh.
+        SoxCommon.gFileSureContext.m_dGroupMembership = m_groupMembership
         Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
             For Each name As String In SettingsTouched
                 If m_settings(name) Is Nothing Then
