@@ -65,6 +65,8 @@ Public Class ConsoleTests
                 ' Under Mono the Application.Exit that follows Exit has disposed the form by the time Show raises Shown.
             End Try
             timer.Dispose()
+            ' The quit message Application.Exit posted is taken here, not by the next test's first dialog.
+            Application.DoEvents()
 
             Assert.True(reminderShown)
             Assert.False(continueEnabled)

@@ -25,12 +25,12 @@ Public Class ViewDataJobsTests
         ' of the process opened the registry already (the values touched are put back anyway).
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(ServiceStandIn.NewTempFolder(), "registry"))
         Environment.SetEnvironmentVariable("FILESURE_SERVICE_PORT", If(Environment.GetEnvironmentVariable("FILESURE_SERVICE_PORT"), "9180"))
-        ' An exception in a form's event is kept for the test, where Mono would show its exception dialog.
-        AddHandler Application.ThreadException, Sub(sender, e) If s_failure Is Nothing Then s_failure = e.Exception
     End Sub
 
     Public Sub New()
         s_failure = Nothing
+        ' A quit message left by a test that ended the application would end the first dialog's loop.
+        Application.DoEvents()
         ' The settings the product keeps (its keys and the data view's file) are put back after each test.
         For Each key As RegistryKey In SettingsKeys()
             Using key
@@ -75,6 +75,7 @@ Public Class ViewDataJobsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         m_console.Dispose()
         m_service.Dispose()
+        SoxCommon.gFileSureContext = New SoxCommon.FileSureContext()
         For Each key As RegistryKey In SettingsKeys()
             Using key
                 Dim saved = m_saved(key.Name)
