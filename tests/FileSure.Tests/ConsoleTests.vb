@@ -105,6 +105,9 @@ Public Class ConsoleTests
             tasks.SelectedTab = tasks.Tabs(2)
             Assert.Equal("2", Find(Of Control)(console, "ulbEventsToday").Text)
             Assert.Equal("1", Find(Of Control)(console, "ulbDeniedEventsToday").Text)
+            ' The drop-down started the real-time pipe's reader, which FormClosed stops (Mono's unload of
+            ' the tests' domain can wait on it for ever).
+            CallPrivate(console, "StopMonitoring")
             console.Dispose()
         End Using
     End Sub
