@@ -105,8 +105,7 @@ Public Class ConsoleTests
             tasks.SelectedTab = tasks.Tabs(2)
             Assert.Equal("2", Find(Of Control)(console, "ulbEventsToday").Text)
             Assert.Equal("1", Find(Of Control)(console, "ulbDeniedEventsToday").Text)
-            ' The drop-down started the real-time pipe's reader, which FormClosed stops (Mono's unload of
-            ' the tests' domain can wait on it for ever).
+            ' The pipe's reader thread ends here: one left running can hang the unloading of the tests' domain under Mono.
             CallPrivate(console, "StopMonitoring")
             console.Dispose()
         End Using
