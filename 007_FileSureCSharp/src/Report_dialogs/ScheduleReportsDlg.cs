@@ -32,22 +32,10 @@ namespace FileSureCSharp.Report_dialogs
             }
         }
 
-        /// <summary>The jobs of the jobs folder; a file that can't be read is logged and left out.</summary>
+        /// <summary>The jobs of the jobs folder (FileSureJobSet.GetJobs), by name.</summary>
         public static List<FileSureJob> LoadJobs()
         {
-            var jobs = new List<FileSureJob>();
-            Directory.CreateDirectory(FileSureJobSet.JobsFolder);
-            foreach (string file in Directory.GetFiles(FileSureJobSet.JobsFolder, "*" + FileSureJobSet.JobExtension))
-            {
-                try
-                {
-                    jobs.Add(FileSureJob.Load(file));
-                }
-                catch (Exception e)
-                {
-                    RALRAREXLog.Error(e);
-                }
-            }
+            List<FileSureJob> jobs = new FileSureJobSet().GetJobs();
             jobs.Sort((a, b) => string.Compare(a.m_jobName, b.m_jobName, StringComparison.OrdinalIgnoreCase));
             return jobs;
         }
