@@ -16,12 +16,10 @@ namespace FileSureCSharp.Wizards
     /// </summary>
     public class DLPExporter
     {
-        private Form m_owner;
         private ExportToMDBWizard m_wizard;
 
         public DLPExporter(Form owner, ExportToMDBWizard wizard)
         {
-            m_owner = owner;
             m_wizard = wizard;
         }
 
