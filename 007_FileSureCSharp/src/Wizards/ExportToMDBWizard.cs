@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using FileSureCommon;
 using FileSureInterface;
-using Utility;
 using Log = Utility.RALRAREXLog.Log;
 
 namespace FileSureCSharp.Wizards

@@ -1,7 +1,6 @@
 using System;
 using System.Windows.Forms;
 using FileSureInterface;
-using Utility;
 using Log = Utility.RALRAREXLog.Log;
 
 namespace FileSureCSharp.Wizards

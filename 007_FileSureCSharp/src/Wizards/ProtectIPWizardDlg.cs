@@ -1,8 +1,6 @@
 using System;
-using System.IO;
 using System.Windows.Forms;
 using FileSureInterface;
-using Utility;
 using Log = Utility.RALRAREXLog.Log;
 
 namespace FileSureCSharp.Wizards

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
 using FileSureInterface;
-using Utility;
 using Log = Utility.RALRAREXLog.Log;
 
 namespace FileSureCSharp.Wizards
