@@ -2,30 +2,15 @@
 // its data folder (Name=Value lines: Domain, User, Password, RefreshRate, DontLoadGroups, SecurityDomain).
 using System;
 using System.Collections.Generic;
-using System.IO;
 
 namespace FileSureService
 {
     public partial class ServiceObject
     {
-        public string LoginFile
-        {
-            get { return Path.Combine(m_dataFolder, "Login.txt"); }
-        }
-
         /// <summary>The credentials of Login.txt; blank ones (0, false) when it does not exist.</summary>
         public void GetLoginInformation(ref string domain, ref string userName, ref string password, ref int refreshRateSeconds, ref bool dontLoadGroups, ref string securityDomain)
         {
-            var values = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
-            if (File.Exists(LoginFile))
-            {
-                foreach (string line in File.ReadAllLines(LoginFile))
-                {
-                    int equals = line.IndexOf('=');
-                    if (equals > 0 && !line.TrimStart().StartsWith("#"))
-                        values[line.Substring(0, equals).Trim()] = line.Substring(equals + 1).Trim();
-                }
-            }
+            Dictionary<string, string> values = ReadValues("Login.txt");
             Func<string, string> value = name => values.TryGetValue(name, out string v) ? v : "";
             domain = value("Domain");
             userName = value("User");
