@@ -43,9 +43,12 @@ namespace FileSureService
             File.WriteAllLines(DataFile(name), values.Select(v => v.Key + "=" + v.Value));
         }
 
+        /// <summary>Settings.txt: one Name=Value line per setting a client gave; "" for a setting it has no line for.</summary>
         private string Setting(string name)
         {
-            return ReadSetting(name) ?? "";
+            string file = DataFile("Settings.txt");
+            string line = File.Exists(file) ? File.ReadAllLines(file).LastOrDefault(l => l.StartsWith(name + "=")) : null;
+            return line == null ? "" : line.Substring(name.Length + 1);
         }
 
         private int IntSetting(string name)

@@ -19,11 +19,6 @@ namespace FileSureService
         private readonly object m_realTimeLock = new object();
         private int m_realTimeSent;
 
-        public string SettingsFile
-        {
-            get { return Path.Combine(m_dataFolder, "Settings.txt"); }
-        }
-
         /// <summary>Every audit record is an inspected operation.</summary>
         public long GetRawRequestCount()
         {
@@ -57,27 +52,8 @@ namespace FileSureService
 
         public bool AllowServiceToStopped
         {
-            get { return ReadSetting("AllowServiceToStopped") == bool.TrueString; }
-            set { WriteSetting("AllowServiceToStopped", value.ToString()); }
-        }
-
-        /// <summary>Settings.txt: one Name=Value line per setting a client gave.</summary>
-        private string ReadSetting(string name)
-        {
-            if (!File.Exists(SettingsFile))
-                return null;
-            string line = File.ReadAllLines(SettingsFile).LastOrDefault(l => l.StartsWith(name + "="));
-            return line == null ? null : line.Substring(name.Length + 1);
-        }
-
-        private void WriteSetting(string name, string value)
-        {
-            lock (m_realTimeLock)
-            {
-                var lines = File.Exists(SettingsFile) ? File.ReadAllLines(SettingsFile).Where(l => !l.StartsWith(name + "=")).ToList() : new List<string>();
-                lines.Add(name + "=" + value);
-                File.WriteAllLines(SettingsFile, lines);
-            }
+            get { return Setting("AllowServiceToStopped") == bool.TrueString; }
+            set { SetSetting("AllowServiceToStopped", value); }
         }
 
         /// <summary>
