@@ -42,10 +42,9 @@ namespace FileSureService
         /// <summary>Tables 0 AuditRecords, 1 SystemEvents and 2 EventLog, from start to end (local time) of the machines.</summary>
         public DataSet Select(DateTime start, DateTime end, string[] machines)
         {
-            var wanted = new HashSet<string>(machines.Select(m => m.Trim()).Where(m => m.Length > 0), StringComparer.OrdinalIgnoreCase);
             var audit = NewTable("AuditRecords", new[] { new[] { "rowId", "INTEGER" } }.Concat(AuditStore.Columns).ToArray());
             int rowId = 0;
-            foreach (var record in m_audit.Select(start, end, wanted))
+            foreach (var record in m_audit.Select(start, end, machines))
             {
                 record["rowId"] = (++rowId).ToString(CultureInfo.InvariantCulture);
                 AddRow(audit, record);
@@ -53,8 +52,8 @@ namespace FileSureService
 
             var result = new DataSet("Activity");
             result.Tables.Add(audit);
-            result.Tables.Add(Load("SystemEvents", SystemEventColumns, start, end, wanted));
-            result.Tables.Add(Load("EventLog", EventLogColumns, start, end, wanted));
+            result.Tables.Add(Load("SystemEvents", SystemEventColumns, start, end, machines));
+            result.Tables.Add(Load("EventLog", EventLogColumns, start, end, machines));
             return result;
         }
 
@@ -81,15 +80,16 @@ namespace FileSureService
         /// The records of NAME.txt from start to end of the machines: a header line naming columns, then
         /// one record per line, tab-separated, as in AuditRecords.txt. A missing file is no records.
         /// </summary>
-        private DataTable Load(string name, string[][] columns, DateTime start, DateTime end, HashSet<string> machines)
+        public List<Dictionary<string, string>> Records(string name, DateTime start, DateTime end, IEnumerable<string> machines)
+        {
+            return AuditStore.Select(Path.Combine(m_dataFolder, name + ".txt"), "Machine", start, end, machines);
+        }
+
+        private DataTable Load(string name, string[][] columns, DateTime start, DateTime end, IEnumerable<string> machines)
         {
             DataTable table = NewTable(name, columns);
-            foreach (Dictionary<string, string> record in AuditStore.ReadRecords(Path.Combine(m_dataFolder, name + ".txt")))
-            {
-                DateTime time = AuditStore.EventTime(record);
-                if (time >= start && time <= end && (machines.Count == 0 || machines.Contains(AuditStore.Field(record, "Machine"))))
-                    AddRow(table, record);
-            }
+            foreach (Dictionary<string, string> record in Records(name, start, end, machines))
+                AddRow(table, record);
             return table;
         }
     }

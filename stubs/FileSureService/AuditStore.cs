@@ -84,11 +84,17 @@ namespace FileSureService
         /// <summary>The records from start to end (local time) of the given machines (all, when machines is empty).</summary>
         public List<Dictionary<string, string>> Select(DateTime start, DateTime end, IEnumerable<string> machines)
         {
+            return Select(m_file, "machineName", start, end, machines);
+        }
+
+        /// <summary>The records of a data file (see ReadRecords) from start to end (local time) whose column machineColumn names one of the machines (all, when machines is empty).</summary>
+        public static List<Dictionary<string, string>> Select(string file, string machineColumn, DateTime start, DateTime end, IEnumerable<string> machines)
+        {
             var wanted = new HashSet<string>(machines.Select(m => m.Trim()).Where(m => m.Length > 0), StringComparer.OrdinalIgnoreCase);
-            return Load().Where(r =>
+            return ReadRecords(file).Where(r =>
             {
                 DateTime time = EventTime(r);
-                return time >= start && time <= end && (wanted.Count == 0 || wanted.Contains(Field(r, "machineName")));
+                return time >= start && time <= end && (wanted.Count == 0 || wanted.Contains(Field(r, machineColumn)));
             }).ToList();
         }
 
@@ -100,34 +106,40 @@ namespace FileSureService
             using (var conn = new SQLiteConnection("Data Source=" + dbFile))
             {
                 conn.Open();
-                using (var create = conn.CreateCommand())
-                {
-                    // rowId is SQLite's own row number: a table made from a selection of these rows numbers them from 1 again.
-                    create.CommandText = "CREATE TABLE AuditRecords ("
-                        + string.Join(", ", Columns.Select(c => c[0] + " " + c[1])) + ")";
-                    create.ExecuteNonQuery();
-                }
-                using (var transaction = conn.BeginTransaction())
-                using (var insert = conn.CreateCommand())
-                {
-                    insert.CommandText = "INSERT INTO AuditRecords (" + string.Join(", ", Columns.Select(c => c[0]))
-                        + ") VALUES (" + string.Join(", ", Columns.Select(c => "@" + c[0])) + ")";
-                    foreach (var record in records)
-                    {
-                        insert.Parameters.Clear();
-                        foreach (var column in Columns)
-                        {
-                            object value = column[1] == "INTEGER"
-                                ? (object)long.Parse(Field(record, column[0], "0"), CultureInfo.InvariantCulture)
-                                : Field(record, column[0]);
-                            insert.Parameters.AddWithValue("@" + column[0], value);
-                        }
-                        insert.ExecuteNonQuery();
-                    }
-                    transaction.Commit();
-                }
+                // rowId is SQLite's own row number: a table made from a selection of these rows numbers them from 1 again.
+                WriteTable(conn, "AuditRecords", Columns, records);
             }
             return records.Count;
+        }
+
+        /// <summary>Creates the table with the columns (name and SQLite type) in the database and inserts the records.</summary>
+        public static void WriteTable(SQLiteConnection conn, string name, string[][] columns, IEnumerable<Dictionary<string, string>> records)
+        {
+            using (var create = conn.CreateCommand())
+            {
+                create.CommandText = "CREATE TABLE " + name + " ("
+                    + string.Join(", ", columns.Select(c => c[0] + " " + c[1])) + ")";
+                create.ExecuteNonQuery();
+            }
+            using (var transaction = conn.BeginTransaction())
+            using (var insert = conn.CreateCommand())
+            {
+                insert.CommandText = "INSERT INTO " + name + " (" + string.Join(", ", columns.Select(c => c[0]))
+                    + ") VALUES (" + string.Join(", ", columns.Select(c => "@" + c[0])) + ")";
+                foreach (var record in records)
+                {
+                    insert.Parameters.Clear();
+                    foreach (var column in columns)
+                    {
+                        object value = column[1] == "INTEGER"
+                            ? (object)long.Parse(Field(record, column[0], "0"), CultureInfo.InvariantCulture)
+                            : Field(record, column[0]);
+                        insert.Parameters.AddWithValue("@" + column[0], value);
+                    }
+                    insert.ExecuteNonQuery();
+                }
+                transaction.Commit();
+            }
         }
     }
 }

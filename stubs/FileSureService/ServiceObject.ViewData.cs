@@ -4,10 +4,8 @@
 // drive path (the debug view's c:\groups.txt) is written under the data folder, which stands for the
 // service machine's drive.
 using System;
-using System.Data;
 using System.Data.SQLite;
 using System.IO;
-using System.Linq;
 using System.Text.RegularExpressions;
 
 namespace FileSureService
@@ -23,36 +21,12 @@ namespace FileSureService
 
         private void WriteActivityTables(string databaseFile, DateTime start, DateTime end, string[] machines)
         {
-            DataSet activity = new ActivityStore(m_dataFolder, m_audit).Select(start, end, machines);
+            var activity = new ActivityStore(m_dataFolder, m_audit);
             using (var conn = new SQLiteConnection("Data Source=" + databaseFile))
             {
                 conn.Open();
-                using (var transaction = conn.BeginTransaction())
-                {
-                    foreach (DataTable table in new[] { activity.Tables["SystemEvents"], activity.Tables["EventLog"] })
-                    {
-                        string[] columns = table.Columns.Cast<DataColumn>().Select(c => c.ColumnName).ToArray();
-                        using (var create = conn.CreateCommand())
-                        {
-                            create.CommandText = "CREATE TABLE " + table.TableName + " ("
-                                + string.Join(", ", table.Columns.Cast<DataColumn>().Select(c => c.ColumnName + (c.DataType == typeof(long) ? " INTEGER" : " TEXT"))) + ")";
-                            create.ExecuteNonQuery();
-                        }
-                        using (var insert = conn.CreateCommand())
-                        {
-                            insert.CommandText = "INSERT INTO " + table.TableName + " (" + string.Join(", ", columns)
-                                + ") VALUES (" + string.Join(", ", columns.Select(c => "@" + c)) + ")";
-                            foreach (DataRow row in table.Rows)
-                            {
-                                insert.Parameters.Clear();
-                                foreach (string column in columns)
-                                    insert.Parameters.AddWithValue("@" + column, row[column]);
-                                insert.ExecuteNonQuery();
-                            }
-                        }
-                    }
-                    transaction.Commit();
-                }
+                AuditStore.WriteTable(conn, "SystemEvents", ActivityStore.SystemEventColumns, activity.Records("SystemEvents", start, end, machines));
+                AuditStore.WriteTable(conn, "EventLog", ActivityStore.EventLogColumns, activity.Records("EventLog", start, end, machines));
             }
         }
     }
