@@ -177,16 +177,8 @@ namespace FileSureService
         /// <summary>The service's own event log entries (source FileSure), one a line.</summary>
         public void GetTroubleShootingLog(ref string log)
         {
-            string file = DataFile("EventLog.txt");
-            var lines = new List<string>();
-            if (File.Exists(file))
-            {
-                string[] all = File.ReadAllLines(file);
-                string[] header = all.Length > 0 ? all[0].Split('\t') : new string[0];
-                int source = Array.FindIndex(header, h => h.Trim() == "source"), text = Array.FindIndex(header, h => h.Trim() == "eventText");
-                lines.AddRange(all.Skip(1).Select(l => l.Split('\t')).Where(f => source >= 0 && text >= 0 && f.Length > Math.Max(source, text) && f[source] == "FileSure").Select(f => f[text]));
-            }
-            log = string.Join(Environment.NewLine, lines);
+            log = string.Join(Environment.NewLine, AuditStore.ReadRecords(DataFile("EventLog.txt"))
+                .Where(r => AuditStore.Field(r, "source") == "FileSure" && r.ContainsKey("eventText")).Select(r => r["eventText"]));
         }
 
         /// <summary>The real-time lines (as the pipe sends them) of the rule-matched records from the given one on.</summary>
