@@ -84,7 +84,7 @@ namespace FileSureService
             List<Dictionary<string, string>> records = m_audit.Load();
             rawCount = records.Count;
             ruleCount = m_rules.Count;
-            ruleMatches = RuleMatches().Count;
+            ruleMatches = records.Count(IsRuleMatch);
             machines = records.Select(r => AuditStore.Field(r, "machineName")).Distinct(StringComparer.OrdinalIgnoreCase).Count();
             users = records.Select(r => AuditStore.Field(r, "userName")).Distinct(StringComparer.OrdinalIgnoreCase).Count();
             files = records.Select(r => AuditStore.Field(r, "fileName")).Distinct(StringComparer.OrdinalIgnoreCase).Count();

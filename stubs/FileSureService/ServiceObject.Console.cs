@@ -50,7 +50,7 @@ namespace FileSureService
                 var own = records.Where(r => string.Equals(AuditStore.Field(r, "machineName"), machine, StringComparison.OrdinalIgnoreCase)).ToList();
                 if (own.Count > 0)
                     status.LastContact = own.Max(r => AuditStore.EventTime(r));
-                foreach (var alert in own.Where(r => AuditStore.Field(r, "alertID", "0") != "0").GroupBy(r => AuditStore.Field(r, "alertID")).OrderBy(g => g.Key))
+                foreach (var alert in own.Where(IsRuleMatch).GroupBy(r => AuditStore.Field(r, "alertID")).OrderBy(g => g.Key))
                 {
                     DataTable table = status.StatusSummary.Tables.Add("Alert " + alert.Key);
                     table.Columns.Add("User", typeof(string));

@@ -30,10 +30,16 @@ namespace FileSureService
             return RuleMatches().Count;
         }
 
-        /// <summary>The audit records that a rule matched: those with an alertID other than 0.</summary>
+        /// <summary>The audit records that a rule matched.</summary>
         private List<Dictionary<string, string>> RuleMatches()
         {
-            return m_audit.Load().Where(r => AuditStore.Field(r, "alertID", "0") != "0").ToList();
+            return m_audit.Load().Where(IsRuleMatch).ToList();
+        }
+
+        /// <summary>A rule matched an audit record when its alertID is other than 0.</summary>
+        private static bool IsRuleMatch(Dictionary<string, string> record)
+        {
+            return AuditStore.Field(record, "alertID", "0") != "0";
         }
 
         /// <summary>Writes the rules, as clients have changed them, back to Rules.txt in the format LoadRules reads.</summary>

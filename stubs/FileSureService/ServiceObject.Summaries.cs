@@ -63,7 +63,7 @@ namespace FileSureService
         /// </summary>
         public string SummariesText()
         {
-            var alerts = m_audit.Load().Where(r => AuditStore.Field(r, "alertID", "0") != "0")
+            var alerts = m_audit.Load().Where(IsRuleMatch)
                 .GroupBy(r => AuditStore.Field(r, "alertID")).OrderBy(g => g.Key).ToList();
             StringBuilder text = new StringBuilder();
             text.Append(alerts.Count).Append('\n');
