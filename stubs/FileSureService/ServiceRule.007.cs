@@ -69,9 +69,7 @@ namespace FileSureService
 
         public string GetFilenameFilter(int index, ref bool isInclude)
         {
-            string filter = GetList("FilenameFilters")[index];
-            isInclude = filter[0] == '+';
-            return filter.Substring(1);
+            return GetFilter("FilenameFilters", index, ref isInclude);
         }
 
         public void EmptyFilenameFilters()

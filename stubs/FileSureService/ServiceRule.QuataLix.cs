@@ -1,9 +1,6 @@
 // Part of the FileSure service stand-in's rule: its id and its program-name filters, kept in the rule's
 // ProgramNameFilters property as a '|'-separated list, each filter '+' (include) or '-' (exclude)
 // followed by the program's path or wildcards.
-using System;
-using System.Collections.Generic;
-using System.Linq;
 
 namespace FileSureService
 {
@@ -16,32 +13,24 @@ namespace FileSureService
             set { Set("NearlyUniqueId", value); }
         }
 
-        private List<string> ProgramNameFilters
-        {
-            get { return Get("ProgramNameFilters").Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries).ToList(); }
-            set { m_properties["ProgramNameFilters"] = string.Join("|", value); }
-        }
-
         public int GetProgramNameFilterCount()
         {
-            return ProgramNameFilters.Count;
+            return GetList("ProgramNameFilters").Count;
         }
 
         public string GetProgramNameFilter(int index, ref bool isInclude)
         {
-            string filter = ProgramNameFilters[index];
-            isInclude = filter[0] == '+';
-            return filter.Substring(1);
+            return GetFilter("ProgramNameFilters", index, ref isInclude);
         }
 
         public void EmptyProgramNameFilters()
         {
-            ProgramNameFilters = new List<string>();
+            Set("ProgramNameFilters", "");
         }
 
         public void AddProgramNameFilter(string filter, bool isInclude)
         {
-            ProgramNameFilters = ProgramNameFilters.Concat(new[] { (isInclude ? "+" : "-") + filter }).ToList();
+            AddToList("ProgramNameFilters", filter, isInclude);
         }
     }
 }

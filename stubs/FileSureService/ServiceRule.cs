@@ -56,8 +56,7 @@ namespace FileSureService
         {
             get
             {
-                return Get("FilenameFilters").Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries)
-                    .Select(f => new RuleFilter(f.Substring(1), f[0] == '+')).ToList();
+                return GetList("FilenameFilters").Select(f => new RuleFilter(f.Substring(1), f[0] == '+')).ToList();
             }
         }
 
