@@ -20,19 +20,14 @@ namespace FileSureService
         /// <summary>The service of this process, which the rules commit themselves to.</summary>
         public static ServiceObject Current;
 
-        private List<Dictionary<string, string>> MasterRuleProperties()
-        {
-            return m_rules.Where(r => new ServiceRule(r).IsMasterRule).ToList();
-        }
-
         public int GetMasterRuleCount()
         {
-            return MasterRuleProperties().Count;
+            return MasterRules.Count;
         }
 
         public IFileSureRule GetMasterRule(uint index)
         {
-            return new ServiceRule(MasterRuleProperties()[(int)index]);
+            return MasterRules[(int)index];
         }
 
         private IFileSureRule RuleById(long nearlyUniqueId, bool master)

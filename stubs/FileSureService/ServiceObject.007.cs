@@ -128,12 +128,12 @@ namespace FileSureService
 
         public int GetLocalRuleCount()
         {
-            return m_rules.Count(r => !new ServiceRule(r).IsMasterRule);
+            return LocalRules.Count;
         }
 
         public IFileSureRule GetLocalRule(int index)
         {
-            return new ServiceRule(m_rules.Where(r => !new ServiceRule(r).IsMasterRule).ElementAt(index));
+            return LocalRules[index];
         }
 
         /// <summary>True when Accounts.txt lists domain\user with this password.</summary>
