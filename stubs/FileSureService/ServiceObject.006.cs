@@ -20,19 +20,14 @@ namespace FileSureService
         /// <summary>The service of this process, which the rules commit themselves to.</summary>
         public static ServiceObject Current;
 
-        private List<Dictionary<string, string>> MasterRuleProperties()
-        {
-            return m_rules.Where(r => new ServiceRule(r).IsMasterRule).ToList();
-        }
-
         public int GetMasterRuleCount()
         {
-            return MasterRuleProperties().Count;
+            return MasterRules.Count;
         }
 
         public IFileSureRule GetMasterRule(uint index)
         {
-            return new ServiceRule(MasterRuleProperties()[(int)index]);
+            return MasterRules[(int)index];
         }
 
         private IFileSureRule RuleById(long nearlyUniqueId, bool master)
@@ -84,7 +79,7 @@ namespace FileSureService
             List<Dictionary<string, string>> records = m_audit.Load();
             rawCount = records.Count;
             ruleCount = m_rules.Count;
-            ruleMatches = RuleMatches().Count;
+            ruleMatches = records.Count(IsRuleMatch);
             machines = records.Select(r => AuditStore.Field(r, "machineName")).Distinct(StringComparer.OrdinalIgnoreCase).Count();
             users = records.Select(r => AuditStore.Field(r, "userName")).Distinct(StringComparer.OrdinalIgnoreCase).Count();
             files = records.Select(r => AuditStore.Field(r, "fileName")).Distinct(StringComparer.OrdinalIgnoreCase).Count();
@@ -177,16 +172,8 @@ namespace FileSureService
         /// <summary>The service's own event log entries (source FileSure), one a line.</summary>
         public void GetTroubleShootingLog(ref string log)
         {
-            string file = DataFile("EventLog.txt");
-            var lines = new List<string>();
-            if (File.Exists(file))
-            {
-                string[] all = File.ReadAllLines(file);
-                string[] header = all.Length > 0 ? all[0].Split('\t') : new string[0];
-                int source = Array.FindIndex(header, h => h.Trim() == "source"), text = Array.FindIndex(header, h => h.Trim() == "eventText");
-                lines.AddRange(all.Skip(1).Select(l => l.Split('\t')).Where(f => source >= 0 && text >= 0 && f.Length > Math.Max(source, text) && f[source] == "FileSure").Select(f => f[text]));
-            }
-            log = string.Join(Environment.NewLine, lines);
+            log = string.Join(Environment.NewLine, AuditStore.ReadRecords(DataFile("EventLog.txt"))
+                .Where(r => AuditStore.Field(r, "source") == "FileSure" && r.ContainsKey("eventText")).Select(r => r["eventText"]));
         }
 
         /// <summary>The real-time lines (as the pipe sends them) of the rule-matched records from the given one on.</summary>

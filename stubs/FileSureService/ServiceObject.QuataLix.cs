@@ -19,11 +19,6 @@ namespace FileSureService
         private readonly object m_realTimeLock = new object();
         private int m_realTimeSent;
 
-        public string SettingsFile
-        {
-            get { return Path.Combine(m_dataFolder, "Settings.txt"); }
-        }
-
         /// <summary>Every audit record is an inspected operation.</summary>
         public long GetRawRequestCount()
         {
@@ -35,10 +30,16 @@ namespace FileSureService
             return RuleMatches().Count;
         }
 
-        /// <summary>The audit records that a rule matched: those with an alertID other than 0.</summary>
+        /// <summary>The audit records that a rule matched.</summary>
         private List<Dictionary<string, string>> RuleMatches()
         {
-            return m_audit.Load().Where(r => AuditStore.Field(r, "alertID", "0") != "0").ToList();
+            return m_audit.Load().Where(IsRuleMatch).ToList();
+        }
+
+        /// <summary>A rule matched an audit record when its alertID is other than 0.</summary>
+        private static bool IsRuleMatch(Dictionary<string, string> record)
+        {
+            return AuditStore.Field(record, "alertID", "0") != "0";
         }
 
         /// <summary>Writes the rules, as clients have changed them, back to Rules.txt in the format LoadRules reads.</summary>
@@ -57,27 +58,8 @@ namespace FileSureService
 
         public bool AllowServiceToStopped
         {
-            get { return ReadSetting("AllowServiceToStopped") == bool.TrueString; }
-            set { WriteSetting("AllowServiceToStopped", value.ToString()); }
-        }
-
-        /// <summary>Settings.txt: one Name=Value line per setting a client gave.</summary>
-        private string ReadSetting(string name)
-        {
-            if (!File.Exists(SettingsFile))
-                return null;
-            string line = File.ReadAllLines(SettingsFile).LastOrDefault(l => l.StartsWith(name + "="));
-            return line == null ? null : line.Substring(name.Length + 1);
-        }
-
-        private void WriteSetting(string name, string value)
-        {
-            lock (m_realTimeLock)
-            {
-                var lines = File.Exists(SettingsFile) ? File.ReadAllLines(SettingsFile).Where(l => !l.StartsWith(name + "=")).ToList() : new List<string>();
-                lines.Add(name + "=" + value);
-                File.WriteAllLines(SettingsFile, lines);
-            }
+            get { return Setting("AllowServiceToStopped") == bool.TrueString; }
+            set { SetSetting("AllowServiceToStopped", value); }
         }
 
         /// <summary>
