@@ -514,10 +514,9 @@ namespace DevExpress.XtraPivotGrid
                 m_grid.Columns.Add(new DataGridViewTextBoxColumn { HeaderText = KeyDisplay(key, m_columnFields), SortMode = DataGridViewColumnSortMode.NotSortable, DefaultCellStyle = { Alignment = DataGridViewContentAlignment.MiddleRight } });
             if (m_rowTotals)
                 m_grid.Columns.Add(new DataGridViewTextBoxColumn { HeaderText = TotalText, SortMode = DataGridViewColumnSortMode.NotSortable, DefaultCellStyle = { Alignment = DataGridViewContentAlignment.MiddleRight, Font = new Font(Font, FontStyle.Bold) } });
-            int headerColumns = Math.Max(1, m_rowFields.Count);
             for (int r = 0; r < DataRowCount; r++)
             {
-                var cells = new object[headerColumns + DataColumnCount];
+                var cells = new object[HeaderColumns + DataColumnCount];
                 if (r < m_rowKeys.Count)
                 {
                     for (int i = 0; i < m_rowFields.Count; i++)
@@ -528,7 +527,7 @@ namespace DevExpress.XtraPivotGrid
                     cells[0] = TotalText;
                 }
                 for (int c = 0; c < DataColumnCount; c++)
-                    cells[headerColumns + c] = CellValue(r, c).ToString(format);
+                    cells[HeaderColumns + c] = CellValue(r, c).ToString(format);
                 int added = m_grid.Rows.Add(cells);
                 if (r >= m_rowKeys.Count)
                     m_grid.Rows[added].DefaultCellStyle.Font = new Font(Font, FontStyle.Bold);
@@ -634,7 +633,7 @@ namespace DevExpress.XtraPivotGrid
         {
             if (e.RowIndex < 0 || e.ColumnIndex < HeaderColumns)
                 return;
-            CellDoubleClick?.Invoke(this, new PivotCellEventArgs(this, e.RowIndex, e.ColumnIndex - HeaderColumns));
+            PerformCellDoubleClick(e.RowIndex, e.ColumnIndex - HeaderColumns);
         }
 
         /// <summary>Raises CellDoubleClick for a data cell, as a double-click on it does.</summary>
