@@ -2,9 +2,9 @@
 // description and image, the selected page, and a footer with Back, Next, Finish, Cancel and Help.
 // Next raises NextButtonClick and, unless cancelled or the handler chose another page, shows the
 // next page, remembering the one it left in PagesHistory; Back returns to the last remembered page
-// (else the previous page); Finish and Cancel raise their events, and an uncancelled Cancel closes
-// the form with DialogResult.Cancel. A page's button states are Auto (Next on all but the last page,
-// Finish on the last), True or False.
+// (else the previous page); Finish raises FinishButtonClick, and Cancel closes the form with
+// DialogResult.Cancel. A page's button states are Auto (Next on all but the last page, Finish on
+// the last), True or False.
 using System;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
@@ -42,7 +42,6 @@ namespace DevComponents.DotNetBar
         private eWizardButtonState m_nextEnabled;
         private eWizardButtonState m_finishEnabled;
         private eWizardButtonState m_nextVisible;
-        private eWizardButtonState m_backEnabled;
 
         public event WizardPageChangeEventHandler AfterPageDisplayed;
 
@@ -66,12 +65,6 @@ namespace DevComponents.DotNetBar
         {
             get { return m_nextVisible; }
             set { m_nextVisible = value; Owner?.UpdateButtons(); }
-        }
-
-        public eWizardButtonState BackButtonEnabled
-        {
-            get { return m_backEnabled; }
-            set { m_backEnabled = value; Owner?.UpdateButtons(); }
         }
 
         internal Wizard Owner { get; set; }
@@ -120,10 +113,7 @@ namespace DevComponents.DotNetBar
         private WizardPage m_selectedPage;
 
         public event CancelEventHandler NextButtonClick;
-        public event CancelEventHandler BackButtonClick;
         public event CancelEventHandler FinishButtonClick;
-        public event CancelEventHandler CancelButtonClick;
-        public event CancelEventHandler HelpButtonClick;
         public event WizardPageChangeEventHandler WizardPageChanged;
 
         public Wizard()
@@ -151,7 +141,6 @@ namespace DevComponents.DotNetBar
             m_next.Click += (sender, e) => NavigateNext();
             m_finish.Click += (sender, e) => PerformFinish();
             m_cancel.Click += (sender, e) => PerformCancel();
-            m_help.Click += (sender, e) => HelpButtonClick?.Invoke(this, new CancelEventArgs());
 
             m_body = new Panel { Dock = DockStyle.Fill };
             Controls.Add(m_body);
@@ -194,11 +183,6 @@ namespace DevComponents.DotNetBar
 
         /// <summary>The control's licence key; the stand-in needs none.</summary>
         public string LicenseKey { get; set; } = "";
-
-        public Button BackButton { get { return m_back; } }
-        public Button NextButton { get { return m_next; } }
-        public Button FinishButton { get { return m_finish; } }
-        public Button CancelButton { get { return m_cancel; } }
 
         public WizardPage SelectedPage
         {
@@ -248,7 +232,7 @@ namespace DevComponents.DotNetBar
             m_next.Visible = State(m_selectedPage.NextButtonVisible, true);
             m_next.Enabled = State(m_selectedPage.NextButtonEnabled, !last);
             m_finish.Enabled = State(m_selectedPage.FinishButtonEnabled, last);
-            m_back.Enabled = State(m_selectedPage.BackButtonEnabled, PagesHistory.Count > 0 || index > 0);
+            m_back.Enabled = PagesHistory.Count > 0 || index > 0;
         }
 
         /// <summary>Goes to the next page as the Next button does.</summary>
@@ -270,10 +254,6 @@ namespace DevComponents.DotNetBar
         /// <summary>Goes back as the Back button does.</summary>
         public void PerformBack()
         {
-            var args = new CancelEventArgs();
-            BackButtonClick?.Invoke(this, args);
-            if (args.Cancel)
-                return;
             if (PagesHistory.Count > 0)
                 ShowPage(PagesHistory.Pop(), eWizardPageChangeSource.BackButton);
             else if (WizardPages.IndexOf(m_selectedPage) > 0)
@@ -287,10 +267,8 @@ namespace DevComponents.DotNetBar
 
         public void PerformCancel()
         {
-            var args = new CancelEventArgs();
-            CancelButtonClick?.Invoke(this, args);
             Form form = FindForm();
-            if (!args.Cancel && form != null)
+            if (form != null)
             {
                 form.DialogResult = DialogResult.Cancel;
                 form.Close();
