@@ -144,14 +144,7 @@ Public Class CustomRangeDlg
     Private Sub FigureOutFilterTimes()
         If Previous.Checked Then
             m_endTime = DateTime.Now
-            Dim num As Integer = -Convert.ToInt32(PreviousNo.Value)
-            Select Case PreviousCombo.SelectedIndex
-                Case 1 : m_startTime = m_endTime.AddDays(num)
-                Case 2 : m_startTime = m_endTime.AddDays(7 * num)
-                Case 3 : m_startTime = m_endTime.AddMonths(num)
-                Case 4 : m_startTime = m_endTime.AddYears(num)
-                Case Else : m_startTime = m_endTime.AddHours(num)
-            End Select
+            m_startTime = PreviousStartTime(m_endTime, Convert.ToInt32(PreviousNo.Value), PreviousCombo.SelectedIndex)
         Else
             m_startTime = New Date(StartDate.Value.Year, StartDate.Value.Month, StartDate.Value.Day, _
                 StartTime.Value.Hour, StartTime.Value.Minute, StartTime.Value.Second)

@@ -11,14 +11,7 @@ Partial Public Class MachineViewExport
         Using Log.InfoCall()
             If rbPrevious.Checked Then
                 endTime = DateTime.Now
-                Dim num As Integer = -Convert.ToInt32(tbPreviousNo.Value)
-                Select Case comboPrevious.SelectedIndex
-                    Case 1 : startTime = endTime.AddDays(num)
-                    Case 2 : startTime = endTime.AddDays(7 * num)
-                    Case 3 : startTime = endTime.AddMonths(num)
-                    Case 4 : startTime = endTime.AddYears(num)
-                    Case Else : startTime = endTime.AddHours(num)
-                End Select
+                startTime = PreviousStartTime(endTime, Convert.ToInt32(tbPreviousNo.Value), comboPrevious.SelectedIndex)
             Else
                 startTime = dtpStartDate.Value.Date + dtpStartTime.Value.TimeOfDay
                 endTime = dtpEndDate.Value.Date + dtpEndTime.Value.TimeOfDay

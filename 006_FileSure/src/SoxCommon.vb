@@ -1011,6 +1011,20 @@ Public Module SoxCommon
     End Sub
 
     ''' <summary>
+    ''' The start of the previous count hours, days, weeks, months or years before endTime, unit being
+    ''' the index in a Previous combo (0 hours to 4 years; any other index counts hours).
+    ''' </summary>
+    Public Function PreviousStartTime(ByVal endTime As DateTime, ByVal count As Integer, ByVal unit As Integer) As DateTime
+        Select Case unit
+            Case 1 : Return endTime.AddDays(-count)
+            Case 2 : Return endTime.AddDays(-7 * count)
+            Case 3 : Return endTime.AddMonths(-count)
+            Case 4 : Return endTime.AddYears(-count)
+            Case Else : Return endTime.AddHours(-count)
+        End Select
+    End Function
+
+    ''' <summary>
     ''' Returns True once the export has run, and False if the user cancels. Exceptions from the
     ''' exporter reach the caller.
     ''' </summary>
