@@ -5,12 +5,6 @@ Partial Public Class DefineVaultRuleDlg
     Private bAuditStormFilter As Boolean
     Private bAppliesToFiles As Boolean
     Private bAppliesToFolders As Boolean
-    Private bSendEmailActive As Boolean
-    Private iThreshold As Integer
-    Private iSpan As Integer
-    Private sSendTo As String
-    Private sSubject As String
-    Private sBody As String
     Friend WithEvents UltraGroupBox1 As Infragistics.Win.Misc.UltraGroupBox
     Friend WithEvents cbDVDDrives As System.Windows.Forms.CheckBox
     Friend WithEvents cbRemovable As System.Windows.Forms.CheckBox
