@@ -29,11 +29,6 @@ namespace Infragistics.Win.UltraWinGrid
             get { return m_view; }
         }
 
-        internal int RowCount
-        {
-            get { return m_rows.Count; }
-        }
-
         /// <summary>The grid row for a shown row, knowing its grid.</summary>
         internal UltraGridRow ShownRow(int shownIndex)
         {
@@ -247,7 +242,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             Point viewPoint = m_grid.View.PointToClient(m_grid.PointToScreen(point));
             DataGridView.HitTestInfo hit = m_grid.View.HitTest(viewPoint.X, viewPoint.Y);
-            return new GridElement(m_grid, hit.RowIndex >= 0 && hit.RowIndex < m_grid.RowCount ? m_grid.ShownRow(hit.RowIndex) : null);
+            return new GridElement(m_grid, hit.RowIndex >= 0 && hit.RowIndex < m_grid.ShownRowCount ? m_grid.ShownRow(hit.RowIndex) : null);
         }
 
         public override object GetContext(Type type)
