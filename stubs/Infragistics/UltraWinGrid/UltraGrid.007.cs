@@ -98,11 +98,6 @@ namespace Infragistics.Win.UltraWinGrid
                     m_view.CurrentCell = m_view.Rows[index].Cells[column.Index];
             }
         }
-
-        internal UltraGridRow[] ShownRootRows()
-        {
-            return Enumerable.Range(0, m_rows.Count).Where(i => m_rows[i].Level == 0).Select(ShownRow).ToArray();
-        }
     }
 
     public partial class UltraGridLayout
@@ -125,7 +120,7 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>The root rows that pass the grid's filters (it filters none) and are not group-by rows.</summary>
         public UltraGridRow[] GetFilteredInNonGroupByRows()
         {
-            return m_grid.ShownRootRows();
+            return m_grid.RootRows();
         }
     }
 

@@ -125,7 +125,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             foreach (UltraGridRow row in m_grid.RootRows())
                 if (row.ListIndex == listIndex)
-                    return m_grid.ShownRow(m_grid.ShownIndex(row));
+                    return row;
             return null;
         }
     }

@@ -73,7 +73,7 @@ namespace Infragistics.Win.UltraWinGrid
             var rows = new List<UltraGridRow>();
             for (int i = 0; i < m_rows.Count; i++)
                 if (m_rows[i].Level == 0)
-                    rows.Add(GridRow(i));
+                    rows.Add(ShownRow(i));
             return rows.ToArray();
         }
 
