@@ -48,7 +48,6 @@ namespace Infragistics.Win.UltraWinGrid
             if (m_bRowEventsHooked)
                 return;
             m_bRowEventsHooked = true;
-            DisplayLayout.Grid = this;
             m_view.CellFormatting += View_RowAppearance;
             m_view.CellDoubleClick += View_CellDoubleClick;
             m_view.KeyDown += View_KeyDown;

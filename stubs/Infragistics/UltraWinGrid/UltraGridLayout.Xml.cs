@@ -18,7 +18,7 @@ namespace Infragistics.Win.UltraWinGrid
 
     public partial class UltraGridLayout
     {
-        /// <summary>The grid that shows this layout, once it has been created.</summary>
+        /// <summary>The grid that shows this layout.</summary>
         internal UltraGrid Grid;
 
         public void SaveAsXml(Stream stream, PropertyCategories categories)
