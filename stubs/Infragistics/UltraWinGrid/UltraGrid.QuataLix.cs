@@ -98,10 +98,17 @@ namespace Infragistics.Win.UltraWinGrid
             UltraGridColumn unbound = m_unboundColumns.FirstOrDefault(c => m_unboundIndexes[c] == viewIndex);
             if (unbound != null)
                 return unbound;
-            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
-            if (dataIndex < 0 || dataIndex >= m_columns.Count)
+            UltraDataColumn column = DataColumnAt(viewIndex);
+            if (column == null)
                 return null;
-            return DisplayLayout.FindBand(m_dataSource.Band.Key)?.Columns[m_columns[dataIndex].Key] ?? new UltraGridColumn(m_columns[dataIndex].Key);
+            return DisplayLayout.FindBand(m_dataSource.Band.Key)?.Columns[column.Key] ?? new UltraGridColumn(column.Key);
+        }
+
+        /// <summary>The data column a view column shows, or null.</summary>
+        private UltraDataColumn DataColumnAt(int viewIndex)
+        {
+            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
+            return dataIndex >= 0 && dataIndex < m_columns.Count ? m_columns[dataIndex] : null;
         }
 
         internal int ViewIndex(string key)
@@ -112,21 +119,19 @@ namespace Infragistics.Win.UltraWinGrid
 
         internal object CellValue(int rowIndex, int viewIndex)
         {
-            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
-            if (dataIndex < 0 || dataIndex >= m_columns.Count)
-                return null;
-            return m_rows[rowIndex].Row.GetCellValue(m_columns[dataIndex]);
+            UltraDataColumn column = DataColumnAt(viewIndex);
+            return column == null ? null : m_rows[rowIndex].Row.GetCellValue(column);
         }
 
         internal void SetCellValue(int rowIndex, int viewIndex, object value)
         {
-            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
-            if (dataIndex < 0 || dataIndex >= m_columns.Count)
+            UltraDataColumn column = DataColumnAt(viewIndex);
+            if (column == null)
                 return;
             m_bShowing = true;
             try
             {
-                m_rows[rowIndex].Row[m_dataSource.Band.Columns.ToList().IndexOf(m_columns[dataIndex])] = value;
+                m_rows[rowIndex].Row[m_dataSource.Band.Columns.ToList().IndexOf(column)] = value;
             }
             finally
             {
