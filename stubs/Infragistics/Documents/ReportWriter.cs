@@ -93,6 +93,12 @@ namespace Infragistics.Documents.Report
             return new XSolidBrush(XColor.FromArgb((style ?? s_defaultStyle).Brush.Color.ToArgb()));
         }
 
+        /// <summary>The text's style, else that of its first run that has one.</summary>
+        private static Style StyleOf(TextElement text)
+        {
+            return text.Style ?? text.Runs.Select(r => r.Style).FirstOrDefault(s => s != null);
+        }
+
         /// <summary>Lays out and (with a document) draws the report; returns how many pages it takes.</summary>
         private class PdfLayout
         {
@@ -195,7 +201,7 @@ namespace Infragistics.Documents.Report
 
             private List<string> Wrap(TextElement text, double width)
             {
-                XFont font = ToXFont(text.Style ?? text.Runs.Select(r => r.Style).FirstOrDefault(s => s != null));
+                XFont font = ToXFont(StyleOf(text));
                 var lines = new List<string>();
                 foreach (string paragraph in text.PlainText.Replace("\r", "").Split('\n'))
                 {
@@ -220,14 +226,14 @@ namespace Infragistics.Documents.Report
 
             private double LineHeight(TextElement text)
             {
-                return ToXFont(text.Style ?? text.Runs.Select(r => r.Style).FirstOrDefault(s => s != null)).Size * 1.25;
+                return ToXFont(StyleOf(text)).Size * 1.25;
             }
 
             private void DrawLines(TextElement text, List<string> lines, double left, double right, double top)
             {
                 if (m_graphics == null)
                     return;
-                Style style = text.Style ?? text.Runs.Select(r => r.Style).FirstOrDefault(s => s != null);
+                Style style = StyleOf(text);
                 XFont font = ToXFont(style);
                 double height = LineHeight(text);
                 foreach (string line in lines)
