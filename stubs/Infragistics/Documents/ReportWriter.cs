@@ -93,6 +93,11 @@ namespace Infragistics.Documents.Report
             return new XSolidBrush(XColor.FromArgb((style ?? s_defaultStyle).Brush.Color.ToArgb()));
         }
 
+        internal static XPen ToXPen(Graphics.Pen pen)
+        {
+            return new XPen(XColor.FromArgb(pen.Color.ToArgb()), pen.Width);
+        }
+
         /// <summary>The text's style, else that of its first run that has one.</summary>
         private static Style StyleOf(TextElement text)
         {
@@ -296,7 +301,7 @@ namespace Infragistics.Documents.Report
                     if (header.Background != null)
                         m_graphics.DrawRectangle(new XSolidBrush(XColor.FromArgb(header.Background.Brush.Color.ToArgb())), rect);
                     if (header.Borders != null)
-                        m_graphics.DrawRectangle(new XPen(XColor.FromArgb(header.Borders.Pen.Color.ToArgb()), header.Borders.Pen.Width), rect);
+                        m_graphics.DrawRectangle(ToXPen(header.Borders.Pen), rect);
                 }
                 double y = m_y;
                 m_y += header.Paddings.Top;
@@ -319,7 +324,7 @@ namespace Infragistics.Documents.Report
                 m_y += segment.Paddings.Bottom;
                 m_openSegments.Remove(segment);
                 if (segment.Borders != null && m_graphics != null && m_pageCount == startPage)
-                    m_graphics.DrawRectangle(new XPen(XColor.FromArgb(segment.Borders.Pen.Color.ToArgb()), segment.Borders.Pen.Width), new XRect(left, startY, right - left, m_y - startY));
+                    m_graphics.DrawRectangle(ToXPen(segment.Borders.Pen), new XRect(left, startY, right - left, m_y - startY));
                 m_y += segment.Margins.Bottom;
             }
         }
