@@ -184,8 +184,9 @@ namespace Infragistics.Win.UltraWinChart
                 using (Brush brush = new SolidBrush(Axis.BackColor))
                     g.FillRectangle(brush, plot);
 
-            double interval = TickInterval(m_values.Count > 0 ? m_values.Max() : 0);
-            double top = interval * Math.Max(1, Math.Ceiling((m_values.Count > 0 ? m_values.Max() : 0) / interval));
+            double max = m_values.Count > 0 ? m_values.Max() : 0;
+            double interval = TickInterval(max);
+            double top = interval * Math.Max(1, Math.Ceiling(max / interval));
             if (valueAxis.Visible)
             {
                 using (Pen major = GridPen(valueAxis.MajorGridLines))
