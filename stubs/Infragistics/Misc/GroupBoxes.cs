@@ -1,7 +1,6 @@
 // Stand-in for Infragistics.Win.Misc.UltraExpandableGroupBox and its panel
 // (Infragistics NetAdvantage, not served), built on GroupBox and Panel. The expandable group box
 // shrinks to its caption when collapsed; clicking its caption toggles it.
-using System;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
@@ -19,8 +18,6 @@ namespace Infragistics.Win.Misc
         private Size m_expandedSize;
         private bool m_bInitializing;
 
-        public event EventHandler ExpandedStateChanged;
-
         public bool Expanded
         {
             get { return m_bExpanded; }
@@ -33,7 +30,6 @@ namespace Infragistics.Win.Misc
                 m_bExpanded = value;
                 if (!m_bInitializing)
                     ApplyExpanded();
-                ExpandedStateChanged?.Invoke(this, EventArgs.Empty);
             }
         }
 

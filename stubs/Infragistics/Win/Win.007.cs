@@ -87,7 +87,6 @@ namespace Infragistics.Win.AppStyling
     /// <summary>The application styling library: the stand-in draws with the WinForms look.</summary>
     public static class StyleManager
     {
-        public static bool IsLoaded { get { return false; } }
     }
 }
 
