@@ -23,8 +23,7 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Binds the data source again: shows its rows, and raises InitializeLayout when its columns are new.</summary>
         public void DataBind()
         {
-            m_schema = null;
-            ShowData();
+            ShowColumnLayout();
             OnBound();
         }
 
@@ -48,8 +47,7 @@ namespace Infragistics.Win.UltraWinGrid
             AddLayoutBand(m_dataSource.Band);
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
             // The columns are laid out again, as InitializeLayout may have moved or hidden them.
-            m_schema = null;
-            ShowData();
+            ShowColumnLayout();
         }
 
         /// <summary>The layout band of the data band (the designer's, else a new one), with a column for each data column.</summary>

@@ -65,9 +65,8 @@ namespace Infragistics.Win.UltraWinGrid
                 m_dataSource = value as UltraDataSource ?? FromDataTable(value as System.Data.DataTable);
                 if (m_dataSource != null)
                     m_dataSource.Changed += DataSource_Changed;
-                m_schema = null;
                 m_expanded.Clear();
-                ShowData();
+                ShowColumnLayout();
                 OnBound();
             }
         }
