@@ -120,7 +120,6 @@ namespace Infragistics.Documents.Report
     public static class PageSizes
     {
         public static readonly PageSize Letter = new PageSize(612, 792);
-        public static readonly PageSize A4 = new PageSize(595, 842);
     }
 
     public class Width
@@ -534,7 +533,6 @@ namespace Infragistics.Documents.Report.Section
         public bool SkipFirst { get; set; }
         public PageNumberAlignment Alignment { get; set; }
         public float OffsetX { get; set; }
-        public float OffsetY { get; set; }
     }
 
     public interface ISectionFooter

@@ -185,7 +185,7 @@ namespace Infragistics.Documents.Report
                     double x = numbering.Alignment == PageNumberAlignment.Left ? m_section.PageMargins.Left
                         : numbering.Alignment == PageNumberAlignment.Center ? (m_section.PageSize.Width - textWidth) / 2
                         : m_section.PageSize.Width - m_section.PageMargins.Right - textWidth;
-                    m_graphics.DrawString(number, font, ToXBrush(numbering.Style), x + numbering.OffsetX, PageHeight - m_section.PageMargins.Bottom - 2 + numbering.OffsetY, XStringFormats.BottomLeft);
+                    m_graphics.DrawString(number, font, ToXBrush(numbering.Style), x + numbering.OffsetX, PageHeight - m_section.PageMargins.Bottom - 2, XStringFormats.BottomLeft);
                 }
             }
 

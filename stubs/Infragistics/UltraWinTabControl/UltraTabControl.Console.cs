@@ -6,14 +6,12 @@ namespace Infragistics.Win.UltraWinTabControl
 {
     public class SelectedTabChangedEventArgs : EventArgs
     {
-        public SelectedTabChangedEventArgs(UltraTab tab, UltraTab previousSelectedTab)
+        public SelectedTabChangedEventArgs(UltraTab tab)
         {
             Tab = tab;
-            PreviousSelectedTab = previousSelectedTab;
         }
 
         public UltraTab Tab { get; }
-        public UltraTab PreviousSelectedTab { get; }
     }
 
     public delegate void SelectedTabChangedEventHandler(object sender, SelectedTabChangedEventArgs e);

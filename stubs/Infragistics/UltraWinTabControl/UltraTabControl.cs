@@ -140,7 +140,6 @@ namespace Infragistics.Win.UltraWinTabControl
             if (tab == null)
                 return;
             bool changed = tab != m_selectedTab;
-            UltraTab previous = m_selectedTab;
             m_selectedTab = tab;
             foreach (UltraTab other in Tabs)
             {
@@ -160,7 +159,7 @@ namespace Infragistics.Win.UltraWinTabControl
             foreach (RadioButton button in m_strip.Controls)
                 button.Checked = button.Text == tab.Text;
             if (changed)
-                SelectedTabChanged?.Invoke(this, new SelectedTabChangedEventArgs(tab, previous));
+                SelectedTabChanged?.Invoke(this, new SelectedTabChangedEventArgs(tab));
         }
     }
 }
