@@ -93,6 +93,17 @@ namespace Infragistics.Documents.Report
             return new XSolidBrush(XColor.FromArgb((style ?? s_defaultStyle).Brush.Color.ToArgb()));
         }
 
+        internal static XPen ToXPen(Graphics.Pen pen)
+        {
+            return new XPen(XColor.FromArgb(pen.Color.ToArgb()), pen.Width);
+        }
+
+        /// <summary>The text's style, else that of its first run that has one.</summary>
+        private static Style StyleOf(TextElement text)
+        {
+            return text.Style ?? text.Runs.Select(r => r.Style).FirstOrDefault(s => s != null);
+        }
+
         /// <summary>Lays out and (with a document) draws the report; returns how many pages it takes.</summary>
         private class PdfLayout
         {
@@ -174,7 +185,7 @@ namespace Infragistics.Documents.Report
                     double x = numbering.Alignment == PageNumberAlignment.Left ? m_section.PageMargins.Left
                         : numbering.Alignment == PageNumberAlignment.Center ? (m_section.PageSize.Width - textWidth) / 2
                         : m_section.PageSize.Width - m_section.PageMargins.Right - textWidth;
-                    m_graphics.DrawString(number, font, ToXBrush(numbering.Style), x + numbering.OffsetX, PageHeight - m_section.PageMargins.Bottom - 2 + numbering.OffsetY, XStringFormats.BottomLeft);
+                    m_graphics.DrawString(number, font, ToXBrush(numbering.Style), x + numbering.OffsetX, PageHeight - m_section.PageMargins.Bottom - 2, XStringFormats.BottomLeft);
                 }
             }
 
@@ -195,7 +206,7 @@ namespace Infragistics.Documents.Report
 
             private List<string> Wrap(TextElement text, double width)
             {
-                XFont font = ToXFont(text.Style ?? text.Runs.Select(r => r.Style).FirstOrDefault(s => s != null));
+                XFont font = ToXFont(StyleOf(text));
                 var lines = new List<string>();
                 foreach (string paragraph in text.PlainText.Replace("\r", "").Split('\n'))
                 {
@@ -220,14 +231,14 @@ namespace Infragistics.Documents.Report
 
             private double LineHeight(TextElement text)
             {
-                return ToXFont(text.Style ?? text.Runs.Select(r => r.Style).FirstOrDefault(s => s != null)).Size * 1.25;
+                return ToXFont(StyleOf(text)).Size * 1.25;
             }
 
             private void DrawLines(TextElement text, List<string> lines, double left, double right, double top)
             {
                 if (m_graphics == null)
                     return;
-                Style style = text.Style ?? text.Runs.Select(r => r.Style).FirstOrDefault(s => s != null);
+                Style style = StyleOf(text);
                 XFont font = ToXFont(style);
                 double height = LineHeight(text);
                 foreach (string line in lines)
@@ -290,7 +301,7 @@ namespace Infragistics.Documents.Report
                     if (header.Background != null)
                         m_graphics.DrawRectangle(new XSolidBrush(XColor.FromArgb(header.Background.Brush.Color.ToArgb())), rect);
                     if (header.Borders != null)
-                        m_graphics.DrawRectangle(new XPen(XColor.FromArgb(header.Borders.Pen.Color.ToArgb()), header.Borders.Pen.Width), rect);
+                        m_graphics.DrawRectangle(ToXPen(header.Borders.Pen), rect);
                 }
                 double y = m_y;
                 m_y += header.Paddings.Top;
@@ -313,7 +324,7 @@ namespace Infragistics.Documents.Report
                 m_y += segment.Paddings.Bottom;
                 m_openSegments.Remove(segment);
                 if (segment.Borders != null && m_graphics != null && m_pageCount == startPage)
-                    m_graphics.DrawRectangle(new XPen(XColor.FromArgb(segment.Borders.Pen.Color.ToArgb()), segment.Borders.Pen.Width), new XRect(left, startY, right - left, m_y - startY));
+                    m_graphics.DrawRectangle(ToXPen(segment.Borders.Pen), new XRect(left, startY, right - left, m_y - startY));
                 m_y += segment.Margins.Bottom;
             }
         }

@@ -29,11 +29,6 @@ namespace Infragistics.Win.UltraWinGrid
             get { return m_view; }
         }
 
-        internal int RowCount
-        {
-            get { return m_rows.Count; }
-        }
-
         /// <summary>The grid row for a shown row, knowing its grid.</summary>
         internal UltraGridRow ShownRow(int shownIndex)
         {
@@ -103,10 +98,17 @@ namespace Infragistics.Win.UltraWinGrid
             UltraGridColumn unbound = m_unboundColumns.FirstOrDefault(c => m_unboundIndexes[c] == viewIndex);
             if (unbound != null)
                 return unbound;
-            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
-            if (dataIndex < 0 || dataIndex >= m_columns.Count)
+            UltraDataColumn column = DataColumnAt(viewIndex);
+            if (column == null)
                 return null;
-            return DisplayLayout.FindBand(m_dataSource.Band.Key)?.Columns[m_columns[dataIndex].Key] ?? new UltraGridColumn(m_columns[dataIndex].Key);
+            return DisplayLayout.FindBand(m_dataSource.Band.Key)?.Columns[column.Key] ?? new UltraGridColumn(column.Key);
+        }
+
+        /// <summary>The data column a view column shows, or null.</summary>
+        private UltraDataColumn DataColumnAt(int viewIndex)
+        {
+            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
+            return dataIndex >= 0 && dataIndex < m_columns.Count ? m_columns[dataIndex] : null;
         }
 
         internal int ViewIndex(string key)
@@ -117,21 +119,19 @@ namespace Infragistics.Win.UltraWinGrid
 
         internal object CellValue(int rowIndex, int viewIndex)
         {
-            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
-            if (dataIndex < 0 || dataIndex >= m_columns.Count)
-                return null;
-            return m_rows[rowIndex].Row.GetCellValue(m_columns[dataIndex]);
+            UltraDataColumn column = DataColumnAt(viewIndex);
+            return column == null ? null : m_rows[rowIndex].Row.GetCellValue(column);
         }
 
         internal void SetCellValue(int rowIndex, int viewIndex, object value)
         {
-            int dataIndex = viewIndex - (m_bHasChildren ? 1 : 0);
-            if (dataIndex < 0 || dataIndex >= m_columns.Count)
+            UltraDataColumn column = DataColumnAt(viewIndex);
+            if (column == null)
                 return;
             m_bShowing = true;
             try
             {
-                m_rows[rowIndex].Row[m_dataSource.Band.Columns.ToList().IndexOf(m_columns[dataIndex])] = value;
+                m_rows[rowIndex].Row[m_dataSource.Band.Columns.ToList().IndexOf(column)] = value;
             }
             finally
             {
@@ -247,7 +247,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             Point viewPoint = m_grid.View.PointToClient(m_grid.PointToScreen(point));
             DataGridView.HitTestInfo hit = m_grid.View.HitTest(viewPoint.X, viewPoint.Y);
-            return new GridElement(m_grid, hit.RowIndex >= 0 && hit.RowIndex < m_grid.RowCount ? m_grid.ShownRow(hit.RowIndex) : null);
+            return new GridElement(m_grid, hit.RowIndex >= 0 && hit.RowIndex < m_grid.ShownRowCount ? m_grid.ShownRow(hit.RowIndex) : null);
         }
 
         public override object GetContext(Type type)

@@ -48,7 +48,6 @@ namespace Infragistics.Win.UltraWinGrid
             if (m_bRowEventsHooked)
                 return;
             m_bRowEventsHooked = true;
-            DisplayLayout.Grid = this;
             m_view.CellFormatting += View_RowAppearance;
             m_view.CellDoubleClick += View_CellDoubleClick;
             m_view.KeyDown += View_KeyDown;
@@ -73,7 +72,7 @@ namespace Infragistics.Win.UltraWinGrid
             var rows = new List<UltraGridRow>();
             for (int i = 0; i < m_rows.Count; i++)
                 if (m_rows[i].Level == 0)
-                    rows.Add(GridRow(i));
+                    rows.Add(ShownRow(i));
             return rows.ToArray();
         }
 
