@@ -22,14 +22,12 @@ namespace Utility
         private readonly MemoryMappedFile m_file;
         private readonly MemoryMappedViewAccessor m_view;
         private readonly int m_size;
-        private readonly bool m_bWriter;
         private Thread m_reader;
         private volatile bool m_bStop;
 
         public MemoryMappedIPC(string name, int size, bool isWriter, bool startListening)
         {
             m_size = size;
-            m_bWriter = isWriter;
             if (UsefulFunctions.IsWindows)
             {
                 m_file = MemoryMappedFile.CreateOrOpen(name, size);
