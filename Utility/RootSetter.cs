@@ -1,6 +1,5 @@
 using System;
 using System.Reflection;
-using System.Runtime.InteropServices;
 using System.Windows.Forms;
 
 namespace Utility
@@ -10,9 +9,6 @@ namespace Utility
     {
         public enum CsIdl
         {
-            CSIDL_DESKTOP = 0x0000,
-            CSIDL_PERSONAL = 0x0005,
-            CSIDL_DRIVES = 0x0011,
             CSIDL_NETWORK = 0x0012,
         }
 
