@@ -1,6 +1,5 @@
 using System;
 using System.Net.Sockets;
-using System.Runtime.Remoting;
 using System.Runtime.Remoting.Channels;
 using System.Runtime.Remoting.Channels.Tcp;
 

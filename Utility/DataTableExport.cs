@@ -1,12 +1,10 @@
 using System;
-using System.Collections.Generic;
 using System.Data;
 using System.Data.OleDb;
 using System.IO;
 using System.Linq;
 using System.Net;
 using System.Text;
-using System.Xml;
 using OfficeOpenXml;
 
 namespace Utility
