@@ -119,7 +119,7 @@ namespace Utility
 
         /// <summary>
         /// The file types registered in HKEY_CLASSES_ROOT: m_str1 the extension, m_str2 the description
-        /// of its type (the type's name when it has none), m_str3 the type's name.
+        /// of its type (the type's name when it has none).
         /// </summary>
         public static List<ThreeStrings> EnumRegisteredFileTypes()
         {
@@ -139,7 +139,7 @@ namespace Utility
                         if (type != null && type.GetValue("") is string text && text.Length > 0)
                             description = text;
                     }
-                    types.Add(new ThreeStrings(name, description, progId));
+                    types.Add(new ThreeStrings(name, description));
                 }
             }
             return types;
@@ -150,13 +150,11 @@ namespace Utility
     {
         public string m_str1;
         public string m_str2;
-        public string m_str3;
 
-        public ThreeStrings(string str1, string str2, string str3)
+        public ThreeStrings(string str1, string str2)
         {
             m_str1 = str1;
             m_str2 = str2;
-            m_str3 = str3;
         }
     }
 }
