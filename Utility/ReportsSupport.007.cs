@@ -1,15 +1,11 @@
 using System;
 using System.IO;
 using System.Net;
-using System.Threading;
 
 namespace Utility
 {
     public static partial class ReportsSupport
     {
-        public static bool m_bReportsLoaded;
-        public static Thread m_loadThread;
-
         /// <summary>
         /// Downloads the reports listed at url (one .rdlc file name a line, the files beside the
         /// list) into reportsPath: a file not there yet is new, one whose content differs is updated.
