@@ -1,5 +1,6 @@
 using System;
 using System.IO;
+using System.Linq;
 using System.Net;
 
 namespace Utility
@@ -29,7 +30,7 @@ namespace Utility
                         string target = Path.Combine(reportsPath, name);
                         if (!File.Exists(target))
                             newReports++;
-                        else if (Convert.ToBase64String(File.ReadAllBytes(target)) != Convert.ToBase64String(content))
+                        else if (!File.ReadAllBytes(target).SequenceEqual(content))
                             updatedReports++;
                         else
                             continue;
