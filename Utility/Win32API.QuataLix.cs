@@ -25,7 +25,7 @@ namespace Utility.Win32API
         /// <summary>Without Win32 (Mono) there are no device messages, and the call does nothing.</summary>
         public static void RegisterUsbDeviceNotification(IntPtr windowHandle)
         {
-            if (Environment.OSVersion.Platform != PlatformID.Win32NT)
+            if (!UsefulFunctions.IsWindows)
                 return;
             var filter = new DEV_BROADCAST_DEVICEINTERFACE
             {
@@ -69,7 +69,7 @@ namespace Utility.Win32API
         /// <summary>Opens the file's Properties dialog; false when it can't (always without Win32, as on Mono).</summary>
         public static bool ShowFileProperties(string path)
         {
-            if (Environment.OSVersion.Platform != PlatformID.Win32NT)
+            if (!UsefulFunctions.IsWindows)
                 return false;
             var info = new SHELLEXECUTEINFO { lpVerb = "properties", lpFile = path, nShow = SW_SHOW, fMask = SEE_MASK_INVOKEIDLIST };
             info.cbSize = Marshal.SizeOf(info);
