@@ -7,7 +7,7 @@ namespace Utility
         /// <summary>A C time_t (seconds since 1970-01-01 UTC) as local time.</summary>
         public static DateTime CTimeToDateTime(ulong cTime)
         {
-            return new DateTime(1970, 1, 1, 0, 0, 0, DateTimeKind.Utc).AddSeconds(cTime).ToLocalTime();
+            return LongToUnixEpoch((long)cTime);
         }
 
         /// <summary>A DataRow cell as Int32; DBNull is 0.</summary>
