@@ -1,15 +1,12 @@
 using System;
 using System.IO;
+using System.Linq;
 using System.Net;
-using System.Threading;
 
 namespace Utility
 {
     public static partial class ReportsSupport
     {
-        public static bool m_bReportsLoaded;
-        public static Thread m_loadThread;
-
         /// <summary>
         /// Downloads the reports listed at url (one .rdlc file name a line, the files beside the
         /// list) into reportsPath: a file not there yet is new, one whose content differs is updated.
@@ -33,7 +30,7 @@ namespace Utility
                         string target = Path.Combine(reportsPath, name);
                         if (!File.Exists(target))
                             newReports++;
-                        else if (Convert.ToBase64String(File.ReadAllBytes(target)) != Convert.ToBase64String(content))
+                        else if (!File.ReadAllBytes(target).SequenceEqual(content))
                             updatedReports++;
                         else
                             continue;
