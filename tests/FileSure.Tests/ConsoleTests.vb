@@ -12,7 +12,6 @@ Public Class ConsoleTests
         "[Rule]" & vbLf & "RuleName=Company master rule" & vbLf & "Active=True" & vbLf & "IsMasterRule=True" & vbLf & "NearlyUniqueId=3" & vbLf & "ResponseType=1" & vbLf
 
     Private Shared Function StartService() As ServiceStandIn
-        Environment.SetEnvironmentVariable("FILESURE_SERVICE_PORT", If(Environment.GetEnvironmentVariable("FILESURE_SERVICE_PORT"), "9180"))
         Dim folder As String = ServiceStandIn.NewTempFolder()
         File.WriteAllText(Path.Combine(folder, "Rules.txt"), Rules)
         Dim now As Long = DateTimeOffset.UtcNow.ToUnixTimeSeconds()

@@ -27,7 +27,6 @@ Public Class RuleJobsTests
     Shared Sub New()
         ' The product's settings go to a registry store of these tests' own, unless an earlier test of the process opened the registry already.
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(ServiceStandIn.NewTempFolder(), "registry"))
-        Environment.SetEnvironmentVariable("FILESURE_SERVICE_PORT", If(Environment.GetEnvironmentVariable("FILESURE_SERVICE_PORT"), "9180"))
     End Sub
 
     ''' <summary>The data folder (alerts, summaries) is the test's own; it and the filter histories are put back afterwards.</summary>

@@ -24,7 +24,6 @@ Public Class ViewDataJobsTests
         ' The product's settings go to a registry store of these tests' own, unless an earlier test
         ' of the process opened the registry already (the values touched are put back anyway).
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(ServiceStandIn.NewTempFolder(), "registry"))
-        Environment.SetEnvironmentVariable("FILESURE_SERVICE_PORT", If(Environment.GetEnvironmentVariable("FILESURE_SERVICE_PORT"), "9180"))
     End Sub
 
     Public Sub New()
