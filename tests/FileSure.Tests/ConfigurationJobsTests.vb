@@ -158,19 +158,7 @@ Public Class ConfigurationJobsTests
     ''' a form with a file-name combo box).
     ''' </summary>
     Private Shared Sub AnswerSaveFileDialog(ByVal path As String)
-        WhenOpen(Of Form)(
-            Sub(f)
-                Dim all As New List(Of Control)
-                Dim add As Action(Of Control) = Sub(c)
-                                                    all.Add(c)
-                                                    For Each child As Control In c.Controls
-                                                        add(child)
-                                                    Next
-                                                End Sub
-                add(f)
-                all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-            End Sub, Function(f) f.Text = "Save As")
+        WhenOpen(Of Form)(Sub(f) FillFileDialog(f, path, "Save"), Function(f) f.Text = "Save As")
     End Sub
 
     ''' <summary>Waits for the end of the program's threads of that name (Mono names the system's threads after them).</summary>
@@ -185,8 +173,7 @@ Public Class ConfigurationJobsTests
     Private Shared Sub AnswerMessage(ByVal texts As List(Of String), Optional ByVal answer As DialogResult = DialogResult.OK)
         WhenOpen(Of Form)(
             Sub(f)
-                Dim field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                texts.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
+                texts.Add(MessageText(f))
                 f.DialogResult = answer
             End Sub, Function(f) f.GetType().Name = "MessageBoxForm")
     End Sub

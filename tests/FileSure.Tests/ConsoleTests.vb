@@ -23,10 +23,6 @@ Public Class ConsoleTests
         Return New ServiceStandIn(folder)
     End Function
 
-    Private Shared Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
-        Return DirectCast(form.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Function Member(ByVal obj As Object, ByVal name As String) As Object
         Return obj.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(obj)
     End Function

@@ -152,18 +152,6 @@ Public Class RuleJobsTests
         Return obj.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, args.Select(Function(a) a.GetType()).ToArray(), Nothing).Invoke(obj, args)
     End Function
 
-    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
-    End Function
-
-    Private Shared Function Find(ByVal parent As Control, ByVal name As String) As Control
-        Return parent.Controls.Find(name, True)(0)
-    End Function
-
-    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
-
     ''' <summary>Clicks a control as the user would (its OnClick), also on a tab page that is not showing.</summary>
     Private Shared Sub Click(ByVal parent As Control, ByVal name As String)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find(parent, name), {EventArgs.Empty})
@@ -223,18 +211,14 @@ Public Class RuleJobsTests
     Private Shared Sub AnswerMessage(ByVal texts As List(Of String), Optional ByVal button As String = "OK")
         WhenOpen(Of Form)(
             Sub(box)
-                texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                texts.Add(MessageText(box))
                 AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
             End Sub, Function(f) f.GetType().Name = "MessageBoxForm")
     End Sub
 
     ''' <summary>When Mono's file dialog of that title opens, types the path as its file name and presses its button.</summary>
     Private Shared Sub AnswerFileDialog(ByVal title As String, ByVal path As String)
-        WhenOpen(Of Form)(
-            Sub(dlg)
-                AllControls(dlg).OfType(Of ComboBox)().First(Function(c) c.GetType() = GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                AllControls(dlg).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = title.Split(" "c)(0)).PerformClick()
-            End Sub, Function(f) f.Text = title)
+        WhenOpen(Of Form)(Sub(dlg) FillFileDialog(dlg, path, title.Split(" "c)(0)), Function(f) f.Text = title)
     End Sub
 
     <Fact>

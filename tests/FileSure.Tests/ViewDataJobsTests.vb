@@ -162,21 +162,10 @@ Public Class ViewDataJobsTests
     Private Shared Sub AnswerSaveAs(ByVal path As String, Optional ByVal filterIndex As Integer = 1)
         WhenOpen(Of Form)(
             Sub(f)
-                Dim combos = AllControls(f).OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
-                combos.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).SelectedIndex = filterIndex - 1
-                combos.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                AllControls(f).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDownList).SelectedIndex = filterIndex - 1
+                FillFileDialog(f, path, "Save")
             End Sub, Function(f) f.Text = "Save As")
     End Sub
-
-    Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        For Each child As Control In parent.Controls
-            Yield child
-            For Each grandChild As Control In AllControls(child)
-                Yield grandChild
-            Next
-        Next
-    End Function
 
     ''' <summary>The texts a grid stand-in shows in a column, row by row.</summary>
     Private Shared Function Column(ByVal grid As Control, ByVal name As String) As String()

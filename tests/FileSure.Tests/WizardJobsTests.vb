@@ -96,7 +96,7 @@ Public Class WizardJobsTests
 
     ''' <summary>Clicks the console's button or link (the console itself is not shown).</summary>
     Private Sub Press(ByVal name As String)
-        Dim control As Control = m_console.Controls.Find(name, True)(0)
+        Dim control As Control = Find(m_console, name)
         If TypeOf control Is LinkLabel Then
             Run(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {New LinkLabelLinkClickedEventArgs(DirectCast(control, LinkLabel).Links(0))}))
         Else
@@ -129,10 +129,6 @@ Public Class WizardJobsTests
         Assert.Empty(m_failures)
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
-    End Function
-
     ''' <summary>Clicks the shown, enabled button of that text (the wizard's Next &gt;, Finish, Cancel, a message box's Yes).</summary>
     Private Shared Sub Click(ByVal form As Form, ByVal text As String)
         Dim button As Button = ButtonOf(form, text)
@@ -142,15 +138,6 @@ Public Class WizardJobsTests
 
     Private Shared Function ButtonOf(ByVal form As Form, ByVal text As String) As Button
         Return AllControls(form).OfType(Of Button)().First(Function(b) b.Visible AndAlso b.Text.Replace("&", "") = text)
-    End Function
-
-    Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        For Each child As Control In parent.Controls
-            Yield child
-            For Each grandChild As Control In AllControls(child)
-                Yield grandChild
-            Next
-        Next
     End Function
 
     ''' <summary>The stand-in's rules, each as the Name=Value lines Rules.txt holds for it.</summary>
@@ -317,7 +304,7 @@ Public Class WizardJobsTests
         Dim message As String = Nothing
         WhenOpen(Of ExportToMDBWizard)(Sub(dlg) Click(dlg, "Export"))
         WhenOpen(Of Form)(Sub(box)
-                              message = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+                              message = MessageText(box)
                               Click(box, "OK")
                           End Sub, AddressOf IsMessageBox)
         Press("bnLockFile")

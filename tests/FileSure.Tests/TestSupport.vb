@@ -1,0 +1,35 @@
+Imports System.Reflection
+
+''' <summary>What the console's test classes share: the forms' controls.</summary>
+Public Module TestSupport
+
+    Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return DirectCast(parent.Controls.Find(name, True)(0), T)
+    End Function
+
+    Public Function Find(ByVal parent As Control, ByVal name As String) As Control
+        Return parent.Controls.Find(name, True)(0)
+    End Function
+
+    Public Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        For Each child As Control In parent.Controls
+            Yield child
+            For Each grandChild As Control In AllControls(child)
+                Yield grandChild
+            Next
+        Next
+    End Function
+
+    ''' <summary>The message of a MessageBox window (Mono draws it from a field of its form).</summary>
+    Public Function MessageText(ByVal box As Form) As String
+        Dim field As FieldInfo = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return If(field Is Nothing, box.Text, CStr(field.GetValue(box)))
+    End Function
+
+    ''' <summary>Types the path as the file name of Mono's file dialog (a form with a file-name combo box) and presses its button.</summary>
+    Public Sub FillFileDialog(ByVal dlg As Form, ByVal path As String, ByVal button As String)
+        AllControls(dlg).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+        AllControls(dlg).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+    End Sub
+
+End Module
