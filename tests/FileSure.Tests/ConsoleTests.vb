@@ -77,8 +77,7 @@ Public Class ConsoleTests
     <Fact>
     Public Sub ConsoleBehindTheGateShowsTheServicesRulesAndStatus()
         Using service As ServiceStandIn = StartService()
-            Dim err As String = ""
-            Dim iService = FileSureInterface.Helper.ConnectToService("127.0.0.1", err)
+            Dim iService = Connect()
             Dim console As New SoxConsole()
             console.GetType().GetField("iFileSureService", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(console, iService)
             SoxCommon.gFileSureContext.m_iFileSureService = iService

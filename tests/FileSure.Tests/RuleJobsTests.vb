@@ -107,11 +107,6 @@ Public Class RuleJobsTests
         console.Dispose()
     End Sub
 
-    Private Shared Function Connect() As IFileSureService
-        Dim err As String = ""
-        Return Helper.ConnectToService("127.0.0.1", err)
-    End Function
-
     Private Shared Function LocalRule(ByVal name As String) As IFileSureRule
         Dim service As IFileSureService = Connect()
         For i As Integer = 0 To service.GetLocalRuleCount() - 1

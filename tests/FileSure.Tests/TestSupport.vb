@@ -1,7 +1,13 @@
 Imports System.Reflection
+Imports FileSureInterface
 
-''' <summary>What the console's test classes share: the forms' controls.</summary>
+''' <summary>What the console's test classes share: the service link, the forms' controls.</summary>
 Public Module TestSupport
+
+    Public Function Connect() As IFileSureService
+        Dim err As String = ""
+        Return Helper.ConnectToService("127.0.0.1", err)
+    End Function
 
     Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
         Return DirectCast(parent.Controls.Find(name, True)(0), T)

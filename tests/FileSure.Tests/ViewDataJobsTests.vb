@@ -64,8 +64,7 @@ Public Class ViewDataJobsTests
         m_service = New ServiceStandIn(folder)
 
         ' As SoxConsole_Load leaves it after the licence gate: connected, and the service published.
-        Dim err As String = ""
-        Dim service = FileSureInterface.Helper.ConnectToService("127.0.0.1", err)
+        Dim service = Connect()
         m_console = New SoxConsole()
         Field(m_console, "iFileSureService").SetValue(m_console, service)
         SoxCommon.gFileSureContext.m_iFileSureService = service

@@ -43,8 +43,7 @@ Public Class WizardJobsTests
         File.WriteAllText(Path.Combine(folder, "AuditRecords.txt"), "eventTime" & vbTab & "userName" & vbLf & "1700000000" & vbTab & "bob" & vbLf & "1700000001" & vbTab & "alice" & vbLf)
         m_service = New ServiceStandIn(folder)
 
-        Dim err As String = ""
-        Dim service = FileSureInterface.Helper.ConnectToService("127.0.0.1", err)
+        Dim service = Connect()
         m_console = New SoxConsole()
         GetType(SoxConsole).GetField("iFileSureService", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(m_console, service)
         SoxCommon.gFileSureContext.m_iFileSureService = service
