@@ -16,7 +16,7 @@ Public Class ConfigurationJobsTests
     Private Shared ReadOnly SettingsTouched() As String = {"DataPath", "SlaveMachines", "ShowRuleStateWarning", "HideSplashScreen",
         "HideDomainInRealtime", "ProxyEnabled", "ProxyAddress", "ProxyPort", "SkipPing", "PathTransformation", "DefaultEmail",
         "InstallHelperServer", "TitleBarAddition", "SMTPServer", "SMTPPort", "SMTPFrom", "SMTPUser", "SMTPPassword", "SMTPDomain", "SMTPUseSSL"}
-    Private ReadOnly m_settings As New Dictionary(Of String, Object)
+    Private ReadOnly m_settings As Dictionary(Of String, Object) = KeepSettings(SettingsTouched)
     Private ReadOnly m_dataPath As String = ServiceStandIn.NewTempFolder()
     Private Shared ReadOnly m_timers As New List(Of Timer)
 
@@ -31,9 +31,6 @@ Public Class ConfigurationJobsTests
     ''' <summary>The settings the jobs write are put back as they were after each test.</summary>
     Public Sub New()
         Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
-            For Each name As String In SettingsTouched
-                m_settings(name) = key.GetValue(name)
-            Next
             key.SetValue("DataPath", m_dataPath)
         End Using
         ' A modal loop of the test's own takes a quit that an Application.Exit of an earlier test left
@@ -50,15 +47,7 @@ Public Class ConfigurationJobsTests
             timer.Dispose()
         Next
         m_timers.Clear()
-        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
-            For Each name As String In SettingsTouched
-                If m_settings(name) Is Nothing Then
-                    key.DeleteValue(name, False)
-                Else
-                    key.SetValue(name, m_settings(name))
-                End If
-            Next
-        End Using
+        PutBackSettings(m_settings)
     End Sub
 
 #Region "Helpers"

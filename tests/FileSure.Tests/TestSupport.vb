@@ -1,13 +1,34 @@
 Imports System.Reflection
+Imports FileSureCommon
 Imports FileSureInterface
+Imports Microsoft.Win32
 
-''' <summary>What the console's test classes share: the service link, the forms' controls.</summary>
+''' <summary>What the console's test classes share: the service link, the product's settings, the forms' controls.</summary>
 Public Module TestSupport
 
     Public Function Connect() As IFileSureService
         Dim err As String = ""
         Return Helper.ConnectToService("127.0.0.1", err)
     End Function
+
+    ''' <summary>The product's settings of those names as they are (Nothing for one not set), for PutBackSettings.</summary>
+    Public Function KeepSettings(ByVal names() As String) As Dictionary(Of String, Object)
+        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
+            Return names.ToDictionary(Function(name) name, Function(name) key.GetValue(name))
+        End Using
+    End Function
+
+    Public Sub PutBackSettings(ByVal settings As Dictionary(Of String, Object))
+        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
+            For Each setting In settings
+                If setting.Value Is Nothing Then
+                    key.DeleteValue(setting.Key, False)
+                Else
+                    key.SetValue(setting.Key, setting.Value)
+                End If
+            Next
+        End Using
+    End Sub
 
     Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
         Return DirectCast(parent.Controls.Find(name, True)(0), T)

@@ -15,7 +15,7 @@ Public Class WizardJobsTests
     Implements IDisposable
 
     Private Shared ReadOnly SettingsTouched() As String = {"DataPath", "DLP", "SMTPServer", "SMTPPort", "SMTPFrom", "SMTPUser", "SMTPPassword", "SMTPDomain", "SMTPUseSSL"}
-    Private ReadOnly m_settings As New Dictionary(Of String, Object)
+    Private ReadOnly m_settings As Dictionary(Of String, Object) = KeepSettings(SettingsTouched)
     Private ReadOnly m_service As ServiceStandIn
     Private ReadOnly m_console As SoxConsole
     Private ReadOnly m_timers As New List(Of Timer)
@@ -32,7 +32,6 @@ Public Class WizardJobsTests
     Public Sub New()
         Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
             For Each name As String In SettingsTouched
-                m_settings(name) = key.GetValue(name)
                 key.DeleteValue(name, False)
             Next
             key.SetValue("DataPath", ServiceStandIn.NewTempFolder())
@@ -58,15 +57,7 @@ Public Class WizardJobsTests
         m_service.Dispose()
         ' The group membership loaded here is not left for the next test to take as fresh.
         SoxCommon.gFileSureContext.m_dGroupMembership = m_groupMembership
-        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
-            For Each name As String In SettingsTouched
-                If m_settings(name) Is Nothing Then
-                    key.DeleteValue(name, False)
-                Else
-                    key.SetValue(name, m_settings(name))
-                End If
-            Next
-        End Using
+        PutBackSettings(m_settings)
     End Sub
 
     ''' <summary>When a window of type T (that the filter accepts) opens, acts on it as a user would, then closes it if it is still open.</summary>
