@@ -33,12 +33,7 @@ Public Class ConfigurationJobsTests
         Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
             key.SetValue("DataPath", m_dataPath)
         End Using
-        ' A modal loop of the test's own takes a quit that an Application.Exit of an earlier test left
-        ' for the thread's next modal loop (under Mono it would end one of the dialogs below at once).
-        Using form As New Form With {.ShowInTaskbar = False}
-            WhenOpen(Of Form)(Nothing, Function(f) f Is form)
-            form.ShowDialog()
-        End Using
+        TakeLeftQuit()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -134,7 +129,7 @@ Public Class ConfigurationJobsTests
                 timer.Dispose()
                 If form Is Nothing Then Return
                 Try
-                    If act IsNot Nothing Then act(form)
+                    act(form)
                 Finally
                     If form.Visible Then form.Close()
                 End Try

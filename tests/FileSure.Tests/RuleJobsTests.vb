@@ -40,13 +40,7 @@ Public Class RuleJobsTests
             Next
             key.SetValue("DataPath", ServiceStandIn.NewTempFolder())
         End Using
-        ' A modal loop of the test's own takes a quit that an Application.Exit of an earlier test left
-        ' for the thread's next modal loop (under Mono it would end the test's first dialog at once).
-        Using form As New Form With {.ShowInTaskbar = False}, closer As New Timer With {.Interval = 100}
-            AddHandler closer.Tick, Sub() form.Close()
-            closer.Start()
-            form.ShowDialog()
-        End Using
+        TakeLeftQuit()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -30,6 +30,18 @@ Public Module TestSupport
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Runs a modal loop of the test's own, which takes a quit that an Application.Exit of an earlier
+    ''' test left for the thread's next modal loop (under Mono it would end the test's first dialog at once).
+    ''' </summary>
+    Public Sub TakeLeftQuit()
+        Using form As New Form With {.ShowInTaskbar = False}, closer As New Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub() form.Close()
+            closer.Start()
+            form.ShowDialog()
+        End Using
+    End Sub
+
     Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
         Return DirectCast(parent.Controls.Find(name, True)(0), T)
     End Function

@@ -146,7 +146,7 @@ Public Class ViewDataJobsTests
                 timer.Dispose()
                 If form Is Nothing Then Return
                 Try
-                    If act IsNot Nothing Then act(form)
+                    act(form)
                 Catch ex As Exception
                     ' Kept for the test (thrown on the UI thread it would open Mono's exception dialog).
                     If s_failure Is Nothing Then s_failure = ex
