@@ -16,7 +16,7 @@ Public Class ConfigurationJobsTests
     Private Shared ReadOnly SettingsTouched() As String = {"DataPath", "SlaveMachines", "ShowRuleStateWarning", "HideSplashScreen",
         "HideDomainInRealtime", "ProxyEnabled", "ProxyAddress", "ProxyPort", "SkipPing", "PathTransformation", "DefaultEmail",
         "InstallHelperServer", "TitleBarAddition", "SMTPServer", "SMTPPort", "SMTPFrom", "SMTPUser", "SMTPPassword", "SMTPDomain", "SMTPUseSSL"}
-    Private ReadOnly m_settings As New Dictionary(Of String, Object)
+    Private ReadOnly m_settings As Dictionary(Of String, Object) = KeepSettings(SettingsTouched)
     Private ReadOnly m_dataPath As String = ServiceStandIn.NewTempFolder()
     Private Shared ReadOnly m_timers As New List(Of Timer)
 
@@ -31,17 +31,9 @@ Public Class ConfigurationJobsTests
     ''' <summary>The settings the jobs write are put back as they were after each test.</summary>
     Public Sub New()
         Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
-            For Each name As String In SettingsTouched
-                m_settings(name) = key.GetValue(name)
-            Next
             key.SetValue("DataPath", m_dataPath)
         End Using
-        ' A modal loop of the test's own takes a quit that an Application.Exit of an earlier test left
-        ' for the thread's next modal loop (under Mono it would end one of the dialogs below at once).
-        Using form As New Form With {.ShowInTaskbar = False}
-            WhenOpen(Of Form)(Nothing, Function(f) f Is form)
-            form.ShowDialog()
-        End Using
+        TakeLeftQuit()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -50,15 +42,7 @@ Public Class ConfigurationJobsTests
             timer.Dispose()
         Next
         m_timers.Clear()
-        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
-            For Each name As String In SettingsTouched
-                If m_settings(name) Is Nothing Then
-                    key.DeleteValue(name, False)
-                Else
-                    key.SetValue(name, m_settings(name))
-                End If
-            Next
-        End Using
+        PutBackSettings(m_settings)
     End Sub
 
 #Region "Helpers"
@@ -145,7 +129,7 @@ Public Class ConfigurationJobsTests
                 timer.Dispose()
                 If form Is Nothing Then Return
                 Try
-                    If act IsNot Nothing Then act(form)
+                    act(form)
                 Finally
                     If form.Visible Then form.Close()
                 End Try
@@ -158,19 +142,7 @@ Public Class ConfigurationJobsTests
     ''' a form with a file-name combo box).
     ''' </summary>
     Private Shared Sub AnswerSaveFileDialog(ByVal path As String)
-        WhenOpen(Of Form)(
-            Sub(f)
-                Dim all As New List(Of Control)
-                Dim add As Action(Of Control) = Sub(c)
-                                                    all.Add(c)
-                                                    For Each child As Control In c.Controls
-                                                        add(child)
-                                                    Next
-                                                End Sub
-                add(f)
-                all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-            End Sub, Function(f) f.Text = "Save As")
+        WhenOpen(Of Form)(Sub(f) FillFileDialog(f, path, "Save"), Function(f) f.Text = "Save As")
     End Sub
 
     ''' <summary>Waits for the end of the program's threads of that name (Mono names the system's threads after them).</summary>
@@ -185,8 +157,7 @@ Public Class ConfigurationJobsTests
     Private Shared Sub AnswerMessage(ByVal texts As List(Of String), Optional ByVal answer As DialogResult = DialogResult.OK)
         WhenOpen(Of Form)(
             Sub(f)
-                Dim field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                texts.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
+                texts.Add(MessageText(f))
                 f.DialogResult = answer
             End Sub, Function(f) f.GetType().Name = "MessageBoxForm")
     End Sub

@@ -12,7 +12,6 @@ Public Class ConsoleTests
         "[Rule]" & vbLf & "RuleName=Company master rule" & vbLf & "Active=True" & vbLf & "IsMasterRule=True" & vbLf & "NearlyUniqueId=3" & vbLf & "ResponseType=1" & vbLf
 
     Private Shared Function StartService() As ServiceStandIn
-        Environment.SetEnvironmentVariable("FILESURE_SERVICE_PORT", If(Environment.GetEnvironmentVariable("FILESURE_SERVICE_PORT"), "9180"))
         Dim folder As String = ServiceStandIn.NewTempFolder()
         File.WriteAllText(Path.Combine(folder, "Rules.txt"), Rules)
         Dim now As Long = DateTimeOffset.UtcNow.ToUnixTimeSeconds()
@@ -22,10 +21,6 @@ Public Class ConsoleTests
             now & vbTab & Environment.MachineName & vbTab & "bob" & vbTab & "/usb/b.doc" & vbTab & "7" & vbLf &
             (now - 3 * 86400) & vbTab & Environment.MachineName & vbTab & "bob" & vbTab & "/usb/c.doc" & vbTab & "7" & vbLf)
         Return New ServiceStandIn(folder)
-    End Function
-
-    Private Shared Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
-        Return DirectCast(form.Controls.Find(name, True)(0), T)
     End Function
 
     Private Shared Function Member(ByVal obj As Object, ByVal name As String) As Object
@@ -82,8 +77,7 @@ Public Class ConsoleTests
     <Fact>
     Public Sub ConsoleBehindTheGateShowsTheServicesRulesAndStatus()
         Using service As ServiceStandIn = StartService()
-            Dim err As String = ""
-            Dim iService = FileSureInterface.Helper.ConnectToService("127.0.0.1", err)
+            Dim iService = Connect()
             Dim console As New SoxConsole()
             console.GetType().GetField("iFileSureService", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(console, iService)
             SoxCommon.gFileSureContext.m_iFileSureService = iService

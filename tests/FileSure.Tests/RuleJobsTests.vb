@@ -27,7 +27,6 @@ Public Class RuleJobsTests
     Shared Sub New()
         ' The product's settings go to a registry store of these tests' own, unless an earlier test of the process opened the registry already.
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(ServiceStandIn.NewTempFolder(), "registry"))
-        Environment.SetEnvironmentVariable("FILESURE_SERVICE_PORT", If(Environment.GetEnvironmentVariable("FILESURE_SERVICE_PORT"), "9180"))
     End Sub
 
     ''' <summary>The data folder (alerts, summaries) is the test's own; it and the filter histories are put back afterwards.</summary>
@@ -41,13 +40,7 @@ Public Class RuleJobsTests
             Next
             key.SetValue("DataPath", ServiceStandIn.NewTempFolder())
         End Using
-        ' A modal loop of the test's own takes a quit that an Application.Exit of an earlier test left
-        ' for the thread's next modal loop (under Mono it would end the test's first dialog at once).
-        Using form As New Form With {.ShowInTaskbar = False}, closer As New Timer With {.Interval = 100}
-            AddHandler closer.Tick, Sub() form.Close()
-            closer.Start()
-            form.ShowDialog()
-        End Using
+        TakeLeftQuit()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -108,11 +101,6 @@ Public Class RuleJobsTests
         console.Dispose()
     End Sub
 
-    Private Shared Function Connect() As IFileSureService
-        Dim err As String = ""
-        Return Helper.ConnectToService("127.0.0.1", err)
-    End Function
-
     Private Shared Function LocalRule(ByVal name As String) As IFileSureRule
         Dim service As IFileSureService = Connect()
         For i As Integer = 0 To service.GetLocalRuleCount() - 1
@@ -151,18 +139,6 @@ Public Class RuleJobsTests
 
     Private Shared Function CallPrivate(ByVal obj As Object, ByVal name As String, ParamArray args() As Object) As Object
         Return obj.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, args.Select(Function(a) a.GetType()).ToArray(), Nothing).Invoke(obj, args)
-    End Function
-
-    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
-    End Function
-
-    Private Shared Function Find(ByVal parent As Control, ByVal name As String) As Control
-        Return parent.Controls.Find(name, True)(0)
-    End Function
-
-    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
     ''' <summary>Clicks a control as the user would (its OnClick), also on a tab page that is not showing.</summary>
@@ -224,18 +200,14 @@ Public Class RuleJobsTests
     Private Shared Sub AnswerMessage(ByVal texts As List(Of String), Optional ByVal button As String = "OK")
         WhenOpen(Of Form)(
             Sub(box)
-                texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                texts.Add(MessageText(box))
                 AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
             End Sub, Function(f) f.GetType().Name = "MessageBoxForm")
     End Sub
 
     ''' <summary>When Mono's file dialog of that title opens, types the path as its file name and presses its button.</summary>
     Private Shared Sub AnswerFileDialog(ByVal title As String, ByVal path As String)
-        WhenOpen(Of Form)(
-            Sub(dlg)
-                AllControls(dlg).OfType(Of ComboBox)().First(Function(c) c.GetType() = GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                AllControls(dlg).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = title.Split(" "c)(0)).PerformClick()
-            End Sub, Function(f) f.Text = title)
+        WhenOpen(Of Form)(Sub(dlg) FillFileDialog(dlg, path, title.Split(" "c)(0)), Function(f) f.Text = title)
     End Sub
 
     <Fact>

@@ -24,7 +24,6 @@ Public Class ViewDataJobsTests
         ' The product's settings go to a registry store of these tests' own, unless an earlier test
         ' of the process opened the registry already (the values touched are put back anyway).
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(ServiceStandIn.NewTempFolder(), "registry"))
-        Environment.SetEnvironmentVariable("FILESURE_SERVICE_PORT", If(Environment.GetEnvironmentVariable("FILESURE_SERVICE_PORT"), "9180"))
     End Sub
 
     Public Sub New()
@@ -65,8 +64,7 @@ Public Class ViewDataJobsTests
         m_service = New ServiceStandIn(folder)
 
         ' As SoxConsole_Load leaves it after the licence gate: connected, and the service published.
-        Dim err As String = ""
-        Dim service = FileSureInterface.Helper.ConnectToService("127.0.0.1", err)
+        Dim service = Connect()
         m_console = New SoxConsole()
         Field(m_console, "iFileSureService").SetValue(m_console, service)
         SoxCommon.gFileSureContext.m_iFileSureService = service
@@ -148,7 +146,7 @@ Public Class ViewDataJobsTests
                 timer.Dispose()
                 If form Is Nothing Then Return
                 Try
-                    If act IsNot Nothing Then act(form)
+                    act(form)
                 Catch ex As Exception
                     ' Kept for the test (thrown on the UI thread it would open Mono's exception dialog).
                     If s_failure Is Nothing Then s_failure = ex
@@ -163,21 +161,10 @@ Public Class ViewDataJobsTests
     Private Shared Sub AnswerSaveAs(ByVal path As String, Optional ByVal filterIndex As Integer = 1)
         WhenOpen(Of Form)(
             Sub(f)
-                Dim combos = AllControls(f).OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
-                combos.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).SelectedIndex = filterIndex - 1
-                combos.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                AllControls(f).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDownList).SelectedIndex = filterIndex - 1
+                FillFileDialog(f, path, "Save")
             End Sub, Function(f) f.Text = "Save As")
     End Sub
-
-    Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        For Each child As Control In parent.Controls
-            Yield child
-            For Each grandChild As Control In AllControls(child)
-                Yield grandChild
-            Next
-        Next
-    End Function
 
     ''' <summary>The texts a grid stand-in shows in a column, row by row.</summary>
     Private Shared Function Column(ByVal grid As Control, ByVal name As String) As String()

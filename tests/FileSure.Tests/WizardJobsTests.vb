@@ -15,7 +15,7 @@ Public Class WizardJobsTests
     Implements IDisposable
 
     Private Shared ReadOnly SettingsTouched() As String = {"DataPath", "DLP", "SMTPServer", "SMTPPort", "SMTPFrom", "SMTPUser", "SMTPPassword", "SMTPDomain", "SMTPUseSSL"}
-    Private ReadOnly m_settings As New Dictionary(Of String, Object)
+    Private ReadOnly m_settings As Dictionary(Of String, Object) = KeepSettings(SettingsTouched)
     Private ReadOnly m_service As ServiceStandIn
     Private ReadOnly m_console As SoxConsole
     Private ReadOnly m_timers As New List(Of Timer)
@@ -32,7 +32,6 @@ Public Class WizardJobsTests
     Public Sub New()
         Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
             For Each name As String In SettingsTouched
-                m_settings(name) = key.GetValue(name)
                 key.DeleteValue(name, False)
             Next
             key.SetValue("DataPath", ServiceStandIn.NewTempFolder())
@@ -43,8 +42,7 @@ Public Class WizardJobsTests
         File.WriteAllText(Path.Combine(folder, "AuditRecords.txt"), "eventTime" & vbTab & "userName" & vbLf & "1700000000" & vbTab & "bob" & vbLf & "1700000001" & vbTab & "alice" & vbLf)
         m_service = New ServiceStandIn(folder)
 
-        Dim err As String = ""
-        Dim service = FileSureInterface.Helper.ConnectToService("127.0.0.1", err)
+        Dim service = Connect()
         m_console = New SoxConsole()
         GetType(SoxConsole).GetField("iFileSureService", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(m_console, service)
         SoxCommon.gFileSureContext.m_iFileSureService = service
@@ -59,15 +57,7 @@ Public Class WizardJobsTests
         m_service.Dispose()
         ' The group membership loaded here is not left for the next test to take as fresh.
         SoxCommon.gFileSureContext.m_dGroupMembership = m_groupMembership
-        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
-            For Each name As String In SettingsTouched
-                If m_settings(name) Is Nothing Then
-                    key.DeleteValue(name, False)
-                Else
-                    key.SetValue(name, m_settings(name))
-                End If
-            Next
-        End Using
+        PutBackSettings(m_settings)
     End Sub
 
     ''' <summary>When a window of type T (that the filter accepts) opens, acts on it as a user would, then closes it if it is still open.</summary>
@@ -96,7 +86,7 @@ Public Class WizardJobsTests
 
     ''' <summary>Clicks the console's button or link (the console itself is not shown).</summary>
     Private Sub Press(ByVal name As String)
-        Dim control As Control = m_console.Controls.Find(name, True)(0)
+        Dim control As Control = Find(m_console, name)
         If TypeOf control Is LinkLabel Then
             Run(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {New LinkLabelLinkClickedEventArgs(DirectCast(control, LinkLabel).Links(0))}))
         Else
@@ -129,10 +119,6 @@ Public Class WizardJobsTests
         Assert.Empty(m_failures)
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
-    End Function
-
     ''' <summary>Clicks the shown, enabled button of that text (the wizard's Next &gt;, Finish, Cancel, a message box's Yes).</summary>
     Private Shared Sub Click(ByVal form As Form, ByVal text As String)
         Dim button As Button = ButtonOf(form, text)
@@ -142,15 +128,6 @@ Public Class WizardJobsTests
 
     Private Shared Function ButtonOf(ByVal form As Form, ByVal text As String) As Button
         Return AllControls(form).OfType(Of Button)().First(Function(b) b.Visible AndAlso b.Text.Replace("&", "") = text)
-    End Function
-
-    Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        For Each child As Control In parent.Controls
-            Yield child
-            For Each grandChild As Control In AllControls(child)
-                Yield grandChild
-            Next
-        Next
     End Function
 
     ''' <summary>The stand-in's rules, each as the Name=Value lines Rules.txt holds for it.</summary>
@@ -317,7 +294,7 @@ Public Class WizardJobsTests
         Dim message As String = Nothing
         WhenOpen(Of ExportToMDBWizard)(Sub(dlg) Click(dlg, "Export"))
         WhenOpen(Of Form)(Sub(box)
-                              message = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+                              message = MessageText(box)
                               Click(box, "OK")
                           End Sub, AddressOf IsMessageBox)
         Press("bnLockFile")
