@@ -7,7 +7,8 @@ namespace FileSureCommon
     /// Which audit records a report shows, by operation, drive type and object kind, as a condition on
     /// the AuditRecords table: majorFunction 0 is an open (with readAccess, writeAccess and
     /// deleteAccess; operationContext bit 2 marks a creation), 6 a rename (operationContext bit 1
-    /// marks a move) and 21 a security change; driveType is the Windows drive type.
+    /// marks a move) and 21 a security change; driveType is the Windows drive type; an alertID other
+    /// than 0 marks a record a rule caught (a denied operation).
     /// </summary>
     [Serializable]
     public partial class DataFilters
@@ -53,12 +54,13 @@ namespace FileSureCommon
             if (m_bShowFiles) kinds.Add("0");
             if (m_bShowFolders) kinds.Add("1");
 
-            if (operations.Count == 0 || drives.Count == 0 || kinds.Count == 0)
+            if (operations.Count == 0 || drives.Count == 0 || kinds.Count == 0 || !(m_bShowAllowedOperations || m_bShowDeniedOperations))
                 return "0";
 
             return "(" + string.Join(" or ", operations.ToArray()) + ")"
                 + " and driveType in (" + string.Join(", ", drives.ToArray()) + ")"
-                + " and isDirectory in (" + string.Join(", ", kinds.ToArray()) + ")";
+                + " and isDirectory in (" + string.Join(", ", kinds.ToArray()) + ")"
+                + (m_bShowAllowedOperations == m_bShowDeniedOperations ? "" : m_bShowDeniedOperations ? " and alertID <> 0" : " and alertID = 0");
         }
     }
 }

@@ -249,6 +249,30 @@ Public Class ViewDataJobsTests
     End Sub
 
     <Fact>
+    Public Sub ViewDataAllowedAndDeniedTicksKeepTheRecordsNoRuleAndARuleCaught()
+        Dim allowed As String() = Nothing, denied As String() = Nothing
+        WhenOpen(Of MachineViewExport)(
+            Sub(view)
+                Ctl(Of Object)(view, "cbAllComputers").Checked = True
+                Ctl(Of RadioButton)(view, "rbPrevious").Checked = True
+                Ctl(Of Object)(view, "ucbShowDenied").Checked = False
+                Click(view, "bnApply")
+                Application.DoEvents()
+                allowed = Column(Ctl(Of Control)(view, "uAuditGrid"), "Filename")
+                Ctl(Of Object)(view, "ucbShowDenied").Checked = True
+                Ctl(Of Object)(view, "ucbShowSuccessful").Checked = False
+                Click(view, "bnApply")
+                Application.DoEvents()
+                denied = Column(Ctl(Of Control)(view, "uAuditGrid"), "Filename")
+            End Sub)
+        Click(m_console, "bnViewExport")
+        CheckActions()
+
+        Assert.Equal({"/docs/budget.xls", "/docs/plan.doc"}, allowed.OrderBy(Function(f) f).ToArray())
+        Assert.Equal({"/docs/notes.txt", "/media/stick/budget.xls"}, denied.OrderBy(Function(f) f).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub DebugViewReachesTheService()
         ' SoxConsole opens it for Ctrl+Alt on View data (RunSliceDiceDlg), which Xvfb can't hold down.
         Dim data As String = m_service.DataFolder
