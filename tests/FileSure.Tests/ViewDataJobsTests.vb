@@ -273,6 +273,31 @@ Public Class ViewDataJobsTests
     End Sub
 
     <Fact>
+    Public Sub ViewDataReopenedAppliesThePreviousNumberItShows()
+        Dim shown As String = Nothing, files As String() = Nothing
+        WhenOpen(Of MachineViewExport)(
+            Sub(view)
+                Ctl(Of RadioButton)(view, "rbPrevious").Checked = True
+                Ctl(Of Object)(view, "tbPreviousNo").Value = 3
+                Ctl(Of ComboBox)(view, "comboPrevious").SelectedIndex = 1
+            End Sub)
+        Click(m_console, "bnViewExport")
+        WhenOpen(Of MachineViewExport)(
+            Sub(view)
+                shown = Ctl(Of Control)(view, "tbPreviousNo").Text
+                Click(view, "bnApply")
+                Application.DoEvents()
+                files = Column(Ctl(Of Control)(view, "uAuditGrid"), "Filename")
+            End Sub)
+        Click(m_console, "bnViewExport")
+        CheckActions()
+
+        ' This machine's records, but the one of four days ago.
+        Assert.Equal("3", shown)
+        Assert.Equal({"/docs/plan.doc", "/docs/notes.txt"}, files)
+    End Sub
+
+    <Fact>
     Public Sub DebugViewReachesTheService()
         ' SoxConsole opens it for Ctrl+Alt on View data (RunSliceDiceDlg), which Xvfb can't hold down.
         Dim data As String = m_service.DataFolder

@@ -88,6 +88,13 @@ namespace Infragistics.Win.UltraWinEditors
             set { base.Value = Math.Max(Minimum, Math.Min(Maximum, Convert.ToDecimal(value))); }
         }
 
+        /// <summary>The text; text set in code is the value.</summary>
+        public override string Text
+        {
+            get { return base.Text; }
+            set { Value = value; base.Text = value; }
+        }
+
         public object MinValue
         {
             get { return decimal.ToInt32(Minimum); }
