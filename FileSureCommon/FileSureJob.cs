@@ -210,13 +210,13 @@ namespace FileSureCommon
             }
         }
 
-        /// <summary>The report definition the job names, found among those of the reports folder; null if it is not there.</summary>
+        /// <summary>The report definition the job names (a name alone is in the reports folder), read from the folder it is in; null if it is not there.</summary>
         private ReportConfig ResolveReport()
         {
             if (m_rc == null || m_rc.m_path != m_reportPath)
             {
                 string wanted = Path.GetFullPath(Path.Combine(FileSureConfiguration.GetReportsPath(), m_reportPath));
-                m_rc = ReportsSupport.RefreshReports(FileSureConfiguration.GetReportsPath())
+                m_rc = ReportsSupport.RefreshReports(Path.GetDirectoryName(wanted))
                     .FirstOrDefault(c => string.Equals(Path.GetFullPath(c.m_path), wanted, StringComparison.OrdinalIgnoreCase));
             }
             return m_rc;

@@ -186,6 +186,23 @@ namespace Tests
         }
 
         [Fact]
+        public void RunsAReportDefinedInAnotherFolder()
+        {
+            using (new ServiceStandIn(m_serviceData))
+            {
+                Settings(SmtpSink.FreePort());
+                // As the console saves it: the full path of a definition in its own Reports folder.
+                string report = Path.Combine(TestSupport.NewTempFolder(), "Touched.rdlc");
+                File.Copy(Path.Combine(TestSupport.BinFolder, "Reports", "TouchedFilesByUser.rdlc"), report);
+                string output = Job(m_jobs, "Elsewhere.job", "Elsewhere", report, "CSV", Today, "", Path.Combine(m_root, "out-elsewhere"));
+
+                TestSupport.Run("JobProcessing.exe");
+
+                Assert.Contains("\"alice\"", File.ReadAllText(Directory.GetFiles(output, "Elsewhere *.csv").Single()));
+            }
+        }
+
+        [Fact]
         public void SavesTheReportsWhenTheyCanNotBeMailed()
         {
             File.WriteAllText(Path.Combine(m_serviceData, "Login.txt"), "Domain=CORP\nUser=alice\nPassword=secret\n");
