@@ -4,6 +4,7 @@ using System.Data;
 using System.Data.SQLite;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Windows.Forms;
 using DevExpress.XtraPivotGrid;
 using FileSureCSharp;
@@ -122,6 +123,25 @@ namespace Tests
                 Assert.Equal(new double[] { 2, 1, 3 }, new[] { pivot.Cells.GetCellValue(0, 0), pivot.Cells.GetCellValue(1, 0), pivot.Cells.GetCellValue(2, 0) });
                 Assert.Equal(new double[] { 3, 0, 3 }, new[] { pivot.Cells.GetCellValue(0, 1), pivot.Cells.GetCellValue(1, 1), pivot.Cells.GetCellValue(2, 1) });
                 Assert.Equal(6, pivot.Cells.GetCellValue(2, 2));
+            }
+        }
+
+        [Fact]
+        public void ClosingTheDialogClosesItsDatabaseAndRemovesIt()
+        {
+            using (new ServiceStandIn(TestSupport.NewTempFolder()))
+            using (var dlg = new OLAPMainDlg(Connect()))
+            {
+                dlg.Show();
+                Application.DoEvents();
+                ((Button)Ui.Find(dlg, "bnApply")).PerformClick();
+                Func<string, object> field = name => typeof(OLAPMainDlg).GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(dlg);
+                var database = (string)field("m_outDBLog");
+                Assert.True(File.Exists(database));
+
+                dlg.Close();
+                Assert.Equal(ConnectionState.Closed, ((SQLiteConnection)field("m_conn")).State);
+                Assert.False(File.Exists(database));
             }
         }
 

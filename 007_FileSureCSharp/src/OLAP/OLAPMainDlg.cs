@@ -93,10 +93,10 @@ namespace FileSureCSharp.OLAP
         }
 
         /// <summary>
-        /// Runs on the finalizer thread, whenever the dialog is collected. It closes the last
-        /// connection before deleting the temporary database it points at.
+        /// When the dialog is closed, closes the last connection before deleting the temporary
+        /// database it points at.
         /// </summary>
-        ~OLAPMainDlg()
+        private void OLAPMainDlg_FormClosed(object sender, FormClosedEventArgs e)
         {
             using (Log.InfoCall())
             {
@@ -1140,6 +1140,7 @@ namespace FileSureCSharp.OLAP
             this.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent;
             this.Text = "Research - Level 1";
             this.FormClosing += new System.Windows.Forms.FormClosingEventHandler(this.OLAPMainDlg_FormClosing);
+            this.FormClosed += new System.Windows.Forms.FormClosedEventHandler(this.OLAPMainDlg_FormClosed);
             this.Load += new System.EventHandler(this.OLAPMainDlg_Load);
             this.panel3.ResumeLayout(false);
             ((System.ComponentModel.ISupportInitialize)(this.ultraGroupBox2)).EndInit();
