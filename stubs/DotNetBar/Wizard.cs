@@ -135,7 +135,7 @@ namespace DevComponents.DotNetBar
             m_help = new Button { Text = "Help", Size = new Size(75, 23) };
             m_footer = new Panel { Dock = DockStyle.Bottom, Height = 36 };
             m_footer.Controls.AddRange(new Control[] { m_help, m_back, m_next, m_finish, m_cancel });
-            m_footer.Resize += (sender, e) => LayoutFooter();
+            m_footer.Layout += (sender, e) => LayoutFooter();
             m_footer.Paint += (sender, e) => PaintBand(e, FooterStyle, m_footer);
             m_back.Click += (sender, e) => PerformBack();
             m_next.Click += (sender, e) => NavigateNext();
@@ -143,6 +143,7 @@ namespace DevComponents.DotNetBar
             m_cancel.Click += (sender, e) => PerformCancel();
 
             m_body = new Panel { Dock = DockStyle.Fill };
+            m_body.Layout += (sender, e) => LayoutPage();
             Controls.Add(m_body);
             Controls.Add(m_footer);
             Controls.Add(m_header);
@@ -207,11 +208,8 @@ namespace DevComponents.DotNetBar
             m_selectedPage = page;
             if (old != null)
                 old.Visible = false;
-            page.Location = new Point(7, 6);
-            page.Size = new Size(Math.Max(0, m_body.ClientSize.Width - 14), Math.Max(0, m_body.ClientSize.Height - 12));
             page.Visible = true;
-            m_title.Text = page.PageTitle;
-            m_description.Text = page.PageDescription;
+            LayoutPage();
             UpdateButtons();
             var args = new WizardPageChangeEventArgs(page, old, source);
             WizardPageChanged?.Invoke(this, args);
@@ -284,6 +282,16 @@ namespace DevComponents.DotNetBar
                 button.Location = new Point(x, 6);
             }
             m_help.Location = new Point(8, 6);
+        }
+
+        /// <summary>The selected page fills the body, and its title and description show in the header.</summary>
+        private void LayoutPage()
+        {
+            if (m_selectedPage == null)
+                return;
+            m_selectedPage.Bounds = new Rectangle(7, 6, Math.Max(0, m_body.ClientSize.Width - 14), Math.Max(0, m_body.ClientSize.Height - 12));
+            m_title.Text = m_selectedPage.PageTitle;
+            m_description.Text = m_selectedPage.PageDescription;
         }
 
         private static void PaintBand(PaintEventArgs e, ElementStyle style, Control band)

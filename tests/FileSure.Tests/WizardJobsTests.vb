@@ -130,6 +130,21 @@ Public Class WizardJobsTests
         Return AllControls(form).OfType(Of Button)().First(Function(b) b.Visible AndAlso b.Text.Replace("&", "") = text)
     End Function
 
+    ''' <summary>A wizard's page and buttons lie within the form, the page above the buttons, and its header shows the page's title and description.</summary>
+    Private Shared Sub AssertLaidOut(ByVal dlg As Form)
+        For Each wizard In AllControls(dlg).OfType(Of DevComponents.DotNetBar.Wizard)()
+            Dim page = dlg.RectangleToClient(wizard.SelectedPage.RectangleToScreen(wizard.SelectedPage.ClientRectangle))
+            Assert.True(dlg.ClientRectangle.Contains(page), "page at " & page.ToString())
+            ' The header's labels and the footer's buttons are the controls of the wizard's own bands.
+            Dim bands = AllControls(wizard).Where(Function(c) c.Parent.Parent Is wizard).ToList()
+            For Each button In bands.OfType(Of Button)().Where(Function(b) b.Visible)
+                Dim bounds = dlg.RectangleToClient(button.RectangleToScreen(button.ClientRectangle))
+                Assert.True(dlg.ClientRectangle.Contains(bounds) AndAlso bounds.Top >= page.Bottom, button.Text & " at " & bounds.ToString() & " in " & dlg.ClientRectangle.ToString())
+            Next
+            Assert.Equal({wizard.SelectedPage.PageTitle, wizard.SelectedPage.PageDescription}, bands.OfType(Of Label)().Select(Function(l) l.Text))
+        Next
+    End Sub
+
     ''' <summary>The stand-in's rules, each as the Name=Value lines Rules.txt holds for it.</summary>
     Private Function Rules() As List(Of String)
         Dim file As String = Path.Combine(m_service.DataFolder, "Rules.txt")
@@ -334,7 +349,10 @@ Public Class WizardJobsTests
         For Each wizard In {Tuple.Create("bnAuditFolderMoves", GetType(AuditFolderWizardDlg)), Tuple.Create("bnAuditFileAccess", GetType(AuditAccessFilesWizardDlg)),
                             Tuple.Create("bnProtectIP", GetType(ProtectIPWizardDlg)), Tuple.Create("bnWatchAUser", GetType(RecordAUsersActivityWizardDlg)),
                             Tuple.Create("bnLockFile", GetType(ProcessLockWizardDlg))}
-            WhenOpen(Of Form)(Sub(dlg) Click(dlg, "Cancel"), Function(f) f.GetType() Is wizard.Item2)
+            WhenOpen(Of Form)(Sub(dlg)
+                                  AssertLaidOut(dlg)
+                                  Click(dlg, "Cancel")
+                              End Sub, Function(f) f.GetType() Is wizard.Item2)
             Press(wizard.Item1)
         Next
         WhenOpen(Of LockDownAFileWizardDlg)(Sub(dlg) Click(dlg, "Cancel"))
