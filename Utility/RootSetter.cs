@@ -14,13 +14,13 @@ namespace Utility
 
         /// <summary>
         /// Sets the dialog's root to the special folder. The dialog keeps its root as an
-        /// Environment.SpecialFolder value, so the CSIDL is stored there; where the dialog has no
-        /// such field (Mono), the root stays as it was.
+        /// Environment.SpecialFolder value, so the CSIDL is stored there on Windows; elsewhere
+        /// (Mono, which can't resolve a CSIDL) the root stays as the dialog sets it.
         /// </summary>
         public static void SetRootFolder(FolderBrowserDialog dialog, CsIdl csidl)
         {
             FieldInfo field = typeof(FolderBrowserDialog).GetField("rootFolder", BindingFlags.NonPublic | BindingFlags.Instance);
-            if (field != null && field.FieldType == typeof(Environment.SpecialFolder))
+            if (UsefulFunctions.IsWindows && field != null && field.FieldType == typeof(Environment.SpecialFolder))
                 field.SetValue(dialog, (Environment.SpecialFolder)(int)csidl);
         }
     }

@@ -318,6 +318,27 @@ Public Class WizardJobsTests
     End Sub
 
     <Fact>
+    Public Sub BrowseInTheDataVaultWizardPutsThePickedFolderInItsBox()
+        Using key As RegistryKey = FileSureConfiguration.GetFileSureKey()
+            key.SetValue("DLP", 1)
+        End Using
+        ' Mono's folder tree starts at the desktop, whose first folder is the user's own.
+        WhenOpen(Of Form)(
+            Sub(dlg)
+                Dim tree = AllControls(dlg).OfType(Of TreeView)().Single()
+                tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Personal")
+                Click(dlg, "OK")
+            End Sub, Function(f) f.Text = "Browse For Folder")
+        WhenOpen(Of ProcessLockWizardDlg)(
+            Sub(dlg)
+                Find(Of Button)(dlg, "bnBrowseForFolderFrom").PerformClick()
+                Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.Personal), Find(dlg, "uteFolderFrom").Text)
+                Click(dlg, "Cancel")
+            End Sub)
+        Press("llLockFile")
+    End Sub
+
+    <Fact>
     Public Sub EmailAlertAsksForTheSmtpServerFirstThenSavesTheAlert()
         Dim summary As New SummaryConfig With {.m_summaryName = "Budget reads", .m_SQLQuery = "select 1 count, fileName from AuditRecords", .m_ruleID = 7}
         summary.Save()
