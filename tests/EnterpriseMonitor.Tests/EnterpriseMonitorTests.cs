@@ -1,6 +1,7 @@
 using System;
 using System.Collections;
 using System.Collections.Generic;
+using System.Diagnostics;
 using System.IO;
 using System.Linq;
 using System.Net;
@@ -252,6 +253,45 @@ namespace Tests
                 int userColumn = Enumerable.Range(1, sheet.Dimension.End.Column).First(c => (string)sheet.Cells[1, c].Value == "User");
                 Assert.Equal("bob", sheet.Cells[3, userColumn].Value);
             }
+        }
+
+        [Fact]
+        public void PrintPreviewsTheViewsRowsAndPrintsThemToTheDefaultPrinter()
+        {
+            // CUPS's PDF queue (.ci/run adds it) writes root's jobs to /root/PDF.
+            string[] before = Directory.CreateDirectory("/root/PDF").GetFiles().Select(f => f.FullName).ToArray();
+            bool previewed = false;
+            using (var em = new Monitor(TestSupport.NewTempFolder()))
+            {
+                Monitor.Send(Monitor.Rule1Message);
+                em.Bar.ActiveItem = em.WaitForItem("Rule1 (1)");
+                Monitor.WithDialogs(() => Monitor.Field<Button>(em.Form, "bnPrint").PerformClick(), dialog =>
+                {
+                    if (dialog is PrintPreviewDialog preview)
+                    {
+                        previewed = true;
+                        // The preview's Print button.
+                        var toolBar = preview.Controls.OfType<ToolBar>().Single();
+                        typeof(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance | BindingFlags.NonPublic)
+                            .Invoke(toolBar, new object[] { new ToolBarButtonClickEventArgs(toolBar.Buttons.Cast<ToolBarButton>().First(b => b.ToolTipText == "Print")) });
+                        preview.Close();
+                    }
+                    else
+                        dialog.AcceptButton.PerformClick(); // the print dialog's OK
+                    return true;
+                });
+            }
+            Assert.True(previewed);
+            string text = "";
+            Monitor.PumpUntil(() =>
+            {
+                // (A PDF still being written is read again on the next round.)
+                foreach (string pdf in Directory.GetFiles("/root/PDF").Except(before))
+                    using (var process = Process.Start(new ProcessStartInfo("pdftotext", "\"" + pdf + "\" -") { UseShellExecute = false, RedirectStandardOutput = true, RedirectStandardError = true }))
+                        text = process.StandardOutput.ReadToEnd();
+                return text.Contains("bob");
+            }, "the printed PDF", 30000);
+            Assert.Contains("a.txt", text);
         }
 
         [Fact]

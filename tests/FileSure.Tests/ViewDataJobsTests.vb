@@ -431,7 +431,6 @@ Public Class ViewDataJobsTests
 
     <Fact>
     Public Sub SearchForTrendsPivotsTheRecordsAndDrillsIntoThem()
-        ' (Print preview needs a printer, which CUPS has none of here.)
         Dim counts As New Dictionary(Of String, Double)
         Dim level2Machines As New List(Of String)
         Dim details As New List(Of String)

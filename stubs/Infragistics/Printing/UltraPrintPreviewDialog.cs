@@ -1,6 +1,9 @@
 // Stand-in for Infragistics.Win.Printing.UltraPrintPreviewDialog (Infragistics NetAdvantage, not
-// served): the WinForms print preview dialog, whose zoom PreviewSettings sets.
+// served): the WinForms print preview dialog, whose zoom PreviewSettings sets and whose Print button
+// prints the document to its printer.
 using System.ComponentModel;
+using System.Drawing.Printing;
+using System.Linq;
 using System.Windows.Forms;
 
 namespace Infragistics.Win.Printing
@@ -11,6 +14,18 @@ namespace Infragistics.Win.Printing
         {
             container?.Add(this);
             PreviewSettings = new PreviewSettings(this);
+            // Mono's preview (a ToolBar) prints nothing from its Print button, so it prints here; WinForms'
+            // own (a ToolStrip) prints itself.
+            foreach (ToolBar toolBar in Controls.OfType<ToolBar>())
+                toolBar.ButtonClick += (sender, e) =>
+                {
+                    if (e.Button.ToolTipText != "Print")
+                        return;
+                    PrintController preview = Document.PrintController;
+                    Document.PrintController = new StandardPrintController();
+                    Document.Print();
+                    Document.PrintController = preview;
+                };
         }
 
         public PreviewSettings PreviewSettings { get; }

@@ -66,8 +66,11 @@ namespace Infragistics.Win.UltraWinGrid
             for (int c = 0; c < m_columns.Count; c++)
             {
                 float width = m_columns[c].Width * scale;
-                var cell = new RectangleF(x, y, width - 2, font.GetHeight(g) + 2);
-                g.DrawString(Convert.ToString(values[c]), font, Brushes.Black, cell, new StringFormat { Trimming = StringTrimming.EllipsisCharacter, FormatFlags = StringFormatFlags.NoWrap });
+                // Mono's printer graphics draw no text into a layout rectangle, so the text is cut to the cell here.
+                string text = Convert.ToString(values[c]);
+                while (text.Length > 1 && g.MeasureString(text, font).Width > width - 2)
+                    text = text.Substring(0, text.Length - 2) + "…";
+                g.DrawString(text, font, Brushes.Black, x, y);
                 x += width;
             }
         }
