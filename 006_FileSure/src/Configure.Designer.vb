@@ -1212,7 +1212,6 @@ Partial Class Configure
         Appearance4.Image = My.Resources.Resources.OK16x16
         Me.bnOK.Appearance = Appearance4
         Me.bnOK.ButtonStyle = Infragistics.Win.UIElementButtonStyle.WindowsVista
-        Me.bnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.bnOK.Location = New System.Drawing.Point(395, 220)
         Me.bnOK.Name = "bnOK"
         Me.bnOK.Size = New System.Drawing.Size(78, 27)

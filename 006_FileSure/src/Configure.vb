@@ -328,8 +328,6 @@ Public Class Configure
                 passed = m_iService.TestLoginInformation(sDomainName, sUsername, sPassword)
                 If Not passed Then
                     System.Windows.Forms.MessageBox.Show("Invalid Login Credentials. Login test failed.", FileSureCommon.FileSureConfiguration.ProductName)
-                    ' The designer gives bnOK a DialogResult of OK, which would close the form.
-                    ' Setting None keeps it open so the entry can be corrected.
                     Me.DialogResult = Windows.Forms.DialogResult.None
                     DomainName.Focus()
                     Exit Sub
@@ -339,7 +337,7 @@ GetOnWithIt:
             SaveSettings()
             ' Called after SaveSettings, so it starts with the new settings already stored.
             SoxCommon.LoadGroupMembershipOnThread()
-            Me.Close()
+            Me.DialogResult = Windows.Forms.DialogResult.OK
 
         End Using
     End Sub

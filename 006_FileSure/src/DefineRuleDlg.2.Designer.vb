@@ -1489,7 +1489,6 @@ Partial Class DefineRuleDlg
         Appearance25.Image = CType(resources.GetObject("Appearance25.Image"), Object)
         Me.bnOK.Appearance = Appearance25
         Me.bnOK.ButtonStyle = Infragistics.Win.UIElementButtonStyle.FlatBorderless
-        Me.bnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.bnOK.Location = New System.Drawing.Point(464, 516)
         Me.bnOK.Name = "bnOK"
         Me.bnOK.Size = New System.Drawing.Size(78, 27)

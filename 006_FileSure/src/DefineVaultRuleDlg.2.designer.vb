@@ -1382,7 +1382,6 @@ Partial Class DefineVaultRuleDlg
         Appearance25.Image = CType(ResourceArea.GetObject("Appearance25.Image"), Object)
         Me.bnOK.Appearance = Appearance25
         Me.bnOK.ButtonStyle = Infragistics.Win.UIElementButtonStyle.VisualStudio2005ToolbarButton
-        Me.bnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.bnOK.Location = New System.Drawing.Point(464, 516)
         Me.bnOK.Name = "bnOK"
         Me.bnOK.Size = New System.Drawing.Size(78, 27)

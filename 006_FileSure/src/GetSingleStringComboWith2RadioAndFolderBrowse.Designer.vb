@@ -105,7 +105,6 @@ Partial Class GetSingleStringComboWith2RadioAndFolderBrowse
         Appearance1.Image = My.Resources.Resources.OK16x16
         Me.bnOK.Appearance = Appearance1
         Me.bnOK.ButtonStyle = Infragistics.Win.UIElementButtonStyle.Office2003Button
-        Me.bnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.bnOK.Location = New System.Drawing.Point(342, 63)
         Me.bnOK.Name = "bnOK"
         Me.bnOK.Size = New System.Drawing.Size(78, 27)

@@ -4,14 +4,14 @@ Public Class GetSingleStringComboWith2RadioAndFolderBrowse
     Public ttImage As System.Drawing.Image = Nothing
 
     ''' <summary>
-    ''' bnOK already closes the form with OK, so setting None keeps the dialog open when the text is
-    ''' blank or whitespace.
+    ''' Closes the form with OK, or keeps it open when the text is blank or whitespace.
     ''' </summary>
     Private Sub OK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnOK.Click
         If EditCombo.Text.Trim.Length = 0 Then
             MessageBox.Show("Blank strings are not allowed.  Please try again")
             EditCombo.Focus()
-            Me.DialogResult = Windows.Forms.DialogResult.None
+        Else
+            Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub
 

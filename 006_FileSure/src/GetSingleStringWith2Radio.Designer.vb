@@ -78,7 +78,6 @@ Partial Class GetSingleStringWith2Radio
         Appearance2.Image = CType(resources.GetObject("Appearance2.Image"),Object)
         Me.bnOK.Appearance = Appearance2
         Me.bnOK.ButtonStyle = Infragistics.Win.UIElementButtonStyle.OfficeXPButton
-        Me.bnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.bnOK.Location = New System.Drawing.Point(342, 63)
         Me.bnOK.Name = "bnOK"
         Me.bnOK.Size = New System.Drawing.Size(78, 27)

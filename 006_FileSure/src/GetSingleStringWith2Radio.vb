@@ -10,8 +10,8 @@ Public Class GetSingleStringWith2Radio
         If EditString.Text.Trim.Length = 0 Then
             MessageBox.Show("Blank strings are not allowed.  Please try again")
             EditString.Focus()
-            ' None overrides the OK result set by bnOK, so the dialog stays open for another try.
-            Me.DialogResult = Windows.Forms.DialogResult.None
+        Else
+            Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub
 

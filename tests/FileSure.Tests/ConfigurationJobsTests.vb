@@ -177,13 +177,13 @@ Public Class ConfigurationJobsTests
                 WhenOpen(Of Configure)(
                     Sub(dlg)
                         shown.AddRange({Find(dlg, "tbMasterComputer").Text, Find(dlg, "RefreshRate").Text, Find(dlg, "Username").Text, Find(dlg, "ntbCollaspeRate").Text})
+                        AddHandler dlg.FormClosed, Sub() shown.Add("closed")
                         Find(dlg, "tbSyslogAddress").Text = "syslog.example"
                         DirectCast(Find(dlg, "cbEnableProxy"), CheckBox).Checked = True
                         Find(dlg, "tbProxyAddress").Text = "proxy.example"
                         Find(dlg, "Password").Text = "wrong"
                         AnswerMessage(messages)
                         Click(dlg, "bnOK")
-                        shown.Add(dlg.Visible.ToString())
 
                         WhenOpen(Of AdvancedServerOptionsDlg)(
                             Sub(adv)
@@ -211,7 +211,7 @@ Public Class ConfigurationJobsTests
                 Assert.True(DirectCast(Member(console, "ViewRemoteMachineRulesToolStripMenuItem"), ToolStripMenuItem).Enabled)
             End Using
 
-            Assert.Equal({"MASTER1", "90", "ann", "7", "True", "*.tmp"}, shown)
+            Assert.Equal({"MASTER1", "90", "ann", "7", "*.tmp", "closed"}, shown)
             Assert.Equal({"Invalid Login Credentials. Login test failed."}, messages)
             Assert.Equal("syslog.example", service.SyslogAddress)
             Assert.Equal("*.tmp;*.log", service.FileFilters)

@@ -285,11 +285,15 @@ Public Class RuleJobsTests
                     AnswerMessage(messages)
                     Click(dlg, "bnOK")
                     counts.Add(Connect().GetLocalRuleCount())
-                    Find(dlg, "RuleName").Text = "No files"
-                    AnswerMessage(messages)
-                    Click(dlg, "bnOK")
-                    counts.Add(Connect().GetLocalRuleCount())
-                    Click(dlg, "bnCancel")
+                    ' Once its modal loop has run on, the dialog is still open with what was entered.
+                    WhenOpen(Of DefineRuleDlg)(
+                        Sub(again)
+                            Find(again, "RuleName").Text = "No files"
+                            AnswerMessage(messages)
+                            Click(again, "bnOK")
+                            counts.Add(Connect().GetLocalRuleCount())
+                            Click(again, "bnCancel")
+                        End Sub)
                 End Sub)
             Click(console, "bnAddAuditRule")
 

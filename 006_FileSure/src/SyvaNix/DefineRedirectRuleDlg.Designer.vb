@@ -527,7 +527,6 @@ Partial Class DefineRedirectRuleDlg
         Appearance11.Image = My.Resources.Resources.OK16x16
         Me.bnOK.Appearance = Appearance11
         Me.bnOK.ButtonStyle = Infragistics.Win.UIElementButtonStyle.Borderless
-        Me.bnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.bnOK.Location = New System.Drawing.Point(420, 525)
         Me.bnOK.Name = "bnOK"
         Me.bnOK.Size = New System.Drawing.Size(78, 27)

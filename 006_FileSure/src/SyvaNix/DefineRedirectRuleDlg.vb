@@ -179,8 +179,6 @@ Public Class DefineRedirectRuleDlg
         If 0 = CInt(RuleName.Text.Trim.Length) Then
             MessageBox.Show("Blank Rule names are not allowed.  Please try again.", Me.ProductName)
             RuleName.Focus()
-            ' bnOK has DialogResult OK in the designer, so without resetting to None the dialog
-            ' would close despite the failed check.
             Me.DialogResult = Windows.Forms.DialogResult.None
             Return
         End If

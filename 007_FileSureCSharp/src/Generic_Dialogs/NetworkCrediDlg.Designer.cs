@@ -197,7 +197,6 @@ namespace FileSureCSharp.Generic_Dialogs
             appearance2.Image = global::FileSureCSharp.Properties.Resources.OK16x16;
             this.bnOK.Appearance = appearance2;
             this.bnOK.ButtonStyle = Infragistics.Win.UIElementButtonStyle.VistaButton;
-            this.bnOK.DialogResult = System.Windows.Forms.DialogResult.OK;
             this.bnOK.Location = new System.Drawing.Point(371, 167);
             this.bnOK.Name = "bnOK";
             this.bnOK.Size = new System.Drawing.Size(78, 27);

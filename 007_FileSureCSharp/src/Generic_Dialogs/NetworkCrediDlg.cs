@@ -187,8 +187,6 @@ namespace FileSureCSharp.Generic_Dialogs
                 else
                 {
                     MessageBox.Show("Login credentials are invalid. Please try again.");
-                    // bnOK carries DialogResult.OK, which would close the form after this handler;
-                    // None keeps the dialog open for correction.
                     DialogResult = DialogResult.None;
                     DomainName.Focus();
                 }
