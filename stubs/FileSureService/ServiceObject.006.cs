@@ -12,6 +12,7 @@ using System.IO;
 using System.Linq;
 using System.Threading;
 using FileSureInterface;
+using Microsoft.Win32;
 
 namespace FileSureService
 {
@@ -56,7 +57,7 @@ namespace FileSureService
             }
         }
 
-        /// <summary>Commits the rule itself: a created rule whose id another rule has is given a new one.</summary>
+        /// <summary>Commits the rule itself: a created rule whose id another rule has is given a new one, and a new alert ID.</summary>
         internal void CommitRule(ServiceRule rule)
         {
             lock (m_rulesLock)
@@ -66,7 +67,10 @@ namespace FileSureService
                 {
                     m_createdRules.Remove(created);
                     if (m_rules.Any(r => new ServiceRule(r).NearlyUniqueId == rule.NearlyUniqueId))
+                    {
                         rule.Properties["NearlyUniqueId"] = (m_rules.Select(r => new ServiceRule(r).NearlyUniqueId).Max() + 1).ToString(CultureInfo.InvariantCulture);
+                        rule.AlertID = m_rules.Select(r => new ServiceRule(r).AlertID).Max() + 1;
+                    }
                     m_rules.Add(rule.Properties);
                 }
                 SaveRules();
@@ -248,6 +252,11 @@ namespace FileSureService
             get { return Setting("EventLogMonitorFiltersXML").Replace("&#xD;", "\r").Replace("&#xA;", "\n"); }
             set { SetSetting("EventLogMonitorFiltersXML", (value ?? "").Replace("\r", "&#xD;").Replace("\n", "&#xA;")); }
         }
-        public int PathTransformation { get { return IntSetting("PathTransformation"); } set { SetSetting("PathTransformation", value); } }
+        /// <summary>Kept, as by the service on the console's machine, in HKEY_LOCAL_MACHINE\SOFTWARE\FileSure, where the console reads it.</summary>
+        public int PathTransformation
+        {
+            get { using (RegistryKey key = Registry.LocalMachine.CreateSubKey(@"SOFTWARE\FileSure")) return Convert.ToInt32(key.GetValue("PathTransformation", 0)); }
+            set { using (RegistryKey key = Registry.LocalMachine.CreateSubKey(@"SOFTWARE\FileSure")) key.SetValue("PathTransformation", value, RegistryValueKind.DWord); }
+        }
     }
 }

@@ -36,9 +36,13 @@ namespace FileSureService
             ServiceObject.Current.CommitRule(this);
         }
 
+        /// <summary>A file without a RuleName line holds no rule and is not loaded.</summary>
         public void LoadFromFile(string path)
         {
-            foreach (string line in File.ReadAllLines(path))
+            string[] lines = File.ReadAllLines(path);
+            if (!lines.Any(l => l.StartsWith("RuleName=")))
+                throw new InvalidDataException(path + " holds no rule.");
+            foreach (string line in lines)
             {
                 int equals = line.IndexOf('=');
                 if (equals > 0 && !line.TrimStart().StartsWith("#") && line.Substring(0, equals).Trim() != "Locked")
