@@ -180,6 +180,30 @@ namespace Tests
             }
         }
 
+        [Fact]
+        public void EachTypedNumberOfDaysIsApplied()
+        {
+            long now = DateTimeOffset.Now.ToUnixTimeSeconds();
+            string folder = TestSupport.NewTempFolder();
+            File.WriteAllLines(Path.Combine(folder, "AuditRecords.txt"), new[] { "eventTime\tmachineName",
+                (now - 2 * 86400) + "\t" + Environment.MachineName, (now - 5 * 86400) + "\t" + Environment.MachineName });
+            using (new ServiceStandIn(folder))
+            using (var dialog = new ViewHistoryDlg(ConnectService()))
+            {
+                dialog.Show();
+                TextBox box = Field<Control>(dialog, "umePreviousNo").Controls.OfType<TextBox>().Single();
+                Button apply = Field<Button>(dialog, "bnApply");
+                foreach (var (days, records) in new[] { ("3", "1 records"), ("6", "2 records") })
+                {
+                    box.Focus();
+                    box.Text = days;
+                    apply.Focus();
+                    apply.PerformClick();
+                    Assert.Equal(records, Field<Control>(dialog, "lblAuditRecordCount").Text);
+                }
+            }
+        }
+
         private class TrayForm : Form1
         {
             public void Deliver(uint message)

@@ -1,7 +1,7 @@
 // Stand-in for Infragistics.Win.UltraWinMaskedEdit.UltraMaskedEdit: a spin box for an integer between
-// MinValue and MaxValue (EditAs Integer); Value is the number, Text its digits. As in the control, a
-// value the code sets outside MinValue and MaxValue is held and shown until the user edits it; only
-// what the user enters is kept within them.
+// MinValue and MaxValue (EditAs Integer); Value is the number the box shows (typed or spun), Text its
+// digits. As in the control, a value the code sets outside MinValue and MaxValue is held and shown until
+// the user edits it; only what the user enters is kept within them.
 using System;
 using System.Windows.Forms;
 
@@ -33,7 +33,12 @@ namespace Infragistics.Win.UltraWinMaskedEdit
 
         public new object Value
         {
-            get { return (int)(m_heldValue ?? base.Value); }
+            get
+            {
+                if (!m_heldValue.HasValue)
+                    ValidateEditText();
+                return (int)(m_heldValue ?? base.Value);
+            }
             set
             {
                 decimal number = Convert.ToDecimal(value);
