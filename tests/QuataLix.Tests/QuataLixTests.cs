@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Configuration;
 using System.IO;
 using System.Linq;
 using System.Reflection;
@@ -202,6 +203,20 @@ namespace Tests
                     Assert.Equal(records, Field<Control>(dialog, "lblAuditRecordCount").Text);
                 }
             }
+        }
+
+        [Fact]
+        public void SavedSettingsComeBackWithTheirDefaults()
+        {
+            var settings = (ApplicationSettingsBase)typeof(Form1).Assembly.GetType("QuataLix.Properties.Settings").GetProperty("Default").GetValue(null);
+            // The passcode is enabled, its question and answer left as they are; a restart reads them back.
+            settings["ShowPassCode"] = true;
+            settings.Save();
+            settings.Reload();
+            Assert.Equal(true, settings["ShowPassCode"]);
+            Assert.All(new[] { "PauseMessage", "PassCodeQuestion", "PassCodeAnswer" }, name => Assert.Equal(settings.Properties[name].DefaultValue, settings[name]));
+            settings["ShowPassCode"] = false; // for the tests that follow
+            settings.Save();
         }
 
         private class TrayForm : Form1
