@@ -659,6 +659,8 @@ namespace QuataLix
 		//-------------------------------------------------------------------
 		private void Form1_FormClosing(object sender, FormClosingEventArgs e)
 		{
+			// Mono's NotifyIcon does not join components, and its finalizer can bring the process down.
+			niTrayIcon.Dispose();
 		}
 		//-------------------------------------------------------------------
 		private void tmUpdateMenu_Tick(object sender, EventArgs e)
