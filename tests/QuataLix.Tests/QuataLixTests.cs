@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Configuration;
 using System.IO;
 using System.Linq;
 using System.Reflection;
@@ -178,6 +179,44 @@ namespace Tests
                     Assert.True(ICECommon.PauseEndTime < DateTime.Now);
                 }
             }
+        }
+
+        [Fact]
+        public void EachTypedNumberOfDaysIsApplied()
+        {
+            long now = DateTimeOffset.Now.ToUnixTimeSeconds();
+            string folder = TestSupport.NewTempFolder();
+            File.WriteAllLines(Path.Combine(folder, "AuditRecords.txt"), new[] { "eventTime\tmachineName",
+                (now - 2 * 86400) + "\t" + Environment.MachineName, (now - 5 * 86400) + "\t" + Environment.MachineName });
+            using (new ServiceStandIn(folder))
+            using (var dialog = new ViewHistoryDlg(ConnectService()))
+            {
+                dialog.Show();
+                TextBox box = Field<Control>(dialog, "umePreviousNo").Controls.OfType<TextBox>().Single();
+                Button apply = Field<Button>(dialog, "bnApply");
+                foreach (var (days, records) in new[] { ("3", "1 records"), ("6", "2 records") })
+                {
+                    box.Focus();
+                    box.Text = days;
+                    apply.Focus();
+                    apply.PerformClick();
+                    Assert.Equal(records, Field<Control>(dialog, "lblAuditRecordCount").Text);
+                }
+            }
+        }
+
+        [Fact]
+        public void SavedSettingsComeBackWithTheirDefaults()
+        {
+            var settings = (ApplicationSettingsBase)typeof(Form1).Assembly.GetType("QuataLix.Properties.Settings").GetProperty("Default").GetValue(null);
+            // The passcode is enabled, its question and answer left as they are; a restart reads them back.
+            settings["ShowPassCode"] = true;
+            settings.Save();
+            settings.Reload();
+            Assert.Equal(true, settings["ShowPassCode"]);
+            Assert.All(new[] { "PauseMessage", "PassCodeQuestion", "PassCodeAnswer" }, name => Assert.Equal(settings.Properties[name].DefaultValue, settings[name]));
+            settings["ShowPassCode"] = false; // for the tests that follow
+            settings.Save();
         }
 
         private class TrayForm : Form1
