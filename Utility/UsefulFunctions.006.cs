@@ -58,9 +58,11 @@ namespace Utility
             return computers;
         }
 
-        /// <summary>Whether the machine's Remote Registry service runs (false when its services can't be asked).</summary>
+        /// <summary>Whether the machine's Remote Registry service runs (false when there is no machine or its services can't be asked).</summary>
         public static bool RemoteRegistryIsRunning(string machine)
         {
+            if (string.IsNullOrEmpty(machine))
+                return false;
             try
             {
                 using (var service = new ServiceController("RemoteRegistry", machine))

@@ -341,6 +341,9 @@ Partial Public Class SoxConsole
             If iFileSureService Is Nothing Then
 
                 Log.Error("iFileSureService Is Nothing")
+                If splashdlg IsNot Nothing Then
+                    splashdlg.StartClose()
+                End If
                 MessageBox.Show("Unable to connect to the " & FileSureConfiguration.ServiceName & ".  Please verify that the service is running and try again.", FileSureConfiguration.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Application.Exit()
                 Exit Sub

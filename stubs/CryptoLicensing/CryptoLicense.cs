@@ -1,7 +1,7 @@
 // Stand-in for LogicNP.CryptoLicensing (CryptoLicense and its types; not served). It holds no
-// vendor key and reaches no licence service, so it finds no valid licence: with no licence code it
-// answers as an evaluation that has expired with no days left, a licence code it is given never
-// validates (its signature cannot be checked), and every licence-service call refuses.
+// vendor key and reaches no licence service, so it finds no valid licence: with a licence code or
+// none it answers as an evaluation that has expired with no days left (a code never validates: its
+// signature cannot be checked), and every licence-service call refuses.
 using System;
 using System.Collections;
 using System.Security.Cryptography;
@@ -92,10 +92,10 @@ namespace LogicNP.CryptoLicensing
             get { return m_licenseCode.Length == 0 ? LicenseStatus.UsageDaysExceeded : LicenseStatus.SignatureInvalid; }
         }
 
-        /// <summary>Without a licence code the product runs as an evaluation.</summary>
+        /// <summary>Only a valid licence is not an evaluation, so every licence here runs as one.</summary>
         public bool IsEvaluationLicense()
         {
-            return m_licenseCode.Length == 0;
+            return Status != LicenseStatus.Valid;
         }
 
         public int MaxUsageDays

@@ -145,14 +145,6 @@ Public Class ConfigurationJobsTests
         WhenOpen(Of Form)(Sub(f) FillFileDialog(f, path, "Save"), Function(f) f.Text = "Save As")
     End Sub
 
-    ''' <summary>Waits for the end of the program's threads of that name (Mono names the system's threads after them).</summary>
-    Private Shared Sub WaitForThreads(ByVal name As String)
-        Dim giveUp As DateTime = DateTime.Now.AddSeconds(30)
-        While DateTime.Now < giveUp AndAlso Directory.GetDirectories("/proc/self/task").Any(Function(t) File.Exists(Path.Combine(t, "comm")) AndAlso name.StartsWith(File.ReadAllText(Path.Combine(t, "comm")).Trim()))
-            Threading.Thread.Sleep(50)
-        End While
-    End Sub
-
     ''' <summary>When a MessageBox opens, keeps its text and answers it with the given button.</summary>
     Private Shared Sub AnswerMessage(ByVal texts As List(Of String), Optional ByVal answer As DialogResult = DialogResult.OK)
         WhenOpen(Of Form)(
@@ -372,6 +364,15 @@ Public Class ConfigurationJobsTests
                 ' Load enables the item when the service holds credentials.
                 item.Enabled = CBool(console.GetType().GetMethod("HasCredentials", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(console, Nothing))
                 Assert.True(item.Enabled)
+                ' OK on the empty picker names no machine: no service of one is asked for, none is left for the finalizer to fail on.
+                WhenOpen(Of PickComputerDlg)(
+                    Sub(dlg)
+                        AnswerMessage(shown)
+                        Click(dlg, "bnOK")
+                    End Sub)
+                item.PerformClick()
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
                 ' No directory lists the workstations here, and no remote registry answers for the one picked.
                 WhenOpen(Of PickComputerDlg)(
                     Sub(dlg)
@@ -386,7 +387,7 @@ Public Class ConfigurationJobsTests
                 item.PerformClick()
                 Application.DoEvents()
             End Using
-            Assert.Equal({"Select workstation", "0", "Viewing remote rules requires the Remote Registry service" & Environment.NewLine & "to be running on WS1"}, shown)
+            Assert.Equal({"Viewing remote rules requires the Remote Registry service" & Environment.NewLine & "to be running on ", "Select workstation", "0", "Viewing remote rules requires the Remote Registry service" & Environment.NewLine & "to be running on WS1"}, shown)
         End Using
     End Sub
 

@@ -33,6 +33,9 @@ Public Class ConsoleTests
 
     <Fact>
     Public Sub LicenceGateHoldsAtTheTrialReminder()
+        ' A stored licence code, which the stand-in never finds valid, holds at the gate as none does.
+        Dim stored As New FileSureCommon.FileSureCryptoLicense() With {.ValidationKey = "YOUR_VALIDATION_KEY", .LicenseCode = Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes("Product=Sox#CompanyName=Acme"))}
+        stored.Save()
         Using service As ServiceStandIn = StartService()
             Dim continueEnabled As Boolean = True
             Dim reminderShown As Boolean = False
@@ -72,6 +75,37 @@ Public Class ConsoleTests
             Assert.False(File.Exists(settings) AndAlso File.ReadAllText(settings).Contains("Processing"))
             console.Dispose()
         End Using
+        stored.Remove()
+    End Sub
+
+    <Fact>
+    Public Sub WithoutTheServiceTheSplashEndsBeforeTheMessage()
+        Dim message As String = Nothing
+        Dim splashShown As Boolean = True
+        Dim console As New SoxConsole()
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
+                If box Is Nothing Then Return
+                timer.Stop()
+                ' The splash's thread must end, else the process outlives OK.
+                WaitForThreads("SplashScreen")
+                splashShown = DirectCast(Member(console, "splashdlg"), Form).Visible
+                message = MessageText(box)
+                box.DialogResult = DialogResult.OK
+            End Sub
+        timer.Start()
+        Try
+            console.Show()
+        Catch ex As ObjectDisposedException
+        End Try
+        timer.Dispose()
+        Application.DoEvents()
+
+        Assert.StartsWith("Unable to connect to the FileSure Service.", message)
+        Assert.False(splashShown)
+        console.Dispose()
     End Sub
 
     <Fact>

@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Reflection
 Imports FileSureCommon
 Imports FileSureInterface
@@ -58,6 +59,14 @@ Public Module TestSupport
             Next
         Next
     End Function
+
+    ''' <summary>Waits for the end of the program's threads of that name (Mono names the system's threads after them).</summary>
+    Public Sub WaitForThreads(ByVal name As String)
+        Dim giveUp As DateTime = DateTime.Now.AddSeconds(30)
+        While DateTime.Now < giveUp AndAlso Directory.GetDirectories("/proc/self/task").Any(Function(t) File.Exists(Path.Combine(t, "comm")) AndAlso name.StartsWith(File.ReadAllText(Path.Combine(t, "comm")).Trim()))
+            Threading.Thread.Sleep(50)
+        End While
+    End Sub
 
     ''' <summary>The message of a MessageBox window (Mono draws it from a field of its form).</summary>
     Public Function MessageText(ByVal box As Form) As String
