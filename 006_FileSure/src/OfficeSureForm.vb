@@ -1059,7 +1059,7 @@ Public Class OfficeSureForm
                 System.Diagnostics.Process.Start(sPath)
             Catch ex As Exception
                 If MsgBox("Viewing the documentation require the Adobe reader to be installed." & vbCr + vbCr + "Press Yes if you would like to download the Adobe Reader.", MsgBoxStyle.YesNo, "Unable to launch") = MsgBoxResult.Yes Then
-                    System.Diagnostics.Process.Start("http://www.adobe.com/products/acrobat/readstep2.html")
+                    OpenOrLog("http://www.adobe.com/products/acrobat/readstep2.html")
                 End If
             End Try
         End Using
@@ -1076,7 +1076,7 @@ Public Class OfficeSureForm
                 System.Diagnostics.Process.Start(sPath)
             Catch ex As Exception
                 If MsgBox("Viewing the documentation require the Adobe reader to be installed." & vbCr + vbCr + "Press Yes if you would like to download the Adobe Reader.", MsgBoxStyle.YesNo, "Unable to launch") = MsgBoxResult.Yes Then
-                    System.Diagnostics.Process.Start("http://www.adobe.com/products/acrobat/readstep2.html")
+                    OpenOrLog("http://www.adobe.com/products/acrobat/readstep2.html")
                 End If
             End Try
         End Using

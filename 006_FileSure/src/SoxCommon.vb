@@ -1438,4 +1438,13 @@ Public Module SoxCommon
         End Sub
     End Class
 
+    ''' <summary>Opens the file or link; a failure to open it is logged, as the How-to links do.</summary>
+    Public Sub OpenOrLog(ByVal target As String)
+        Try
+            Process.Start(target)
+        Catch ex As Exception
+            RALRAREXLog.Error(ex)
+        End Try
+    End Sub
+
 End Module

@@ -480,7 +480,7 @@ Partial Public Class SoxConsole
             Catch ex As Exception
                 If MsgBox("Viewing the documentation require the Adobe reader to be installed." & vbCr & vbCr & _
                     "Press Yes if you would like to download the Adobe Reader.", MsgBoxStyle.YesNo, "Unable to launch") = MsgBoxResult.Yes Then
-                    System.Diagnostics.Process.Start("http://www.adobe.com/products/acrobat/readstep2.html")
+                    OpenOrLog("http://www.adobe.com/products/acrobat/readstep2.html")
 
                 End If
             End Try
@@ -500,7 +500,7 @@ Partial Public Class SoxConsole
             Catch ex As Exception
                 If MsgBox("Viewing the documentation require the Adobe reader to be installed." & vbCr & vbCr & _
                     "Press Yes if you would like to download the Adobe Reader.", MsgBoxStyle.YesNo, "Unable to launch") = MsgBoxResult.Yes Then
-                    System.Diagnostics.Process.Start("http://www.adobe.com/products/acrobat/readstep2.html")
+                    OpenOrLog("http://www.adobe.com/products/acrobat/readstep2.html")
 
                 End If
             End Try
