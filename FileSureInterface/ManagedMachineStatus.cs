@@ -18,7 +18,7 @@ namespace FileSureInterface
             return MachineName;
         }
 
-        /// <summary>How long ago the machine last reported, e.g. "3 minutes ago"; "Never" when it has not.</summary>
+        /// <summary>How long ago the machine last reported, e.g. "3 minutes"; "Never" when it has not.</summary>
         public string LastContactSpanAsString
         {
             get
@@ -27,12 +27,12 @@ namespace FileSureInterface
                     return "Never";
                 TimeSpan span = DateTime.Now - LastContact;
                 if (span.TotalMinutes < 1)
-                    return "Less than a minute ago";
+                    return "Less than a minute";
                 if (span.TotalHours < 1)
-                    return (int)span.TotalMinutes + " minutes ago";
+                    return (int)span.TotalMinutes + " minutes";
                 if (span.TotalDays < 1)
-                    return (int)span.TotalHours + " hours ago";
-                return (int)span.TotalDays + " days ago";
+                    return (int)span.TotalHours + " hours";
+                return (int)span.TotalDays + " days";
             }
         }
     }
