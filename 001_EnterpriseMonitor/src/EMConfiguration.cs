@@ -52,15 +52,15 @@ namespace EnterpriseMonitor
             RegistryKey localKey;
 
             localKey = GetProductKey();
-            // A missing value reads as 0, so an absent setting counts as false here even though
-            // getters such as ShowFilePath default to true.
+            // A missing value reads as 0, so it is written whatever the value: getters such as
+            // ShowFilePath default to true.
             int iValue = (int)localKey.GetValue(valueName, 0);
 
             bool bExistingValue = false;
             if (iValue > 0)
                 bExistingValue = true;
 
-            if (bExistingValue != bValue)
+            if (bExistingValue != bValue || localKey.GetValue(valueName) == null)
                 localKey.SetValue(valueName, bValue ? 1 : 0);
 
             localKey.Close();
