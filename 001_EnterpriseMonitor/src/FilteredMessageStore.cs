@@ -227,7 +227,12 @@ namespace EnterpriseMonitor
 
             }
             // Rule filters are always fed from the file activity list, whatever their LogType.
-            foreach (FilteredMessages fm in m_ruleFilters)
+            List<FilteredMessages> ruleList;
+            lock (m_ruleFilters)
+            {
+                ruleList = new List<FilteredMessages>(m_ruleFilters);
+            }
+            foreach (FilteredMessages fm in ruleList)
             {
                 lock (RALRAREXFileMessages)
                 {
@@ -425,7 +430,10 @@ namespace EnterpriseMonitor
                 fc.CheckStr = ruleName;
                 fc.CompareType = FilterCondition.ComparisonType.EQUALS;
                 fmsg.DataFilter.Add(fc);
-                m_ruleFilters.Add(fmsg);
+                lock (m_ruleFilters)
+                {
+                    m_ruleFilters.Add(fmsg);
+                }
             }
             base.NewRule(emmsg);
 
