@@ -28,6 +28,10 @@ namespace EnterpriseMonitor
     if (e.Row.Index < 0)
      return;
 
+    // A view whose indexes are not built yet leaves every cell empty.
+    if (m_currentFM.ItemIndexes == null)
+     return;
+
     // The data source can still ask for cells after m_currentFM has moved to a view of another
     // type. Indexing this log's list with that view's ItemIndexes would point at the wrong
     // messages, so the request is logged and dropped.
@@ -180,6 +184,10 @@ namespace EnterpriseMonitor
    {
     e.CacheData = false;
     if (e.Row.Index < 0)
+     return;
+
+    // A view whose indexes are not built yet leaves every cell empty.
+    if (m_currentFM.ItemIndexes == null)
      return;
 
     if (m_currentFM.LogType != ViewLogType.WorkSure)
@@ -655,6 +663,10 @@ namespace EnterpriseMonitor
    {
     e.CacheData = false;
     if (e.Row.Index < 0)
+     return;
+
+    // A view whose indexes are not built yet leaves every cell empty.
+    if (m_currentFM.ItemIndexes == null)
      return;
 
     // Unlike the other sources, a mismatched view is dropped here without logging.
