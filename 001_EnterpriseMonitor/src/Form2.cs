@@ -595,6 +595,8 @@ namespace EnterpriseMonitor
             {
                 Infragistics.Win.IGControls.IGMenuItem item = (Infragistics.Win.IGControls.IGMenuItem)sender;
                 FilteredMessages fm = (FilteredMessages)item.Tag;
+                if (fm == null)
+                    return;
 
                 using (RALRAREXLog.Log.InfoCall())
                 {
