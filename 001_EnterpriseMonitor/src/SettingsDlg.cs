@@ -29,6 +29,7 @@ namespace EnterpriseMonitor
         private Infragistics.Win.UltraWinEditors.UltraCheckEditor cbGroupBy;
         private Button bnClose;
         private bool m_bLoadComplete;
+        private bool m_bOwnViewConfig;
 
         protected override void Dispose(bool disposing)
         {
@@ -184,9 +185,10 @@ namespace EnterpriseMonitor
         private void SettingsDlg_Load(object sender, EventArgs e)
         {
             // Without a caller-supplied ViewConfig, a new one is seeded from the global settings.
-            // After this, checkbox edits go to it, not to EMConfiguration.
+            // After this, path checkbox edits still go to EMConfiguration.
             if (this.ViewConfig == null)
             {
+                m_bOwnViewConfig = true;
                 this.ViewConfig = new ViewConfig();
                 this.ViewConfig.ShowExePath = EMConfiguration.ShowExePath;
                 this.ViewConfig.ShowFilePath = EMConfiguration.ShowFilePath;
@@ -213,7 +215,7 @@ namespace EnterpriseMonitor
         private void cbShowFilePath_CheckedChanged(object sender, EventArgs e)
         {
             if (!m_bLoadComplete) return;
-            if (this.ViewConfig == null)
+            if (this.ViewConfig == null || m_bOwnViewConfig)
             {
                 EMConfiguration.ShowFilePath = cbShowFilePath.Checked;
             }
@@ -227,7 +229,7 @@ namespace EnterpriseMonitor
         private void cbShowExePath_CheckedChanged(object sender, EventArgs e)
         {
             if (!m_bLoadComplete) return;
-            if (this.ViewConfig == null)
+            if (this.ViewConfig == null || m_bOwnViewConfig)
             {
                 EMConfiguration.ShowExePath = cbShowExePath.Checked;
             }
