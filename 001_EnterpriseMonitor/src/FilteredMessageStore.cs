@@ -137,6 +137,10 @@ namespace EnterpriseMonitor
             {
                 m_filters = new List<FilteredMessages>();
             }
+            // The high-water marks are not saved, so each view is fed again from the start of its
+            // list, as an imported view is.
+            foreach (FilteredMessages fm in m_filters)
+                fm.ResetHighWater();
         }
 
 

@@ -45,7 +45,7 @@ namespace EnterpriseMonitor
                 List<ViewNode> answer;
                 lock (m_ruleCounts)
                 {
-                    answer = m_ruleCounts;
+                    answer = new List<ViewNode>(m_ruleCounts);
                 }
                 return answer;
             }
@@ -162,9 +162,8 @@ namespace EnterpriseMonitor
 
         private void NewUserActivityMessage(RALRAREXUserActivityMessage emmsg)
         {
-            // Seconds is only the seconds component of the TimeSpan, not its total, so 1 minute 1
-            // second is also dropped.
-            if (emmsg.m_execTime.Seconds < 2)
+            // Activities lasting less than 2 seconds in total are dropped.
+            if (emmsg.m_execTime.TotalSeconds < 2)
                 return;
 
             int index = 0;
@@ -210,7 +209,7 @@ namespace EnterpriseMonitor
         {
             // go fetch the files
             bool b1Done = false;
-            // The three archives load in parallel; each loader feeds messages through the same
+            // The archives load in parallel; each loader feeds messages through the same
             // New* methods as live traffic, so rule counts and view callbacks are rebuilt as they
             // load.
             Thread oneThread = new Thread(delegate()
@@ -242,9 +241,19 @@ namespace EnterpriseMonitor
             });
             threeThread.Start();
 
-            // Blocks until all three loaders finish; only then is Loaded set, which lets live
+            bool b4Done = false;
+            Thread fourThread = new Thread(delegate()
+            {
+                if (System.IO.File.Exists(EMConfiguration.BSSUserMsgArchive))
+                    UsefulFunctions.LoadListFromFile<RALRAREXUserActivityMessage>(EMConfiguration.BSSUserMsgArchive,
+                        NewUserActivityMessage);
+                b4Done = true;
+            });
+            fourThread.Start();
+
+            // Blocks until all loaders finish; only then is Loaded set, which lets live
             // messages and saves start.
-            while (!b1Done || !b2Done || !b3Done)
+            while (!b1Done || !b2Done || !b3Done || !b4Done)
                 Thread.Sleep(50);
             Loaded = true;
         }
