@@ -325,6 +325,7 @@ namespace LogViewer
     private void udsEvents_CellDataRequested( object sender, CellDataRequestedEventArgs e )
     {
       System.Diagnostics.Trace.WriteLine( "Events " + e.Row.Index.ToString() );
+      e.CacheData = false;
 
       // set the cell value based on the row and cell 
       // the user is supplying the answers not the ultra felem  
@@ -391,6 +392,7 @@ namespace LogViewer
     private void udsEventLogData_CellDataRequested( object sender, CellDataRequestedEventArgs e )
     {
 
+      e.CacheData = false;
       DataRow row = m_ds.Tables[2].Rows[e.Row.Index];
 
       switch ( e.Column.Key )
