@@ -154,6 +154,8 @@ namespace FileSureCSharp.Generic_Dialogs
                     cbLoadGroupMembership.Checked = true;
                     cbLoadGroupMembership.Enabled = false;
                 }
+                else
+                    cbLoadGroupMembership.Checked = !m_bdonLoadGroups;
 
                 HandleGrayItems();
             }
