@@ -470,6 +470,8 @@ namespace FileSureCSharp.OLAP
             using var logcall = RALRAREXLog.Log.InfoCall();
 
             string whereClause = "";
+            SQLiteCommand cmd = new SQLiteCommand(m_conn);
+            int paramIndex = 0;
             foreach (UltraGridCell cell in e.Row.Cells)
             {
                 string key = cell.Column.Key;
@@ -481,16 +483,18 @@ namespace FileSureCSharp.OLAP
                 // Brackets quote the column name, and a closing bracket is doubled, so "a]b"
                 // becomes "[a]]b]".
                 key = "[" + key.Replace("]", "]]") + "]";
-                string value = CellToString(cell);
+                string value = "@p" + paramIndex++;
+                cmd.Parameters.AddWithValue(value, cell.Value ?? DBNull.Value);
                 if (whereClause.Length > 0)
-                    whereClause = whereClause + " and " + key + " = " + value;
+                    whereClause = whereClause + " and " + key + " is " + value;
                 else
-                    whereClause = key + " = " + value;
+                    whereClause = key + " is " + value;
             }
 
             string where = " where " + whereClause;
             string query = Resources.DrillDownQueryBase + where;
-            SQLiteDataAdapter da = new SQLiteDataAdapter(query, m_conn);
+            cmd.CommandText = query;
+            SQLiteDataAdapter da = new SQLiteDataAdapter(cmd);
             DataTable sourceTable = new DataTable();
             try {
                 sourceTable.BeginLoadData();
