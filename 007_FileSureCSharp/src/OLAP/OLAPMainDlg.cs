@@ -306,7 +306,14 @@ namespace FileSureCSharp.OLAP
                 string logPath = FileSureConfiguration.GetLogPath();
                 QueryParameters qp = data as QueryParameters;
 
-                m_ifsService.GenerateReportAcrossMachines(qp.m_dtStart, qp.m_dtEnd, m_outDBLog, logPath, qp.m_machines);
+                try
+                {
+                    m_ifsService.GenerateReportAcrossMachines(qp.m_dtStart, qp.m_dtEnd, m_outDBLog, logPath, qp.m_machines);
+                }
+                catch (Exception e)
+                {
+                    Trace.WriteLine(e);
+                }
             }
         }
 
