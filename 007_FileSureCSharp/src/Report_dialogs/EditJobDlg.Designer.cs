@@ -17,6 +17,7 @@ namespace FileSureCSharp.Report_dialogs
             InitializeComponent();
             m_reportsPath = FileSureCommon.FileSureConfiguration.GetReportsPath();
             if (m_reportsPath.Length > 0) LoadReportsDropdown(true);
+            else comboReports.Items.Clear();
             m_toolTip = "User name filters limit the report to only apply to certain users.\n\nFilters are formatted as DOS-styled wildcards (? and *).  \n A filter of hou* will return match houjonesr and houbrownk, etc. \n\n Left click for a more detailed explanation.";
 
             } // using.
@@ -100,7 +101,7 @@ namespace FileSureCSharp.Report_dialogs
                         break;
                     }
                 }
-                if (!found)
+                if (!found && comboReports.Items.Count > 0)
                 {
                     comboReports.SelectedIndex = 0;
                 }
@@ -1177,7 +1178,7 @@ namespace FileSureCSharp.Report_dialogs
 
         #endregion
 
-        private System.Collections.Generic.List<Utility.ReportConfig> m_reportConfigs;
+        private System.Collections.Generic.List<Utility.ReportConfig> m_reportConfigs = new System.Collections.Generic.List<Utility.ReportConfig>();
         private string m_reportsPath;
         private FileSureCommon.FileSureJob m_job;
         private string m_toolTip;
