@@ -35,7 +35,7 @@ namespace FileSureCSharp.Report_dialogs
     /// Report dialog. A run has two stages. First the service fills a temporary SQLite file for the
     /// date range and machines. Then the selected report's query runs against that file and the
     /// result is rendered into rvTabular. The file stays open between runs and is reused unless the
-    /// new range reaches a full day outside the cached one.
+    /// new range extends outside the cached one or the machines differ.
     /// </summary>
     public class RunReportDlg : Form
     {
@@ -53,6 +53,14 @@ namespace FileSureCSharp.Report_dialogs
         /// </summary>
         DateTime                     m_reportStartTime;
         DateTime                     m_reportEndTime;
+        /// <summary>
+        /// The machine list the temp database was filled for.
+        /// </summary>
+        string                       m_reportMachines;
+        /// <summary>
+        /// Set by RunQueryThread when the service call throws.
+        /// </summary>
+        volatile bool                m_queryFailed;
         /// <summary>
         /// Open connection to the temp database; null until the first run.
         /// </summary>
@@ -1765,9 +1773,8 @@ namespace FileSureCSharp.Report_dialogs
         }
 
         /// <summary>
-        /// Decides whether the temp database can be reused. Only the date range is compared with
-        /// the range recorded at the last query; the machine list and the report are not part of
-        /// the check.
+        /// Decides whether the temp database can be reused. The date range and the machine list are
+        /// compared with those recorded at the last query; the report is not part of the check.
         /// </summary>
         bool ShouldRequeryService(FileSureJob job)
         {
@@ -1776,17 +1783,19 @@ namespace FileSureCSharp.Report_dialogs
                 return true;
             }
 
-            // TimeSpan.Days truncates toward zero, so only a start at least 24 hours earlier
-            // forces a new query. Example: cached start 10:00 and new start 11:00 the previous day
-            // are 23 hours apart, Days is 0, and the cached database is reused.
-            if ((m_reportStartTime - job.m_startTime).Days > 0)
+            if (string.Join(";", job.m_machines.ToArray()) != m_reportMachines)
+            {
+                return true;
+            }
+
+            // Any start earlier than the cached start forces a new query.
+            if (job.m_startTime < m_reportStartTime)
             {
                 return true;
             }
             
-            // The end uses the same truncation: the new end must be at least 24 hours past the
-            // cached end before the service is asked again.
-            if ((m_reportEndTime - job.m_endTime).Days < 0)
+            // Any end later than the cached end forces a new query.
+            if (job.m_endTime > m_reportEndTime)
             {
                 return true;
             }
@@ -1811,6 +1820,7 @@ namespace FileSureCSharp.Report_dialogs
                 }
                 catch (Exception e)
                 {
+                    m_queryFailed = true;
                     RALRAREXLog.Error(e);
                 }
             }
@@ -1884,6 +1894,7 @@ namespace FileSureCSharp.Report_dialogs
                     statusWnd.Show();
                     QueryParameters qp = new QueryParameters(job.m_startTime, job.m_endTime, machines);
                     Thread m_queryThread = new Thread(new ParameterizedThreadStart(RunQueryThread));
+                    m_queryFailed = false;
                     m_queryThread.Start((object)qp);
 
                     try
@@ -1905,8 +1916,16 @@ namespace FileSureCSharp.Report_dialogs
                         RALRAREXLog.Error(exc);
                     }
 
+                    if (m_queryFailed)
+                    {
+                        m_conn = null;
+                        MessageBox.Show("The service could not generate the report data.", "Run Report", MessageBoxButtons.OK);
+                        return;
+                    }
+
                     try
                     {
+                        m_reportMachines = string.Join(";", job.m_machines.ToArray());
                         // Recorded so ShouldRequeryService can compare later runs against the
                         // range this database was built for.
                         m_reportStartTime = job.m_startTime;
@@ -1925,8 +1944,14 @@ namespace FileSureCSharp.Report_dialogs
                 // thread finish.
                 Thread t = new Thread(() =>
                 {
-                    dt = job.RunReportDataPass(m_conn);
-                   
+                    try
+                    {
+                        dt = job.RunReportDataPass(m_conn);
+                    }
+                    catch (Exception exc)
+                    {
+                        RALRAREXLog.Error(exc);
+                    }
                 });
                 t.Start();
                 StatusWnd wnd = new StatusWnd();
@@ -1950,6 +1975,11 @@ namespace FileSureCSharp.Report_dialogs
                 }
 
                 wnd.Close();
+
+                if (dt == null)
+                {
+                    return;
+                }
 
                 this.Cursor = Cursors.WaitCursor;
                 // BeginLoadData suspends notifications, index maintenance and constraints on the
