@@ -173,7 +173,10 @@ namespace FileSureCSharp.Rule_Dialogs
                         txt = txt + Environment.NewLine + line;
                     }
                 }
-                Clipboard.SetText(txt);
+                if (!string.IsNullOrEmpty(txt))
+                {
+                    Clipboard.SetText(txt);
+                }
                 this.lbEvents.Items.Clear();
             }
         }
@@ -186,6 +189,11 @@ namespace FileSureCSharp.Rule_Dialogs
             using (Utility.RALRAREXLog.Log.InfoCall())
             {
                 this.tmUpdateEvents.Stop();
+                if (m_mmIPC != null)
+                {
+                    m_mmIPC.OnMessage -= OnMessage;
+                    m_mmIPC.Stop();
+                }
             }
         }
 
