@@ -140,13 +140,15 @@ namespace FileSureCSharp.Summary_Dialogs
                 string query = uteSQL.Text.Trim();
                 // The filter is added only when the placeholder is not already there, matched
                 // case-insensitively. If "where" appears anywhere in the text, the " and " form is
-                // used; the filter always goes at the very end.
+                // used; the filter goes before any grouping or ordering clause, else at the end.
                 if (!query.ToLower().Contains("oldestrecordage"))
                 {
+                    Match clause = Regex.Match(query, @"\s+(group|order)\s+by\b", RegexOptions.IgnoreCase);
+                    int pos = clause.Success ? clause.Index : query.Length;
                     if (query.ToLower().Contains("where"))
-                        query += " and eventTime > OldestRecordAge";
+                        query = query.Insert(pos, " and eventTime > OldestRecordAge");
                     else
-                        query += " where eventTime > OldestRecordAge";
+                        query = query.Insert(pos, " where eventTime > OldestRecordAge");
                 }
                 m_sc.m_SQLQuery = query;
                 // Uses the same minute formula as HandleGreyItems and bnTestSQL, so keep all three
