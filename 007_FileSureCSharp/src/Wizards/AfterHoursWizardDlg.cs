@@ -43,9 +43,9 @@ namespace FileSureCSharp.Wizards
 				List<string> sl = new List<string>();
 				foreach (UltraGridRow ugr in ug.Selected.Rows)
 				{
-					string ext = (string)ugr.Cells["Extensions"].Value;
-					if (ext.Trim().Length > 0)
-						sl.Add(ext.Trim());
+					foreach (string ext in ((string)ugr.Cells["Extensions"].Value).Split(';'))
+						if (ext.Trim().Length > 0)
+							sl.Add(ext.Trim());
 				}
 				return sl;
 			}
@@ -195,7 +195,7 @@ namespace FileSureCSharp.Wizards
 				foreach (ThreeStrings w in threeStrings)
 				{
 					// Types sharing a description share one row, e.g. values "A" and "B" give "A;
-					// B", which BuildTypesList later passes on as a single entry.
+					// B", which BuildTypesList later splits back into separate entries.
 					if (dict.ContainsKey(w.m_str2))
 						dict[w.m_str2] = dict[w.m_str2] + "; " + w.m_str1;
 					else
