@@ -190,6 +190,7 @@ namespace FileSureCSharp.Wizards
            this.clbItems.TabIndex = 1;
            this.clbItems.MouseClick += new System.Windows.Forms.MouseEventHandler(this.clbItems_MouseClick);
            this.clbItems.MouseUp += new System.Windows.Forms.MouseEventHandler(this.clbItems_MouseUp);
+           this.clbItems.ItemCheck += new System.Windows.Forms.ItemCheckEventHandler(this.clbItems_ItemCheck);
            // 
            // ultraLabel2
            // 

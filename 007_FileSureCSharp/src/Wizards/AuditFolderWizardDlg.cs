@@ -170,13 +170,13 @@ namespace FileSureCSharp.Wizards
             if (m_bAllDrives || m_bSomeDrives)
                wpSelectType.NextButtonEnabled = eWizardButtonState.Default;
             else
-               wpSelectType.NextButtonEnabled = eWizardButtonState.True;
+               wpSelectType.NextButtonEnabled = eWizardButtonState.False;
 
 
             if (clbItems.CheckedItems.Count > 0)
                SelectDrives.NextButtonEnabled = eWizardButtonState.Default;
             else
-               SelectDrives.NextButtonEnabled = eWizardButtonState.True;
+               SelectDrives.NextButtonEnabled = eWizardButtonState.False;
 
             lblEmailReport.Enabled = cbEmailReport.Checked;
             tbEmailReportTo.Enabled = cbEmailReport.Checked;
@@ -223,6 +223,16 @@ namespace FileSureCSharp.Wizards
       private void clbItems_MouseUp(object sender, MouseEventArgs e)
       {
          HandleGreyItems();
+      }
+
+      /// <summary>
+      /// A check made with the keyboard raises no mouse event. CheckedItems changes only after
+      /// this event, so the item's new state is counted here.
+      /// </summary>
+      private void clbItems_ItemCheck(object sender, ItemCheckEventArgs e)
+      {
+         int iChecked = clbItems.CheckedItems.Count - (e.CurrentValue == CheckState.Checked ? 1 : 0) + (e.NewValue == CheckState.Checked ? 1 : 0);
+         SelectDrives.NextButtonEnabled = iChecked > 0 ? eWizardButtonState.Default : eWizardButtonState.False;
       }
 
       private void cbAlert_CheckedChanged(object sender, EventArgs e)
