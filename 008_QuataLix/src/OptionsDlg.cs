@@ -211,7 +211,15 @@ namespace QuataLix
 
                 // RunWorkerCompleted is raised on the UI thread when the worker was started from
                 // it. The flag turns true only after DoWork has assigned m_lBlockedProgramList.
-                worker.RunWorkerCompleted += (completedSender, completedArgs) => { m_bListLoaded = true; };
+                worker.RunWorkerCompleted += (completedSender, completedArgs) =>
+                {
+                    if (completedArgs.Error != null)
+                    {
+                        BSSLog.Error(completedArgs.Error);
+                        return;
+                    }
+                    m_bListLoaded = true;
+                };
 
                 worker.RunWorkerAsync();
             }
