@@ -156,6 +156,13 @@ namespace LastUsed
 				{
 					// The worker was created on the UI thread, so this handler runs there and may
 					// touch controls and start the timer.
+					if( args.Error != null )
+					{
+						lblFileSureStatus.Text = "Audit log could not be generated" ;
+						EnableInputs() ;
+						MessageBox.Show( args.Error.Message ) ;
+						return ;
+					}
 					FileSureQueryComplete() ;
 				} ;
 
@@ -198,6 +205,20 @@ namespace LastUsed
 			tm_updateCurrentFile.Start() ;
 		}
 
+		/// <summary>
+		/// Gives the inputs back once a run ends, whether or not it produced a report.
+		/// </summary>
+		private void EnableInputs()
+		{
+			lblCurrentStatus.Visible = false ;
+			bnStart.Enabled = true ;
+			dtLastUsed.Enabled = true ;
+			clbIncludeFilters.Enabled = true ;
+			tbIncludeFilters.Enabled = true ;
+			tbExcludeFilters.Enabled = true ;
+			clbIgnoreFolders.Enabled = true ;
+		}
+
 		private void FinishedFileScan()
 		{
 			// Stop the scan timer first so its next tick cannot call FinishedFileScan a second
@@ -215,15 +236,14 @@ namespace LastUsed
 
 			bw.RunWorkerCompleted += ( object to, RunWorkerCompletedEventArgs args ) =>
 				{
-					lblCurrentStatus.Visible = false ;
-					bnStart.Enabled = true ;
-					dtLastUsed.Enabled = true ;
-					clbIncludeFilters.Enabled = true ;
-					tbIncludeFilters.Enabled = true ;
-					tbExcludeFilters.Enabled = true ;
-					clbIgnoreFolders.Enabled = true ;
+					EnableInputs() ;
 					tm_buildingReport.Stop() ;
 
+					if( args.Error != null )
+					{
+						MessageBox.Show( "Oldfiles report could not be built: " + args.Error.Message ) ;
+						return ;
+					}
 					MessageBox.Show( "Oldfiles report has been saved to the desktop" ) ;
 				} ;
 
@@ -318,7 +338,6 @@ namespace LastUsed
 						// An unreadable timestamp is treated as now, so the cutoff test below
 						// skips the file unless the cutoff lies in the future.
 						dtCheck = DateTime.Now ;
-						fi.LastWriteTime = dtCheck ;
 					}
 					// Anything written after the cutoff is dropped here already. BuildReport
 					// repeats the same test against the stored lastMod.
@@ -681,7 +700,7 @@ namespace LastUsed
 
 							// Row layout: size in bytes, owner, last access, last modified, full
 							// path.
-							writer.WriteLine( string.Format( "{0},{1},{2},{3},{4}", sizeInByte, owner, lastAccess, lastMod, fullPath ) ) ;
+							writer.WriteLine( string.Format( "{0},\"{1}\",{2},{3},\"{4}\"", sizeInByte, owner, lastAccess, lastMod, fullPath ) ) ;
 						}
 					}
 

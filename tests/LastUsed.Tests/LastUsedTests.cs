@@ -123,7 +123,7 @@ namespace Tests
 
                 Assert.Equal(new[] { "Oldfiles report has been saved to the desktop" }, m_messages);
                 string[] listed = File.ReadAllLines(Path.Combine(m_home, "Desktop", "OldFiles.csv"))
-                    .Select(l => Path.GetFileName(l.Split(',').Last())).OrderBy(n => n).ToArray();
+                    .Select(l => Path.GetFileName(l.Split(',').Last().Trim('"'))).OrderBy(n => n).ToArray();
                 Assert.Equal(new[] { "a.doc", "b.txt", "h.xls", "i.pdf" }, listed);
                 form.Close();
 
