@@ -21,22 +21,24 @@ namespace ScreenSaver
             else
                if (args[0].ToLower() == "/s")
                {
-                  // Application.Run blocks until its form closes, so each monitor's form appears
-                  // only after the previous one has closed.
-                  for (int s = Screen.AllScreens.GetLowerBound(0); s <= Screen.AllScreens.GetUpperBound(0); s++)
+                  // Every monitor's form is shown first, then the message loop runs on the first
+                  // monitor's form so all monitors are covered together.
+                  for (int s = Screen.AllScreens.GetLowerBound(0) + 1; s <= Screen.AllScreens.GetUpperBound(0); s++)
                   {
-                     Application.Run(new ScreenSaverForm(s));
+                     new ScreenSaverForm(s).Show();
                   }
+                  Application.Run(new ScreenSaverForm(Screen.AllScreens.GetLowerBound(0)));
                }
          }
          else
          {
             // Just show the saver.
-            for (int s = Screen.AllScreens.GetLowerBound(0); s <= Screen.AllScreens.GetUpperBound(0); s++)
+            for (int s = Screen.AllScreens.GetLowerBound(0) + 1; s <= Screen.AllScreens.GetUpperBound(0); s++)
             {
                // With no arguments the saver runs as if "/s" had been given.
-               Application.Run(new ScreenSaverForm(s));
+               new ScreenSaverForm(s).Show();
             }
+            Application.Run(new ScreenSaverForm(Screen.AllScreens.GetLowerBound(0)));
          }
       }
    }
