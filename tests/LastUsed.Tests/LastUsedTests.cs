@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Reflection;
+using System.Text.RegularExpressions;
 using System.Windows.Forms;
 using Xunit;
 
@@ -74,6 +75,12 @@ namespace Tests
             }
         }
 
+        /// <summary>The fields of a CSV row, a quoted field read whole without its quotes.</summary>
+        private static string[] CsvFields(string line)
+        {
+            return Regex.Matches(line, "(?<=^|,)(\"[^\"]*\"|[^,]*)").Cast<Match>().Select(m => m.Value.Trim('"')).ToArray();
+        }
+
         private static void WriteFile(string path, DateTime lastWrite)
         {
             Directory.CreateDirectory(Path.GetDirectoryName(path));
@@ -86,7 +93,7 @@ namespace Tests
         {
             string tree = Path.Combine(m_home, "tree");
             DateTime old = DateTime.Now.AddYears(-2);
-            foreach (string name in new[] { "a.doc", "b.txt", "c.log", "skip/d.doc", "f.doc", "ignored/g.doc", "h.xls", "i.pdf" })
+            foreach (string name in new[] { "a.doc", "b.txt", "c, d.doc", "c.log", "skip/d.doc", "f.doc", "ignored/g.doc", "h.xls", "i.pdf" })
                 WriteFile(Path.Combine(tree, name), old);
             WriteFile(Path.Combine(tree, "e.doc"), DateTime.Now);
 
@@ -122,9 +129,11 @@ namespace Tests
                     Application.DoEvents();
 
                 Assert.Equal(new[] { "Oldfiles report has been saved to the desktop" }, m_messages);
-                string[] listed = File.ReadAllLines(Path.Combine(m_home, "Desktop", "OldFiles.csv"))
-                    .Select(l => Path.GetFileName(l.Split(',').Last().Trim('"'))).OrderBy(n => n).ToArray();
-                Assert.Equal(new[] { "a.doc", "b.txt", "h.xls", "i.pdf" }, listed);
+                string[][] rows = File.ReadAllLines(Path.Combine(m_home, "Desktop", "OldFiles.csv")).Select(CsvFields).ToArray();
+                // Size, owner, last access, last modified and path, a comma in the path kept in it.
+                Assert.All(rows, r => Assert.Equal(5, r.Length));
+                string[] listed = rows.Select(r => Path.GetFileName(r[4])).OrderBy(n => n).ToArray();
+                Assert.Equal(new[] { "a.doc", "b.txt", "c, d.doc", "h.xls", "i.pdf" }, listed);
                 form.Close();
 
                 // The extra filters are kept for the next run.
