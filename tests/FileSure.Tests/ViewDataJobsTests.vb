@@ -349,6 +349,7 @@ Public Class ViewDataJobsTests
     <Fact>
     Public Sub RunAReportShowsTheRecordsInRangeAndSchedulesAJobThatJobProcessingRuns()
         Dim output As String = ServiceStandIn.NewTempFolder()
+        Dim remoteOnly As New List(Of String)
         Dim shown As New List(Of String)
         Dim caption As String = Nothing
         WhenOpen(Of FileSureCSharp.Report_dialogs.RunReportDlg)(
@@ -357,11 +358,20 @@ Public Class ViewDataJobsTests
                 reports.SelectedItem = reports.Items.Cast(Of Object)().First(Function(r) r.ToString() = "Files touched by user")
                 Dim range = Ctl(Of ComboBox)(dlg, "comboQuickRange")
                 range.SelectedItem = range.Items.Cast(Of Object)().First(Function(r) r.ToString() = "Previous day")
+                Dim viewer = Ctl(Of Microsoft.Reporting.WinForms.ReportViewer)(dlg, "rvTabular")
+                Dim rows As Func(Of IEnumerable(Of String)) = Function() viewer.Grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("userName").Value) & " " & CStr(r.Cells("fileName").Value)).ToList()
+                ' First WS-02 alone, then all computers over the same range.
+                Dim machines = Ctl(Of CheckedListBox)(dlg, "cllbMachines")
+                For i As Integer = 0 To machines.Items.Count - 1
+                    machines.SetItemChecked(i, CStr(machines.Items(i)) = Remote)
+                Next
+                Ctl(Of RadioButton)(dlg, "rbSelectedComputers").Checked = True
+                Click(dlg, "bnRunReport")
+                remoteOnly.AddRange(rows())
                 Ctl(Of RadioButton)(dlg, "rbAllComputers").Checked = True
                 Click(dlg, "bnRunReport")
-                Dim viewer = Ctl(Of Microsoft.Reporting.WinForms.ReportViewer)(dlg, "rvTabular")
                 caption = viewer.LocalReport.DisplayName
-                shown.AddRange(viewer.Grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("userName").Value) & " " & CStr(r.Cells("fileName").Value)))
+                shown.AddRange(rows())
 
                 ' Schedule Recurring Reports: the job as run, to a folder, as CSV, on today's weekday.
                 WhenOpen(Of FileSureCSharp.Report_dialogs.EditJobDlg)(
@@ -378,6 +388,7 @@ Public Class ViewDataJobsTests
         CheckActions()
 
         Assert.Equal("TouchedFilesByUser", caption)
+        Assert.Equal({"bob /docs/budget.xls", "bob /media/stick/budget.xls"}, remoteOnly.ToArray())
         Assert.Equal({"alice /docs/plan.doc", "bob /docs/budget.xls", "bob /media/stick/budget.xls", "carol /docs/notes.txt"}, shown.ToArray())
         Dim job As String = Directory.GetFiles(FileSureJobSet.JobsFolder, "*.job").Single()
         Dim printed As String = RunJobProcessing(job)
