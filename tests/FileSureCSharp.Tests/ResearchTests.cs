@@ -54,6 +54,38 @@ namespace Tests
         }
 
         [Fact]
+        public void Level2RowWithNoProgramOpensItsRecords()
+        {
+            using (var conn = new SQLiteConnection("Data Source=:memory:"))
+            {
+                conn.Open();
+                // alice's read by a program the record doesn't name (exeName null), and one by winword.
+                using (var command = new SQLiteCommand("CREATE TABLE AuditRecords (eventTime INTEGER, machineName TEXT, userName TEXT, fileName TEXT, renameTo TEXT, operationName TEXT, "
+                    + "majorFunction INTEGER, isDirectory INTEGER, operationContext INTEGER, readAccess INTEGER, writeAccess INTEGER, deleteAccess INTEGER, exePath TEXT, exeName TEXT, driveType INTEGER, accessingMachine TEXT, alertID INTEGER);"
+                    + @"INSERT INTO AuditRecords VALUES (1700000000, 'PC1', 'alice', 'C:\docs\a.doc', '', 'Read', 0, 0, 0, 1, 0, 0, NULL, NULL, 3, '', 0),"
+                    + @" (1700000060, 'PC1', 'alice', 'C:\docs\b.doc', '', 'Read', 0, 0, 0, 1, 0, 0, 'C:\winword.exe', 'winword.exe', 3, '', 0)", conn))
+                    command.ExecuteNonQuery();
+                var table = new DataTable();
+                table.Columns.Add("User", typeof(string));
+                table.Columns.Add("Month", typeof(long));
+                table.Columns.Add("Process", typeof(string));
+                table.Columns.Add("Count", typeof(long));
+                table.Rows.Add("alice", (long)DateTimeOffset.FromUnixTimeSeconds(1700000000).LocalDateTime.Month, DBNull.Value, 1L);
+
+                string shown = null;
+                using (var dlg = new DrillInLevel1Dlg(table, conn))
+                {
+                    dlg.Show();
+                    Application.DoEvents();
+                    Ui.CloseWhenOpen<DetailsDlg>(d => shown = Ui.Find(d, "AuditRecordCount").Text);
+                    typeof(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                        .Invoke(GridView(dlg, "ugLevel1Data"), new object[] { new DataGridViewCellEventArgs(0, 0) });
+                }
+                Assert.Equal("1 records", shown);
+            }
+        }
+
+        [Fact]
         public void SaveToExcelFileWritesTheGridRows()
         {
             string file = Path.Combine(TestSupport.NewTempFolder(), "Level2.xls");
