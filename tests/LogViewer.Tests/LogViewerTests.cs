@@ -36,6 +36,7 @@ namespace Tests
                 "Machine\teventTime\tcategory\teventText",
                 $"{me}\t{s_now - Day}\t4\tService started",
                 $"OTHERPC\t{s_now - Day}\t1\tDisk full",
+                $"{me}\t{s_now - 90 * Day}\t2\tLow memory",
             });
             File.WriteAllLines(Path.Combine(folder, "EventLog.txt"), new[]
             {
@@ -160,6 +161,29 @@ namespace Tests
                 Find<Button>(form, "bnApply").PerformClick();
 
                 Assert.Equal(new[] { 0, 0, 0 }, new[] { "uAuditGrid", "ugEventLog", "ugEvents" }.Select(g => Grid(form, g).RowCount));
+            }
+        }
+
+        [Fact]
+        public void ASecondApplyShowsTheRowsOfItsOwnRange()
+        {
+            using (new ServiceStandIn(DataFolder()))
+            using (Form1 form = OpenForm())
+            {
+                Find<Button>(form, "bnApply").PerformClick();
+                Assert.Equal("Service started", Grid(form, "ugEvents").Rows[0].Cells["Details"].Value);
+                Assert.Equal("An error was detected", Grid(form, "ugEventLog").Rows[0].Cells["Details"].Value);
+
+                Find<DateTimePicker>(form, "dtStartDate").Value = DateTime.Now.AddDays(-100);
+                Find<DateTimePicker>(form, "dtEndDate").Value = DateTime.Now.AddDays(-80);
+                Find<Button>(form, "bnApply").PerformClick();
+
+                DataGridView system = Grid(form, "ugEvents");
+                Assert.Equal(1, system.RowCount);
+                Assert.Equal(new object[] { "Warning", "Low memory" }, new[] { "Level", "Details" }.Select(c => system.Rows[0].Cells[c].Value));
+                DataGridView eventLog = Grid(form, "ugEventLog");
+                Assert.Equal(1, eventLog.RowCount);
+                Assert.Equal(new object[] { "Error", "A bad block", 7 }, new[] { "Type", "Details", "Event" }.Select(c => eventLog.Rows[0].Cells[c].Value));
             }
         }
 
