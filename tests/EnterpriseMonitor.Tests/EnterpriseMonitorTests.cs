@@ -27,6 +27,7 @@ namespace Tests
     {
         public const string Rule1Message = "<13>Dec 15 05:07:30 pc7 FileSure: 2024-05-01 10:00:00|C:\\data\\a.txt|Write|bob|PC1|C:\\apps\\x.exe|Fixed|2||Rule1|0|0";
         public const string Rule2Message = "<13>Dec 15 05:07:31 pc7 FileSure: 2024-05-01 10:00:01|C:\\data\\b.txt|Read|carol|PC3|C:\\apps\\y.exe|Fixed|1||Rule2|0|0";
+        public const string ActivityMessage = "<13>Dec 15 05:07:30 pc7 FileSure: alice\aPC2\aword.exe\a4711\a5\aReport\ahttp://intranet/";
 
         public readonly Form2 Form;
 
@@ -74,6 +75,15 @@ namespace Tests
                     byte[] bytes = Encoding.UTF8.GetBytes(datagram);
                     client.Send(bytes, bytes.Length, new IPEndPoint(IPAddress.Loopback, 514));
                 }
+        }
+
+        /// <summary>Adds a user-activity view named Activity, imported as the View Library's views are.</summary>
+        public void ImportActivityView()
+        {
+            string viewFile = Path.Combine(TestSupport.NewTempFolder(), "Activity.emv");
+            UsefulFunctions.SaveToFile(new FilteredMessages { Name = "Activity", LogType = ViewLogType.WorkSure }, viewFile);
+            typeof(Form2).GetMethod("ImportItem", BindingFlags.Instance | BindingFlags.NonPublic)
+                .Invoke(Form, new object[] { Bar.Groups["InterestingEvents"], viewFile });
         }
 
         public UltraExplorerBarItem Item(string text)
@@ -142,14 +152,8 @@ namespace Tests
         {
             using (var em = new Monitor(TestSupport.NewTempFolder()))
             {
-                // A user-activity view, imported as the View Library's views are.
-                string viewFile = Path.Combine(TestSupport.NewTempFolder(), "Activity.emv");
-                UsefulFunctions.SaveToFile(new FilteredMessages { Name = "Activity", LogType = ViewLogType.WorkSure }, viewFile);
-                typeof(Form2).GetMethod("ImportItem", BindingFlags.Instance | BindingFlags.NonPublic)
-                    .Invoke(em.Form, new object[] { em.Bar.Groups["InterestingEvents"], viewFile });
-
-                Monitor.Send(Monitor.Rule1Message,
-                    "<13>Dec 15 05:07:30 pc7 FileSure: alice\aPC2\aword.exe\a4711\a5\aReport\ahttp://intranet/",
+                em.ImportActivityView();
+                Monitor.Send(Monitor.Rule1Message, Monitor.ActivityMessage,
                     "<13>1 2026-12-15T05:07:30Z vm sshd - - - session opened",
                     "<14>Dec 15 05:07:30 pc7 FileSure: service started");
 
@@ -173,15 +177,21 @@ namespace Tests
             string folder = TestSupport.NewTempFolder();
             using (var em = new Monitor(folder))
             {
-                Monitor.Send(Monitor.Rule1Message, Monitor.Rule2Message, "<13>Dec 15 05:07:30 pc7 cron: job done");
+                em.ImportActivityView();
+                Monitor.Send(Monitor.Rule1Message, Monitor.Rule2Message, "<13>Dec 15 05:07:30 pc7 cron: job done", Monitor.ActivityMessage);
                 em.WaitForItem("Rule2 (1)");
                 em.WaitForItem("SysLog (1)");
+                Monitor.PumpUntil(() => SysMessageHolder.RALRAREXUserActivityMessages.Count == 1, "the user activity");
             }
             using (var em = new Monitor(folder))
             {
                 em.WaitForItem("Rule1 (1)");
                 em.WaitForItem("Rule2 (1)");
                 Assert.Equal("cron: job done", em.Cell("SysLog (1)", "udsSysLog", 0, "Message"));
+                // A minute's activity after the restart joins the stored one in the stored view.
+                Monitor.Send("<13>Dec 15 05:08:30 pc7 FileSure: bob\aPC2\aexcel.exe\a4712\a60\aBudget\a");
+                Assert.Equal("alice", em.Cell("Activity (2)", "udsUserActivity", 0, "User"));
+                Assert.Equal("00:01:00", em.Cell("Activity (2)", "udsUserActivity", 1, "ExecTime"));
             }
         }
 
