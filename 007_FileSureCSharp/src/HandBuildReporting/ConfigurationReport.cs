@@ -98,14 +98,14 @@ namespace FileSureCSharp.HandBuildReporting
 			string sAboutWindow_ProcGUID = "";
 			string sNetBiosName = "";
 
-			bool bLoadUsergroups = false;
+			bool bDontLoadUsergroups = false;
 			int iMembershipRefreshRate = 0;
 
 			m_iService.GetLoginInformation(ref sCustomProcessName,
 							ref sUsername,
 							ref sAboutWindow_ProcGUID,
 							ref iMembershipRefreshRate,
-							ref bLoadUsergroups,
+							ref bDontLoadUsergroups,
 							ref sNetBiosName);
 
 			// Converts seconds to whole minutes with integer division: 3600 gives 60, and 90 gives
@@ -117,7 +117,7 @@ namespace FileSureCSharp.HandBuildReporting
 
 
 			list = AddListSectionTitle(segment, "Group membership");
-			AddItem(list, "Load group membership: " + (!bLoadUsergroups ? "True" : "False"));
+			AddItem(list, "Load group membership: " + (!bDontLoadUsergroups ? "True" : "False"));
 			AddItem(list, "Domain: " + sCustomProcessName);
 			AddItem(list, "User name: " + sUsername);
 			AddItem(list, string.Format("Membership refresh rate: {0} minutes", iMembershipRefreshRate));
