@@ -1893,19 +1893,19 @@ namespace FileSureCSharp.Report_dialogs
                     StatusWnd statusWnd = new StatusWnd();
                     statusWnd.Show();
                     QueryParameters qp = new QueryParameters(job.m_startTime, job.m_endTime, machines);
-                    Thread m_queryThread = new Thread(new ParameterizedThreadStart(RunQueryThread));
+                    Thread queryThread = new Thread(new ParameterizedThreadStart(RunQueryThread));
                     m_queryFailed = false;
-                    m_queryThread.Start((object)qp);
+                    queryThread.Start((object)qp);
 
                     try
                     {
                         // The UI thread blocks here, polling every 250 ms until the service call
                         // returns. RunQueryThread logs its exceptions and does not rethrow, so a
                         // failed query also ends this loop normally.
-                        while (m_queryThread.IsAlive)
+                        while (queryThread.IsAlive)
                         {
                             statusWnd.SetStatusText("Querying service for data.  Please wait.");
-                            m_queryThread.Join(0);
+                            queryThread.Join(0);
                             System.Threading.Thread.Sleep(250);
                         }
 
