@@ -1895,7 +1895,7 @@ namespace FileSureCSharp.Report_dialogs
                     QueryParameters qp = new QueryParameters(job.m_startTime, job.m_endTime, machines);
                     Thread queryThread = new Thread(new ParameterizedThreadStart(RunQueryThread));
                     m_queryFailed = false;
-                    queryThread.Start((object)qp);
+                    queryThread.Start(qp);
 
                     try
                     {
