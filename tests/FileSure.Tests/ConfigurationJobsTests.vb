@@ -6,7 +6,7 @@ Imports FileSureInterface
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Issue 14: the console's configuration, workstation, licence and help jobs, each started from its
+''' The console's configuration, workstation, licence and help jobs, each started from its
 ''' menu item, button or link of SoxConsole or OfficeSureForm (created as the program creates them
 ''' behind its licence check, with the service link its Load would make), against the service stand-in.
 ''' </summary>
