@@ -435,9 +435,7 @@ GetOnWithIt:
     Private Sub bnBrowseForPull_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnBrowseForPull.Click
         Me.Cursor = Cursors.WaitCursor
 
-        Dim listOfComputers As New List(Of String)
-
-        listOfComputers = Utility.UsefulFunctions.EnumComputersViaDirectory()
+        Dim listOfComputers As List(Of String) = Utility.UsefulFunctions.EnumComputersViaDirectory()
         Dim dlg As New PickComputerDlg(listOfComputers)
         ' The current text preselects the machine. It changes only when the picker returns OK.
         dlg.m_currentMachine = tbMasterComputer.Text
@@ -515,9 +513,7 @@ GetOnWithIt:
     Private Sub bnBrowseForSyslog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnBrowseForSyslog.Click
         Me.Cursor = Cursors.WaitCursor
 
-        Dim listOfComputers As New List(Of String)
-
-        listOfComputers = Utility.UsefulFunctions.EnumComputersViaDirectory()
+        Dim listOfComputers As List(Of String) = Utility.UsefulFunctions.EnumComputersViaDirectory()
         Dim dlg As New PickComputerDlg(listOfComputers)
         dlg.m_title = "Select Syslog server"
         dlg.m_description = "Select the computer that hosts the Syslog application."

@@ -572,9 +572,7 @@ Public Module GlobalFuncs
                 Exit Sub
             End If
 
-            Dim rect1 As New Rectangle
-
-            rect1 = e.Bounds          ' Retrieve the bounds of one box
+            Dim rect1 As Rectangle = e.Bounds          ' Retrieve the bounds of one box
 
             ' Skips a row drawn before its viewFilters entry exists.
             If e.Index >= viewFilters.Count Then

@@ -824,8 +824,7 @@ Public Class OfficeSureForm
 
     Private Sub tmCheckPipe_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmCheckPipe.Tick
 
-        Dim vals As New List(Of String)
-        vals = pipeClass.GetMessages(20)
+        Dim vals As List(Of String) = pipeClass.GetMessages(20)
         If vals.Count = 0 Then
             Exit Sub
         End If

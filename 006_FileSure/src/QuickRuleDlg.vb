@@ -104,8 +104,7 @@ Public Class QuickRuleDlg
         Using Log.InfoCall
             Dim selector As New SelectFileTypeDlg(uteType.Text.Trim)
             If selector.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim selected As New List(Of String)()
-                selected = selector.SelectedExtensions
+                Dim selected As List(Of String) = selector.SelectedExtensions
                 Dim value As String = ""
                 ' Joins the chosen extensions with "; ", e.g. ".doc" and ".xls" give ".doc; .xls".
                 For Each ext As String In selected

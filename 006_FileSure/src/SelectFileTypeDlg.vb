@@ -23,9 +23,7 @@ Public Class SelectFileTypeDlg
 
         Dim dtTypes As System.Data.DataTable
 
-        Dim list As New List(Of ThreeStrings)
-
-        list = Utility.UsefulFunctions.EnumRegisteredFileTypes()
+        Dim list As List(Of ThreeStrings) = Utility.UsefulFunctions.EnumRegisteredFileTypes()
 
         For Each typeInfo As ThreeStrings In list
             ' Rows are grouped by m_str2, and the m_str1 values that share it are joined in list

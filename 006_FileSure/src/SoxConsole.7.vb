@@ -319,8 +319,7 @@ Partial Public Class SoxConsole
     Private Sub ViewMachineRules_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ViewRemoteMachineRulesToolStripMenuItem.Click
         Using Log.InfoCall
 
-            Dim machines As New List(Of String)
-            machines = UsefulFunctions.EnumComputersViaDirectory
+            Dim machines As List(Of String) = UsefulFunctions.EnumComputersViaDirectory
             Dim PickComputerDialog As New PickComputerDlg(machines)
             PickComputerDialog.m_title = "Select workstation"
             PickComputerDialog.m_description = "Pick the workstation you would like to view the rules for."
@@ -333,8 +332,7 @@ Partial Public Class SoxConsole
                     Exit Sub
                 End If
 
-                Dim strRulesList As New ArrayList
-                strRulesList = (iFileSureService.GetConfigurationForRemoteMachine(PickComputerDialog.m_currentMachine))
+                Dim strRulesList As ArrayList = iFileSureService.GetConfigurationForRemoteMachine(PickComputerDialog.m_currentMachine)
 
                 ' Convert back to List<string>
                 Dim sList As New List(Of String)

@@ -82,8 +82,7 @@ Partial Public Class SoxConsole
             suggestedName = "Watch a Users Activity"
             suggestedName = GenCopyofInNecceary(suggestedName, clbRulesList, False)
 
-            Dim allusers As New List(Of String)
-            allusers = gFileSureContext.BuildCompleteUserList()
+            Dim allusers As List(Of String) = gFileSureContext.BuildCompleteUserList()
 
             dlg = New RecordAUsersActivityWizardDlg(iFileSureService, suggestedName, allusers)
             Me.Cursor = Cursors.Default
