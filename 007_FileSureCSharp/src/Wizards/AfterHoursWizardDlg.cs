@@ -187,8 +187,7 @@ namespace FileSureCSharp.Wizards
 			using (Utility.RALRAREXLog.Log.InfoCall())
 			try
 			{
-				List<ThreeStrings> threeStrings = new List<ThreeStrings>();
-				threeStrings = UsefulFunctions.EnumRegisteredFileTypes();
+				List<ThreeStrings> threeStrings = UsefulFunctions.EnumRegisteredFileTypes();
 
 				// Consolidate identical descriptions.
 				Dictionary<string, string> dict = new Dictionary<string, string>();

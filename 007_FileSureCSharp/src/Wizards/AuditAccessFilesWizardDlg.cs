@@ -197,8 +197,7 @@ namespace FileSureCSharp.Wizards
             {
                 // Fill ugTypes from RegisteredPrograms
                 var dictTypes = new Dictionary<String, String>(); // Assoc type/extension
-                var alTypesAndProg = new List<ThreeStrings>();
-                alTypesAndProg = UsefulFunctions.EnumRegisteredFileTypes();
+                var alTypesAndProg = UsefulFunctions.EnumRegisteredFileTypes();
 
                 // Turn into a dictionary to make it unique
                 foreach (ThreeStrings strings in alTypesAndProg)
