@@ -301,8 +301,7 @@ Partial Public Class DefineRuleDlg
 
             ' CellsAsBytes must return at least 42 bytes, or the copy loop throws. Only the
             ' first 42 bytes are passed to SetTimeCells.
-            Dim cb(42) As Byte
-            cb = Me.tmSlotFilters.CellsAsBytes
+            Dim cb As Byte() = Me.tmSlotFilters.CellsAsBytes
             Dim alFilters As New List(Of Byte)
             For k As Integer = 0 To 41
                 alFilters.Add(cb(k))

@@ -684,8 +684,7 @@ Partial Public Class DefineVaultRuleDlg
             iRule.IsApplyingToFolders = bAppliesToFolders
             iRule.RuleLocation = CULng(filterLocation)
             'Save Time Slot Filters
-            Dim byteArr As Byte() = New Byte(42) {}
-            byteArr = tmSlotFilters.CellsAsBytes
+            Dim byteArr As Byte() = tmSlotFilters.CellsAsBytes
             Dim timeCellList As New List(Of Byte)
             For i As Integer = 0 To 42 - 1
                 timeCellList.Add(byteArr(i))

@@ -258,10 +258,8 @@ Public Class DefineRedirectRuleDlg
         ' The bits are built in Integer and widened for RuleLocation.
         iRule.RuleLocation = CULng(nServerLocations)
 
-        Dim aTime(42) As Byte
-        ' The 43-byte array above is replaced by whatever the control returns, so the loop needs
-        ' at least 42 bytes from CellsAsBytes.
-        aTime = tmSlotFilters.CellsAsBytes
+        ' The loop needs at least 42 bytes from CellsAsBytes.
+        Dim aTime As Byte() = tmSlotFilters.CellsAsBytes
         Dim lTime As List(Of Byte) = New List(Of Byte)
         Dim i As Integer
         For i = 0 To 41
