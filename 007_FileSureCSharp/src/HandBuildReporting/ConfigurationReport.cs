@@ -93,17 +93,17 @@ namespace FileSureCSharp.HandBuildReporting
 			AddItem(list, "Operating System: " + System.Environment.OSVersion);
 			AddItem(list, "Domain: " + System.Environment.UserDomainName);
 			AddItem(list, "Username: " + System.Environment.UserName);
-			string sCustomProcessName = "";
+			string sDomain = "";
 			string sUsername = "";
-			string sAboutWindow_ProcGUID = "";
+			string sPassword = "";
 			string sNetBiosName = "";
 
 			bool bDontLoadUsergroups = false;
 			int iMembershipRefreshRate = 0;
 
-			m_iService.GetLoginInformation(ref sCustomProcessName,
+			m_iService.GetLoginInformation(ref sDomain,
 							ref sUsername,
-							ref sAboutWindow_ProcGUID,
+							ref sPassword,
 							ref iMembershipRefreshRate,
 							ref bDontLoadUsergroups,
 							ref sNetBiosName);
@@ -118,7 +118,7 @@ namespace FileSureCSharp.HandBuildReporting
 
 			list = AddListSectionTitle(segment, "Group membership");
 			AddItem(list, "Load group membership: " + (!bDontLoadUsergroups ? "True" : "False"));
-			AddItem(list, "Domain: " + sCustomProcessName);
+			AddItem(list, "Domain: " + sDomain);
 			AddItem(list, "User name: " + sUsername);
 			AddItem(list, string.Format("Membership refresh rate: {0} minutes", iMembershipRefreshRate));
 			AddItem(list, "NetBIOS name: " + sNetBiosName);
@@ -128,9 +128,9 @@ namespace FileSureCSharp.HandBuildReporting
 			// the default given here, so the proxy shows as enabled when ProxyEnabled is absent.
 			RegistryKey k = FileSureConfiguration.GetFileSureKey();
 
-			bool bDetailSeverendCriticalWarnings = (string)k.GetValue("ShowRuleStateWarning", "True") == "True";
-			bool bAboutWindow_NoSplash = (string)k.GetValue("HideSplashScreen", "False") == "True";
-			bool bAboutWindow_StripDomainMode = (string)k.GetValue("HideDomainInRealtime", "False") == "True";
+			bool bShowRuleStateWarning = (string)k.GetValue("ShowRuleStateWarning", "True") == "True";
+			bool bHideSplashScreen = (string)k.GetValue("HideSplashScreen", "False") == "True";
+			bool bHideDomainInRealtime = (string)k.GetValue("HideDomainInRealtime", "False") == "True";
 			bool UseProxy = (string)k.GetValue("ProxyEnabled", "True") == "True";
 			string ProxyAddress = ((string)k.GetValue("ProxyAddress", ""));
 			// The unboxing cast needs ProxyPort to be stored as a DWORD. Any other registry type
