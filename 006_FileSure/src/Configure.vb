@@ -70,19 +70,19 @@ Public Class Configure
             Dim sNetUsePWD As String = ""
             Dim dwRealRefreshRate As Integer
             Dim dwConsolidationRate As Integer
-            Dim bNetUseLoadGroups As Boolean
+            Dim bNetUseDontLoadGroups As Boolean
             Dim sDomainList As String = ""
             Dim timeOutInSeconds As Integer
             Dim hKey As Microsoft.Win32.RegistryKey
 
-            m_iService.GetLoginInformation(sNetUseName, sNetUseUID, sNetUsePWD, dwRealRefreshRate, bNetUseLoadGroups, sDomainList)
+            m_iService.GetLoginInformation(sNetUseName, sNetUseUID, sNetUsePWD, dwRealRefreshRate, bNetUseDontLoadGroups, sDomainList)
             ' The service keeps the refresh rate in seconds and the dialog shows minutes. CInt
             ' rounds half to even, so 5400 becomes 90, 90 becomes 2, and 30 becomes 0, which the
             ' clamp below lifts to 1.
             dwRealRefreshRate = CInt(dwRealRefreshRate / 60)
             ' The checkbox shows the inverse of the stored flag. SaveSettings inverts it again
             ' when calling SetLoginInformation, so both sides must change together.
-            cbLoadGroupMembership.Checked = Not bNetUseLoadGroups
+            cbLoadGroupMembership.Checked = Not bNetUseDontLoadGroups
             DomainName.Text = sNetUseName
             Username.Text = sNetUseUID
             Password.Text = sNetUsePWD

@@ -12,7 +12,7 @@ namespace FileSureCSharp.Generic_Dialogs
     {
         private IFileSureService m_iFileSureService;
         private bool m_alternateDomain;
-        private bool m_bdonLoadGroups;
+        private bool m_bdontLoadGroups;
 
         public NetworkCrediDlg(IFileSureService iFileSureService)
         {
@@ -125,7 +125,7 @@ namespace FileSureCSharp.Generic_Dialogs
                 string securityDomain = "";
 
                 if (!m_alternateDomain)
-                    m_iFileSureService.GetLoginInformation(ref domain, ref username, ref password, ref refreshInterval, ref m_bdonLoadGroups, ref securityDomain);
+                    m_iFileSureService.GetLoginInformation(ref domain, ref username, ref password, ref refreshInterval, ref m_bdontLoadGroups, ref securityDomain);
                 else
                     m_iFileSureService.GetLoginInformation2(ref domain, ref username, ref password, ref refreshInterval, ref securityDomain);
 
@@ -150,12 +150,12 @@ namespace FileSureCSharp.Generic_Dialogs
                 // here.
                 if (m_alternateDomain)
                 {
-                    m_bdonLoadGroups = false;
+                    m_bdontLoadGroups = false;
                     cbLoadGroupMembership.Checked = true;
                     cbLoadGroupMembership.Enabled = false;
                 }
                 else
-                    cbLoadGroupMembership.Checked = !m_bdonLoadGroups;
+                    cbLoadGroupMembership.Checked = !m_bdontLoadGroups;
 
                 HandleGrayItems();
             }
@@ -173,13 +173,13 @@ namespace FileSureCSharp.Generic_Dialogs
                 // Back to seconds for the service: 90 minutes is saved as 5400.
                 refreshInterval = refreshInterval * 60;
                 // The stored flag is inverted: true means group membership is not loaded.
-                m_bdonLoadGroups = !cbLoadGroupMembership.Checked;
+                m_bdontLoadGroups = !cbLoadGroupMembership.Checked;
 
                 //let it through anyway, user holding ctrl and alt down when clicking ok
                 if (ModifierKeys == (Keys.Control | Keys.Alt) || TestLoginCreds())
                 {
                     if (!m_alternateDomain)
-                        m_iFileSureService.SetLoginInformation(domain, username, password, refreshInterval, m_bdonLoadGroups);
+                        m_iFileSureService.SetLoginInformation(domain, username, password, refreshInterval, m_bdontLoadGroups);
                     else
                         m_iFileSureService.SetLoginInformation2(domain, username, password, refreshInterval);
 
