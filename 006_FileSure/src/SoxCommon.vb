@@ -153,12 +153,12 @@ Public Module SoxCommon
 
             Dim domain As String = ""
             Dim login As String = ""
-            Dim appData As String = ""
+            Dim password As String = ""
             Dim rate As Integer
-            Dim start As Boolean
+            Dim dontLoadGroups As Boolean
             Dim netBIOSName As String = ""
 
-            gFileSureContext.m_iFileSureService.GetLoginInformation(domain, login, appData, rate, start, netBIOSName)
+            gFileSureContext.m_iFileSureService.GetLoginInformation(domain, login, password, rate, dontLoadGroups, netBIOSName)
 
             gFileSureContext.m_DomainName = domain
             gFileSureContext.m_LoginUser = login
@@ -274,12 +274,12 @@ Public Module SoxCommon
 
             Dim domain As String = ""
             Dim login As String = ""
-            Dim appData As String = ""
+            Dim password As String = ""
             Dim rate As Integer
             Dim netBiosName As String = ""
 
-            ' GetLoginInformation2 takes no start flag, unlike the first source's call.
-            gFileSureContext.m_iFileSureService.GetLoginInformation2(domain, login, appData, rate, netBiosName)
+            ' GetLoginInformation2 takes no dontLoadGroups flag, unlike the first source's call.
+            gFileSureContext.m_iFileSureService.GetLoginInformation2(domain, login, password, rate, netBiosName)
 
             gFileSureContext.m_DomainName2 = domain
             gFileSureContext.m_LoginUser2 = login
