@@ -1234,21 +1234,21 @@ Public Class OfficeSureForm
         Using ZenneVel.Log.InfoCall
             'first make sure the credentials are setup
 
-            Dim uid, pid, dmn As String
-            Dim bAnonymous As Boolean
-            Dim lim As Integer
-            Dim bVst As String
-            uid = ""
-            pid = ""
-            dmn = ""
-            bVst = ""
-            lim = 0
-            iFileSureService.GetLoginInformation(uid, pid, dmn, lim, bAnonymous, bVst)
+            Dim domain, user, password As String
+            Dim bDontLoadGroups As Boolean
+            Dim refreshRate As Integer
+            Dim securityDomain As String
+            domain = ""
+            user = ""
+            password = ""
+            securityDomain = ""
+            refreshRate = 0
+            iFileSureService.GetLoginInformation(domain, user, password, refreshRate, bDontLoadGroups, securityDomain)
 
-            ' Managing workstations needs stored credentials. A blank user name offers the
+            ' Managing workstations needs stored credentials. A blank domain offers the
             ' credentials dialog, and declining or cancelling it leaves without opening the
             ' workstation dialog.
-            If uid.Trim.Length = 0 Then
+            If domain.Trim.Length = 0 Then
                 If System.Windows.Forms.MessageBox.Show("Managing Workstations requires credentials be set up." + vbLf + "Would you like to do that now?", "Domain Credentials", System.Windows.Forms.MessageBoxButtons.YesNo) = DialogResult.No Then
                     Exit Sub
                 End If

@@ -347,18 +347,18 @@ Partial Public Class SoxConsole
     ' </summary>
     Private Function HasCredentials() As Boolean
 
+        Dim domain As String = ""
+        Dim dontLoadGroups As Boolean
+        Dim securityDomain As String
+        Dim password As String
+        Dim refreshRate As Integer
         Dim userName As String = ""
-        Dim secure As Boolean
-        Dim domain As String
-        Dim server As String
-        Dim port As Integer
-        Dim password As String = ""
-        server = ""
-        domain = ""
-        port = 0
-        iFileSureService.GetLoginInformation(userName, password, server, port, secure, domain)
+        password = ""
+        securityDomain = ""
+        refreshRate = 0
+        iFileSureService.GetLoginInformation(domain, userName, password, refreshRate, dontLoadGroups, securityDomain)
 
-        HasCredentials = Not String.IsNullOrEmpty(userName)
+        HasCredentials = Not String.IsNullOrEmpty(domain)
 
     End Function
     

@@ -136,30 +136,30 @@ Partial Public Class SoxConsole
 
         Dim originalList As List(Of String)
         Dim newList As List(Of String)
-        Dim psNetworkID As String
+        Dim psDomain As String
         Dim endpointLimit As Integer
         Dim bForceReload As Boolean
 
-        Dim bCredentialsPresent As Boolean
-        Dim psPwd As String
-        Dim psDomain As String
-        Dim psMessage As String
-        Dim iStatus As Integer
+        Dim bDontLoadGroups As Boolean
+        Dim psUserName As String
+        Dim psPassword As String
+        Dim psSecurityDomain As String
+        Dim iRefreshRate As Integer
 
         Dim dlg As Generic_Dialogs.NetworkCrediDlg
         Dim wdlg As ManageWorkStationDlg
 
         Using Log.InfoCall
 
-            psNetworkID = ""
-            psPwd = ""
             psDomain = ""
-            psMessage = ""
-            iStatus = 0
-            iFileSureService.GetLoginInformation(psNetworkID, psPwd, psDomain, iStatus, bCredentialsPresent, psMessage)
-            ' Only the network ID is checked here. An empty or whitespace-only ID is treated as
+            psUserName = ""
+            psPassword = ""
+            psSecurityDomain = ""
+            iRefreshRate = 0
+            iFileSureService.GetLoginInformation(psDomain, psUserName, psPassword, iRefreshRate, bDontLoadGroups, psSecurityDomain)
+            ' Only the domain is checked here. An empty or whitespace-only domain is treated as
             ' having no credentials.
-            If psNetworkID.Trim.Length = 0 Then
+            If psDomain.Trim.Length = 0 Then
 
                 ' Ask me first
                 If MessageBox.Show("Managing Workstations requires credentials be set up." + vbLf _
