@@ -71,12 +71,12 @@ namespace FileSureCSharp.Report_dialogs
                 FromJobToForm();
 
                 string domainName = "";
-                string computerName = "";
-                string scriptPath = "";
-                string managerPath = "";
-                int indexCount = 0;
-                bool uninstallOnUpgrade = false;
-                m_iFileSureService.GetLoginInformation(ref domainName, ref computerName, ref scriptPath, ref indexCount, ref uninstallOnUpgrade, ref managerPath);
+                string userName = "";
+                string password = "";
+                string securityDomain = "";
+                int refreshRate = 0;
+                bool dontLoadGroups = false;
+                m_iFileSureService.GetLoginInformation(ref domainName, ref userName, ref password, ref refreshRate, ref dontLoadGroups, ref securityDomain);
                 m_bHaveDomain = !string.IsNullOrEmpty(domainName.Trim());
                 HandleGreyItems();
 
