@@ -271,19 +271,19 @@ Public Class OfficeSureForm
                 splashdlg.StartClose()
             End If
 
-            Dim rdrwr, prgmr As String
+            Dim fullAccessGroup, viewExportGroup As String
 
             iFileSureService.GetCallerAccess(bFullaccess, bViewExport)
             ' Users with neither full access nor view/export rights are told which local groups
             ' grant access, and the console closes.
             If (bFullaccess = False And bViewExport = False) Then
-                rdrwr = ""
-                prgmr = ""
-                Dim fAnonymous As Boolean
-                iFileSureService.GetAccessGroups(rdrwr, prgmr, fAnonymous)
+                fullAccessGroup = ""
+                viewExportGroup = ""
+                Dim bRestrictionEnabled As Boolean
+                iFileSureService.GetAccessGroups(fullAccessGroup, viewExportGroup, bRestrictionEnabled)
 
                 MessageBox.Show("You do not have sufficient security to access auditing data." + vbCrLf _
-                + "Access is limited to membership within " & rdrwr & " and " & prgmr & " local groups.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                + "Access is limited to membership within " & fullAccessGroup & " and " & viewExportGroup & " local groups.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Me.Close()
                 Application.Exit()
             End If

@@ -402,13 +402,13 @@ Partial Public Class SoxConsole
             ' Close and Application.Exit do not leave this method. The steps after this block
             ' still run.
             If bFullaccess = False And bViewExport = False Then
-                Dim groupaudit As String = ""
-                Dim groupdeny As String = ""
-                Dim bMBAOrganizations As Boolean = False
+                Dim fullAccessGroup As String = ""
+                Dim viewExportGroup As String = ""
+                Dim bRestrictionEnabled As Boolean = False
 
-                iFileSureService.GetAccessGroups(groupaudit, groupdeny, bMBAOrganizations)
+                iFileSureService.GetAccessGroups(fullAccessGroup, viewExportGroup, bRestrictionEnabled)
                 Dim msgbx As String = "You do not have sufficient security to access auditing data." + vbCrLf + _
-                "Access is limited to membership within " + groupaudit + " and " + groupdeny + " local groups."
+                "Access is limited to membership within " + fullAccessGroup + " and " + viewExportGroup + " local groups."
 
                 MessageBox.Show(msgbx, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Close()
