@@ -418,25 +418,25 @@ Public Class OfficeSureForm
             Dim lownumbers, highnumbers As Integer
             Dim medinum, loginums, lofnums, lofcount, lofsize As Integer
             Dim ltime As Integer
-            Dim ctltime As Date
-            Dim AllOk As Boolean = False
-            Dim EndDate As DateTime
-            EndDate = Now
+            Dim dLastAuditPass As Date
+            Dim loadComplete As Boolean = False
+            Dim lastUpdate As DateTime
+            lastUpdate = Now
             Try
-                iFileSureService.GetGroupMembershipStats(SoxCommon.gFileSureContext.m_bGroupMembership, EndDate, AllOk)
+                iFileSureService.GetGroupMembershipStats(SoxCommon.gFileSureContext.m_bGroupMembership, lastUpdate, loadComplete)
             Catch ex As Exception
                 Me.Close()
             End Try
 
 
             If SoxCommon.gFileSureContext.m_bGroupMembership = True Then
-                If AllOk = False Then
+                If loadComplete = False Then
                     lastGroupUpdateTime = "Still loading"
                 Else
                     ' The elapsed span is added to Date.MinValue so it can be formatted as a clock
                     ' time. For example, 1 h 5 min 3 s shows as "01:05:03 ago". Whole days are not
                     ' shown, so 25 hours shows as "01:00:00 ago".
-                    Dim ts As Date = Date.MinValue.Add(Now().Subtract(EndDate))
+                    Dim ts As Date = Date.MinValue.Add(Now().Subtract(lastUpdate))
                     lastGroupUpdateTime = ts.ToString("HH:mm:ss") & " ago"
                 End If
             Else
@@ -444,7 +444,7 @@ Public Class OfficeSureForm
             End If
 
             Try
-                iFileSureService.GetStats(loginums, lofsize, lofnums, lofcount, highnumbers, medinum, lownumbers, ltime, ctltime, bFilterLoaded)
+                iFileSureService.GetStats(loginums, lofsize, lofnums, lofcount, highnumbers, medinum, lownumbers, ltime, dLastAuditPass, bFilterLoaded)
             Catch ex As Exception
             End Try
 
@@ -452,11 +452,11 @@ Public Class OfficeSureForm
             Dim reals As System.Int64
             ' A timestamp in the future would give a negative span, and Date.MinValue.Add throws
             ' on a negative span. That case gets a fixed text instead.
-            If ctltime > Now() Then
+            If dLastAuditPass > Now() Then
                 lastAuditPass = "In the future."
             Else
 
-                Dim ts As Date = Date.MinValue.Add(Now().Subtract(ctltime))
+                Dim ts As Date = Date.MinValue.Add(Now().Subtract(dLastAuditPass))
                 lastAuditPass = ts.ToString("HH:mm:ss") & " ago"
             End If
 
