@@ -1302,21 +1302,21 @@ Public Class OfficeSureForm
 
     Private Sub UpdateTabStats()
         Using ZenneVel.Log.InfoCall
-            Dim ALERTCOUNT, enbAlertCount, monmcounnt, numdirCount, dirmonCOunt, mchineloc, lastloc As Integer
-            Dim phndly As Integer
-            Dim smryCount As Integer
-            Dim extraCount As Integer
+            Dim ALERTCOUNT, enbAlertCount, totalEventsToday, numberOfManagedMachines, enabledScheduledJobs, numberOfMachinesBeingMonitored, totalScheduledJobRecipients As Integer
+            Dim totalScheduledJobs As Integer
+            Dim deniedEventsToday As Integer
+            Dim spoofedEventsToday As Integer
 
             ALERTCOUNT = 0
             enbAlertCount = 0
-            monmcounnt = 0
-            numdirCount = 0
-            dirmonCOunt = 0
-            mchineloc = 0
-            lastloc = 0
-            phndly = 0
-            extraCount = 0
-            smryCount = 0
+            totalEventsToday = 0
+            numberOfManagedMachines = 0
+            enabledScheduledJobs = 0
+            numberOfMachinesBeingMonitored = 0
+            totalScheduledJobRecipients = 0
+            totalScheduledJobs = 0
+            spoofedEventsToday = 0
+            deniedEventsToday = 0
 
             Dim unqlst As New Utility.CaseLessList
             Dim alerts As List(Of FileSureCommon.EmailAlert) = FileSureCommon.FileSureConfiguration.LoadAlerts
@@ -1330,27 +1330,27 @@ Public Class OfficeSureForm
                 End If
             Next
             ALERTCOUNT = alerts.Count
-            mchineloc = unqlst.Count
+            numberOfMachinesBeingMonitored = unqlst.Count
 
-            Dim mchies As List(Of String) = FileSureCommon.FileSureConfiguration.GetManagedMachines()
-            numdirCount = mchies.Count
+            Dim managedMachines As List(Of String) = FileSureCommon.FileSureConfiguration.GetManagedMachines()
+            numberOfManagedMachines = managedMachines.Count
             unqlst.Clear()
 
             Dim jobset As New FileSureCommon.FileSureJobSet
             Dim jobs As List(Of FileSureCommon.FileSureJob) = jobset.GetJobs
             For Each emailjob As FileSureCommon.FileSureJob In jobs
                 If emailjob.m_bEnabled Then
-                    dirmonCOunt += 1
+                    enabledScheduledJobs += 1
                     For Each emailBit As String In emailjob.m_emailList
                         unqlst.AddString(emailBit.Trim)
                     Next
                 End If
             Next
-            phndly = jobs.Count
-            lastloc = unqlst.Count
+            totalScheduledJobs = jobs.Count
+            totalScheduledJobRecipients = unqlst.Count
 
             If Not iFileSureService Is Nothing Then
-                iFileSureService.GetOperationStats(monmcounnt, smryCount, extraCount)
+                iFileSureService.GetOperationStats(totalEventsToday, deniedEventsToday, spoofedEventsToday)
             End If
         End Using
     End Sub
