@@ -100,10 +100,10 @@ Public Class DebugDlg
     End Sub
 
     Private Sub bnTestcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnTestcode.Click
-        Dim toto As String = ""
+        Dim sError As String = ""
         ' This opens its own connection, separate from the one the dialog was given; a Nothing
         ' result skips the call.
-        Dim fileSureMgr As FileSureInterface.IFileSureService = FileSureInterface.Helper.NewConnectionToService("testvm.example", toto)
+        Dim fileSureMgr As FileSureInterface.IFileSureService = FileSureInterface.Helper.NewConnectionToService("testvm.example", sError)
         If (Not fileSureMgr Is Nothing) Then
             Dim result As ArrayList = fileSureMgr.GetRealTimeActivity(0)
         End If

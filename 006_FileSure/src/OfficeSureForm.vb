@@ -328,17 +328,17 @@ Public Class OfficeSureForm
 
     Public Function CountInstancesOfString(ByVal str As String, ByVal listbx As DevExpress.XtraEditors.CheckedListBoxControl) As Short
         Dim lsPipeName As String
-        Dim intcnt As Int32
+        Dim separatorIndex As Int32
         Dim i As Short
         Dim cnt As Short
         cnt = 0
         For i = 0 To listbx.Items.Count - 1 Step 1
             lsPipeName = listbx.Items(i).ToString
-            intcnt = lsPipeName.IndexOf(" - ")
+            separatorIndex = lsPipeName.IndexOf(" - ")
             ' Items are expected as "<prefix> - <name>", and only the text after the first " - "
             ' is compared, ignoring case. Without that separator IndexOf gives -1, so the first
             ' two characters are skipped.
-            lsPipeName = lsPipeName.Substring(intcnt + 3)
+            lsPipeName = lsPipeName.Substring(separatorIndex + 3)
             If lsPipeName.ToUpper = str.ToUpper Then
                 cnt = cnt + 1
             End If
@@ -402,9 +402,9 @@ Public Class OfficeSureForm
     ''' within a second.
     ''' </summary>
     Private Sub HandleGreyItems()
-        Dim slimit As String
-        slimit = FileSureCommon.FileSureConfiguration.GetStringValue("DefaultEmail", "")
-        If String.IsNullOrEmpty(slimit) Then
+        Dim sDefaultEmail As String
+        sDefaultEmail = FileSureCommon.FileSureConfiguration.GetStringValue("DefaultEmail", "")
+        If String.IsNullOrEmpty(sDefaultEmail) Then
             llWarning.Visible = True
             upbWarning.Visible = True
         Else
@@ -1630,9 +1630,9 @@ Public Class OfficeSureForm
     End Sub
 
     Private Sub EditDefaultAddress()
-        Dim slimit As String
-        slimit = FileSureCommon.FileSureConfiguration.GetStringValue("DefaultEmail", "")
-        Dim dlg As New FileSureCSharp.Generic_Dialogs.GetSingleString("Default email address", "Enter the email address for alerts and scheduled reports.", slimit)
+        Dim sDefaultEmail As String
+        sDefaultEmail = FileSureCommon.FileSureConfiguration.GetStringValue("DefaultEmail", "")
+        Dim dlg As New FileSureCSharp.Generic_Dialogs.GetSingleString("Default email address", "Enter the email address for alerts and scheduled reports.", sDefaultEmail)
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' The address is stored trimmed. Saving a blank value brings the warning back.
             FileSureCommon.FileSureConfiguration.SetStringValue("DefaultEmail", dlg.m_editText.Trim())
