@@ -108,23 +108,23 @@ Partial Public Class DefineRuleDlg
             ' saved.
             driveType = 0
             If cbRemovable.Checked Then
-                driveType = driveType Or 1
+                driveType = driveType Or FolderTypeEnum.Removable
             End If
 
             If cbFixed.Checked Then
-                driveType = driveType Or 2
+                driveType = driveType Or FolderTypeEnum.Fixed
             End If
 
             If cbDVDDrives.Checked Then
-                driveType = driveType Or 4
+                driveType = driveType Or FolderTypeEnum.CDROM
             End If
 
             If cbRemote.Checked Then
-                driveType = driveType Or 8
+                driveType = driveType Or FolderTypeEnum.Remote
             End If
 
             If cbDriveLess.Checked Then
-                driveType = driveType Or 16
+                driveType = driveType Or FolderTypeEnum.DriveLess
             End If
 
             ' SelectedIndex is -1 when nothing is selected, and that value is stored

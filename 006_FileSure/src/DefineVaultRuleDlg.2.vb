@@ -104,11 +104,11 @@ Partial Public Class DefineVaultRuleDlg
             comboEventType.SelectedIndex = eventType
             ' Drive-type bits: Removable 1, Fixed 2, DVD 4, Remote 8, DriveLess 16. Save rebuilds
             ' them from the checkboxes with the same values.
-            cbRemovable.Checked = (driveType And 1) <> 0
-            cbFixed.Checked = (driveType And 2) <> 0
-            cbDVDDrives.Checked = (driveType And 4) <> 0
-            cbRemote.Checked = (driveType And 8) <> 0
-            cbDriveLess.Checked = (driveType And 16) <> 0
+            cbRemovable.Checked = (driveType And FSI.FolderTypeEnum.Removable) <> 0
+            cbFixed.Checked = (driveType And FSI.FolderTypeEnum.Fixed) <> 0
+            cbDVDDrives.Checked = (driveType And FSI.FolderTypeEnum.CDROM) <> 0
+            cbRemote.Checked = (driveType And FSI.FolderTypeEnum.Remote) <> 0
+            cbDriveLess.Checked = (driveType And FSI.FolderTypeEnum.DriveLess) <> 0
             cbEnableAuditStormThrottle.Checked = bAuditStormFilter
             cbAppliesToFiles.Checked = bAppliesToFiles
             cbAppliesToFolders.Checked = bAppliesToFolders
@@ -519,19 +519,19 @@ Partial Public Class DefineVaultRuleDlg
 
             driveType = 0
             If cbRemovable.Checked Then
-                driveType = driveType Or 1
+                driveType = driveType Or FSI.FolderTypeEnum.Removable
             End If
             If cbFixed.Checked Then
-                driveType = driveType Or 2
+                driveType = driveType Or FSI.FolderTypeEnum.Fixed
             End If
             If cbDVDDrives.Checked Then
-                driveType = driveType Or 4
+                driveType = driveType Or FSI.FolderTypeEnum.CDROM
             End If
             If cbRemote.Checked Then
-                driveType = driveType Or 8
+                driveType = driveType Or FSI.FolderTypeEnum.Remote
             End If
             If cbDriveLess.Checked Then
-                driveType = driveType Or 16
+                driveType = driveType Or FSI.FolderTypeEnum.DriveLess
             End If
             eventType = CType(comboEventType.SelectedIndex, Int16)
             bAuditStormFilter = cbEnableAuditStormThrottle.Checked

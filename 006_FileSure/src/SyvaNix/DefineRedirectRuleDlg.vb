@@ -115,10 +115,10 @@ Public Class DefineRedirectRuleDlg
 
         ' The drive bits must match the ones IDOK_Click writes: 1 removable, 2 fixed, 4 CD/DVD, 8
         ' network. For example, 9 checks Removable and Network.
-        cbRemovable.Checked = ((driveType And 1) <> 0)
-        cbFixed.Checked = ((driveType And 2) <> 0)
-        cbDVDDrives.Checked = ((driveType And 4) <> 0)
-        cbRemote.Checked = ((driveType And 8) <> 0)
+        cbRemovable.Checked = ((driveType And FolderTypeEnum.Removable) <> 0)
+        cbFixed.Checked = ((driveType And FolderTypeEnum.Fixed) <> 0)
+        cbDVDDrives.Checked = ((driveType And FolderTypeEnum.CDROM) <> 0)
+        cbRemote.Checked = ((driveType And FolderTypeEnum.Remote) <> 0)
 
         ' Location bits: 1 servers, 2 workstations, so 3 means both.
         Dim iRuleLocation As Integer = CInt(iRule.RuleLocation)
@@ -200,10 +200,10 @@ Public Class DefineRedirectRuleDlg
         End If
 
         driveType = 0
-        If cbRemovable.Checked Then driveType = driveType Or 1
-        If cbFixed.Checked Then driveType = driveType Or 2
-        If cbDVDDrives.Checked Then driveType = driveType Or 4
-        If cbRemote.Checked Then driveType = driveType Or 8
+        If cbRemovable.Checked Then driveType = driveType Or FolderTypeEnum.Removable
+        If cbFixed.Checked Then driveType = driveType Or FolderTypeEnum.Fixed
+        If cbDVDDrives.Checked Then driveType = driveType Or FolderTypeEnum.CDROM
+        If cbRemote.Checked Then driveType = driveType Or FolderTypeEnum.Remote
 
         ' This writes back the same position mapping that DefineRule_Load reads.
         eventType = CShort(comboEventType.SelectedIndex)
