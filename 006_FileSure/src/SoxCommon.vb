@@ -1424,7 +1424,7 @@ Public Module SoxCommon
             rule.operations = operation
             ' ResponseType is always set to 1, the value of IFSRESPONSEAUDIT, because RuleDetails
             ' carries no response type of its own.
-            rule.ResponseType = 1
+            rule.ResponseType = IFSRESPONSEAUDIT
             rule.GenerateEventType = eventType
             rule.comment = comment
             rule.UnlockRule()

@@ -249,7 +249,7 @@ Public Class DefineRedirectRuleDlg
         iRule.RedirectTo = tbRedirectTo.Text.Trim
         ' These values are fixed for a redirect rule. The Files and Folders check boxes are not
         ' read, and the rule always applies to files only.
-        iRule.ResponseType = 16
+        iRule.ResponseType = IFSRESPONSEREDIRECT
         iRule.Operations = 7
         iRule.DriveType = driveType
         iRule.IsFilteringAuditStorms = False
