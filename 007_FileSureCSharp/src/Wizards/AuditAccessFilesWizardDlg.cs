@@ -137,31 +137,31 @@ namespace FileSureCSharp.Wizards
                 // OK. In that case m_ruleID stays 0.
                 if (fileFilters.Count > 0)
                 {
-                    var R0 = m_iService.CreateRule();
-                    R0.RuleName = m_ruleName;
-                    R0.ResponseType = 1;
-                    R0.Operations = 1023;
-                    R0.DriveType = 3;
-                    R0.IsFilteringAuditStorms = false;
-                    R0.IsApplyingToFiles = true;
-                    R0.IsApplyingToFolders = false;
-                    R0.Active = true;
-                    R0.AddUserFilter("*", true);
+                    var rule = m_iService.CreateRule();
+                    rule.RuleName = m_ruleName;
+                    rule.ResponseType = 1;
+                    rule.Operations = 1023;
+                    rule.DriveType = 3;
+                    rule.IsFilteringAuditStorms = false;
+                    rule.IsApplyingToFiles = true;
+                    rule.IsApplyingToFolders = false;
+                    rule.Active = true;
+                    rule.AddUserFilter("*", true);
 
                     foreach (string fileWildCardTerm1 in fileFilters)
                     {
-                        R0.AddFileNameFilter(fileWildCardTerm1, true);
+                        rule.AddFileNameFilter(fileWildCardTerm1, true);
                     }
-                    R0.RuleLocation = 1;
+                    rule.RuleLocation = 1;
 
-                    m_ruleID = R0.NearlyUniqueId;
+                    m_ruleID = rule.NearlyUniqueId;
 
-                    var alertID = R0.AlertID;
+                    var alertID = rule.AlertID;
 
                     // The rule ID and AlertID are read before the commit. The alert and the job
                     // below are keyed on that AlertID, so they are only created after the rule
                     // itself is committed.
-                    m_iService.CommitRule(R0.NearlyUniqueId);
+                    m_iService.CommitRule(rule.NearlyUniqueId);
 
                     // Convert.ToUInt32 throws if AlertID does not fit in 32 bits, and then neither
                     // the alert nor the job is created.
