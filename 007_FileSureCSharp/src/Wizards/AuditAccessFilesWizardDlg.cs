@@ -139,7 +139,7 @@ namespace FileSureCSharp.Wizards
                 {
                     var rule = m_iService.CreateRule();
                     rule.RuleName = m_ruleName;
-                    rule.ResponseType = 1;
+                    rule.ResponseType = (uint)RuleResponseType.RULE_LOG_EVENT;
                     rule.Operations = 1023;
                     rule.DriveType = 3;
                     rule.IsFilteringAuditStorms = false;

@@ -53,7 +53,7 @@ namespace FileSureCSharp.Wizards
                 rule.IsApplyingToFiles = true;
                 rule.IsApplyingToFolders = false;
                 rule.Active = true;
-                rule.RuleLocation = 3;
+                rule.RuleLocation = (uint)tagFSRULE_LOCATION.FS_LOCATION_SERVER_AND_AGENT;
                 rule.AddFileNameFilter(tbFile.Text.Trim(), true);
                 rule.AddUserFilter("*", true);
                 m_ruleID = rule.NearlyUniqueId;

@@ -172,7 +172,7 @@ namespace FileSureCSharp.Wizards
 
                     rule.AddFileNameFilter( folderFrom, true );
                     rule.RuleName = m_ruleName + " Pt 3";
-                    rule.ResponseType = 1;
+                    rule.ResponseType = (uint)RuleResponseType.RULE_LOG_EVENT;
                     rule.Operations = 952;
                     rule.DriveType   = 8;
                     rule.IsFilteringAuditStorms = false;

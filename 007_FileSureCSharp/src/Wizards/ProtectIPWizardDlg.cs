@@ -60,7 +60,7 @@ namespace FileSureCSharp.Wizards
                 rule.IsApplyingToFiles = true;
                 rule.IsApplyingToFolders = false;
                 rule.Active = true;
-                rule.RuleLocation = 3;
+                rule.RuleLocation = (uint)tagFSRULE_LOCATION.FS_LOCATION_SERVER_AND_AGENT;
                 rule.AddFileNameFilter(folder + "*", true);
                 rule.AddUserFilter("*", true);
                 foreach (string user in tbTrustedUsers.Text.Split(';'))

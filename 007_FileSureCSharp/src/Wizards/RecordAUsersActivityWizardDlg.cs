@@ -42,14 +42,14 @@ namespace FileSureCSharp.Wizards
             {
                 IFileSureRule rule = m_iService.CreateRule();
                 rule.RuleName = tbRuleName.Text.Trim();
-                rule.ResponseType = 1;          // audit
+                rule.ResponseType = (uint)RuleResponseType.RULE_LOG_EVENT;          // audit
                 rule.Operations = 935;          // opens, creates, renames, deletes and security changes
                 rule.DriveType = 0x1F;          // every kind of drive
                 rule.IsFilteringAuditStorms = true;
                 rule.IsApplyingToFiles = true;
                 rule.IsApplyingToFolders = true;
                 rule.Active = true;
-                rule.RuleLocation = 3;          // servers and endpoints
+                rule.RuleLocation = (uint)tagFSRULE_LOCATION.FS_LOCATION_SERVER_AND_AGENT;          // servers and endpoints
                 rule.AddFileNameFilter("*", true);
                 // A user of the group membership comes without its domain, which the rule matches as "*\".
                 string user = cbUser.Text.Trim();
