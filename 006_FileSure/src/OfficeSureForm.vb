@@ -127,8 +127,8 @@ Public Class OfficeSureForm
             Dim hklm As Microsoft.Win32.RegistryKey = FileSureCommon.FileSureConfiguration.GetFileSureKey
             ' The registry value is HideSplashScreen, so True means hide. The dialog is shown only
             ' when the value is False or missing.
-            Dim showSplash As Boolean = hklm.GetValue("HideSplashScreen", False)
-            If Not showSplash Then
+            Dim bHideSplashScreen As Boolean = hklm.GetValue("HideSplashScreen", False)
+            If Not bHideSplashScreen Then
                 splashdlg.ShowDialog()
             End If
         End Using
@@ -163,7 +163,7 @@ Public Class OfficeSureForm
     Private Sub OfficeSureForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Using ZenneVel.Log.InfoCall
             Dim isRegistered As Boolean
-            Dim pversion As Integer
+            Dim dlp As Integer
             Dim licProtect As FileSureCommon.FileSureCryptoLicense
             Dim hklm As Microsoft.Win32.RegistryKey
             hklm = FileSureCommon.FileSureConfiguration.GetFileSureKey
@@ -172,7 +172,7 @@ Public Class OfficeSureForm
             bHideDomain = hklm.GetValue("HideDomainInRealtime", True)
 
 
-            pversion = hklm.GetValue("DLP", 0)
+            dlp = hklm.GetValue("DLP", 0)
             hklm.Close()
 
             'SET THE STATUS BAR INDICATORS OPTIONS
