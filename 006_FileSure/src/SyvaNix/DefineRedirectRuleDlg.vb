@@ -176,7 +176,7 @@ Public Class DefineRedirectRuleDlg
     ''' </summary>
     Private Sub IDOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnOK.Click
 
-        If 0 = CInt(RuleName.Text.Trim.Length) Then
+        If 0 = RuleName.Text.Trim.Length Then
             MessageBox.Show("Blank Rule names are not allowed.  Please try again.", Me.ProductName)
             RuleName.Focus()
             Me.DialogResult = Windows.Forms.DialogResult.None
