@@ -112,7 +112,7 @@ namespace FileSureCSharp.Wizards
                rule.ResponseType = (uint)RuleResponseType.RULE_LOG_EVENT;
                rule.Operations = (uint)(tagFSOPERATION.FS_DIR_MOVE |
                                           tagFSOPERATION.FS_DIR_RENAME);
-               rule.DriveType = (uint)0x03;
+               rule.DriveType = 0x03;
                rule.IsFilteringAuditStorms = false;
                rule.IsApplyingToFiles = false;
                rule.IsApplyingToFolders = true;
