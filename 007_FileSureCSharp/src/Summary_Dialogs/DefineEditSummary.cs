@@ -258,10 +258,10 @@ namespace FileSureCSharp.Summary_Dialogs
                 query = Utility.UsefulFunctions.ReplaceStringIgnoreCase(query, "OldestRecordAge", oldestAfter.ToString());
 
 
-                SQLiteDataAdapter dw = new SQLiteDataAdapter(query, m_conn);
+                SQLiteDataAdapter da = new SQLiteDataAdapter(query, m_conn);
                 try
                 {
-                    dw.Fill(ds);
+                    da.Fill(ds);
                 }
                 catch (Exception ea)
                 {
