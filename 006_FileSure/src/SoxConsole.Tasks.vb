@@ -529,7 +529,7 @@ Partial Public Class SoxConsole
             If dlg.ShowDialog() = DialogResult.OK Then
 
 
-                ' SOXL-20 Use and console requires a useful rule name
+                ' Use and console requires a useful rule name
                 nc = rule.RuleName
                 nc = GenCopyofInNecceary(nc, clbRulesList, False)
                 rule.RuleName = nc.Trim
@@ -720,7 +720,6 @@ Partial Public Class SoxConsole
 
     Private Sub bnLockFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnLockFile.Click
 
-        ' SOXC-875 
         ' configuration setting overrides feature set to allow us to entirely disable DLP features
         Dim dlpv As Integer
         Using Log.InfoCall
@@ -742,7 +741,6 @@ Partial Public Class SoxConsole
 #Region " Export to Excel - replacing lock a file with a dlp wizard "
 
     Private Sub RunExportToExcelWizard()
-        ' SOXC-873
         Dim dlg As ExportToMDBWizard
         Using Log.InfoCall(System.Reflection.MethodBase.GetCurrentMethod.ToString)
 
@@ -796,7 +794,6 @@ Partial Public Class SoxConsole
     Private Sub llLockFile_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llLockFile.LinkClicked
 
 
-        ' SOXC-875 
         ' configuration setting overrides feature set to allow us to entirely disable DLP features
         Dim dlpv As Integer = GetIntValue("DLP", 0)
         If dlpv = 0 Then
@@ -838,7 +835,7 @@ Partial Public Class SoxConsole
                     rule.NearlyUniqueId = 23UL
                     rule.AlertID = rule.NearlyUniqueId
 
-                    ' SOXL-20 Use and console requires a useful rule name
+                    ' Use and console requires a useful rule name
                     name = rule.RuleName
                     name = GenCopyofInNeccearyNotEditing(name, clbRulesList, True)
                     rule.RuleName = name.Trim
@@ -920,7 +917,7 @@ Partial Public Class SoxConsole
                 newRule.NearlyUniqueId = 23UL
                 newRule.AlertID = newRule.NearlyUniqueId
 
-                ' SOXL-20 Use and console requires a useful rule name
+                ' Use and console requires a useful rule name
                 name = rule.RuleName
                 name = GenCopyofInNeccearyNotEditing(name, clbRulesList, True)
                 newRule.RuleName = name.Trim
@@ -963,7 +960,7 @@ Partial Public Class SoxConsole
         Dim editFilterDlg As FileSureCSharp.EditEventFiltersDlg
         Dim psXmlFilters As String
 
-        ' SOXC-1559 Change to match the fact that you cannot disable monitoring.
+        ' Change to match the fact that you cannot disable monitoring.
 
         Using Log.InfoCall
 
