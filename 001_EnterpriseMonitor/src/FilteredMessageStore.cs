@@ -417,9 +417,9 @@ namespace EnterpriseMonitor
         { 
             string ruleName = emmsg.RuleName.Trim();
             bool gotIt = false;
-            foreach (FilteredMessages m_fmsg in m_ruleFilters)
+            foreach (FilteredMessages fm in m_ruleFilters)
             {
-                if (m_fmsg.Name == ruleName)
+                if (fm.Name == ruleName)
                 {
                     gotIt = true;
                     break;

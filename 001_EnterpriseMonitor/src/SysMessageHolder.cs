@@ -338,22 +338,22 @@ namespace EnterpriseMonitor
         public virtual void OnNewRALRAREXFileEventMsg(BSSysLogMessage msg, int listIndex) { }
         public virtual void OnNewUserActivity(RALRAREXUserActivityMessage msg, int listIndex) { }
 
-        private void m_sysLogServer_OnBSSysLogMsg(object sender, BSSysLogMessage ans)
+        private void m_sysLogServer_OnBSSysLogMsg(object sender, BSSysLogMessage msg)
         {
             // A BEL character (code 7) in the text marks user activity; otherwise a pipe marks a
             // file message; anything else is kept as a file event.
-            if (ans.m_text.IndexOf((char)7) > -1)
+            if (msg.m_text.IndexOf((char)7) > -1)
             {
-                RALRAREXUserActivityMessage emmsg = new RALRAREXUserActivityMessage(ans);
+                RALRAREXUserActivityMessage emmsg = new RALRAREXUserActivityMessage(msg);
                 NewUserActivityMessage(emmsg);
             }
-            else if (ans.m_text.Contains("|"))
+            else if (msg.m_text.Contains("|"))
             {
-                RALRAREXFileMessage emmsg = new RALRAREXFileMessage(ans);
+                RALRAREXFileMessage emmsg = new RALRAREXFileMessage(msg);
                 NewFileMessage(emmsg);
             }
             else
-                NewBSSFileEvent(ans);
+                NewBSSFileEvent(msg);
         }
 
         protected virtual void NewRule(RALRAREXFileMessage emmsg)
