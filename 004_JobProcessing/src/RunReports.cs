@@ -169,15 +169,15 @@ namespace JobProcessing
             string username = "";
             string password = "";
             string domain = "";
-            string details = "";
+            string securityDomain = "";
             // Credentials are fetched only for a non-local folder. For a local path username stays
             // empty, so a plain copy is used.
             if (!UsefulFunctions.IsLocalPath(fsj.m_outputFolder))
             {
-                int temp = 0;
-                bool shareFlag = false;
+                int refreshRate = 0;
+                bool dontLoadGroups = false;
                 // Using the service object, get the username, password and domain for the logged in user.
-                m_fileSureService.GetLoginInformation(ref domain, ref username, ref password, ref temp, ref shareFlag, ref details);
+                m_fileSureService.GetLoginInformation(ref domain, ref username, ref password, ref refreshRate, ref dontLoadGroups, ref securityDomain);
             }
 
             bool useLoginInformation = !string.IsNullOrEmpty(username.Trim());
