@@ -748,12 +748,12 @@ namespace LastUsed
 				List<RuleFilter> folderExcludeRuleFilter = new List<RuleFilter>() ;
 				foreach( object o in clbIgnoreFolders.CheckedItems )
 				{
-					string blah = o as string ;
-					RuleFilter rf = new RuleFilter( blah, false ) ;
+					string folderPattern = o as string ;
+					RuleFilter rf = new RuleFilter( folderPattern, false ) ;
 					folderExcludeRuleFilter.Add( rf ) ;
 				}
-				RuleFilter rfExcludeAllFolders = new RuleFilter( "*", true ) ;
-				folderExcludeRuleFilter.Add( rfExcludeAllFolders ) ;
+				RuleFilter rfIncludeAllFolders = new RuleFilter( "*", true ) ;
+				folderExcludeRuleFilter.Add( rfIncludeAllFolders ) ;
 
 				FileRule ExcludeFilterFolders = new FileRule( "ExcludeFolder" ) ;
 				ExcludeFilterFolders.RuleFilters = folderExcludeRuleFilter ;
