@@ -319,10 +319,10 @@ namespace EnterpriseMonitor
      string defaultLayout = "";
      // Only the grid for gridType stays visible; all four are listed so the others get hidden.
      List<Control> glGrids = new List<Control>();
-     glGrids.Add((Control)ugFSActivity);
-     glGrids.Add((Control)ugSysLog);
-     glGrids.Add((Control)ugUserActivity);
-     glGrids.Add((Control)ugFilesureEvents);
+     glGrids.Add(ugFSActivity);
+     glGrids.Add(ugSysLog);
+     glGrids.Add(ugUserActivity);
+     glGrids.Add(ugFilesureEvents);
 
      switch (gridType)
      {
@@ -363,7 +363,7 @@ namespace EnterpriseMonitor
      foreach (Control g in glGrids)
      {
       // Reference comparison: only the grid picked above stays visible.
-      if ((object)g != (object)ugShow)
+      if (g != ugShow)
        g.Visible = false;
      }
 
