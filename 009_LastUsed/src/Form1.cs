@@ -532,8 +532,7 @@ namespace LastUsed
 							{
 								try
 								{
-									FileSecurity security = null ;
-									security = File.GetAccessControl( fileInfo.FullName ) ;
+									FileSecurity security = File.GetAccessControl( fileInfo.FullName ) ;
 									IdentityReference ownerSID = security.GetOwner( typeof( SecurityIdentifier ) ) ;
 									// Each owner SID is resolved once per run. Later files with
 									// the same owner read the cached name.

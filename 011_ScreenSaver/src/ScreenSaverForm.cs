@@ -372,9 +372,8 @@ namespace ScreenSaver
                 // data starts after that many further lines. For example, "3" followed by three
                 // lines puts the first record at index 4.
                 string[] stringItems = m_alertString.Split(Convert.ToChar(10));
-                int currentItem = 0;
                 // get the number of summaries.
-                currentItem = Convert.ToInt32(stringItems[0]) + 1;
+                int currentItem = Convert.ToInt32(stringItems[0]) + 1;
 
                 // Both lists are rebuilt on every successful read, so an alert that has gone from
                 // shared memory also goes from the screen.
