@@ -249,7 +249,7 @@ namespace LogViewer
           // For operation 0 the access flags are joined in the order Read, Write, Delete, e.g.
           // read and delete set gives "Read, Delete". With no flag set the cell is an empty
           // string.
-          if ( auditRecord.m_OpNumber == 0 )
+          if ( auditRecord.m_OpNumber == (int)OpType.ePermissions )
           {
             string sDetails = "";
             if ( auditRecord.m_ReadAccess == true )
@@ -279,7 +279,7 @@ namespace LogViewer
             e.Data = sDetails;
           }
           // set the new filename for renames
-          if ( auditRecord.m_OpNumber == 6 )
+          if ( auditRecord.m_OpNumber == (int)OpType.eRenameFile )
           {
             string sRenameTo = auditRecord.m_renameTo;
             e.Data = sRenameTo;
@@ -404,18 +404,18 @@ namespace LogViewer
           // Only 0, 1, 2, 4, 8 and 16 get a label; other codes leave e.Data unassigned.
           switch ( UsefulFunctions.ColumnToInt32( row["eventType"] ) )
           {
-            case 0:
+            case UsefulFunctions.EVENTLOG_SUCCESS:
               e.Data = "Success";
               break;
-            case 1:
+            case UsefulFunctions.EVENTLOG_ERROR_TYPE:
               e.Data = "Error";
               break;
-            case 2:
+            case UsefulFunctions.EVENTLOG_WARNING_TYPE:
               e.Data = "Warning";
               break;
             case 3:
               break;
-            case 4:
+            case UsefulFunctions.EVENTLOG_INFORMATION_TYPE:
               e.Data = "Information";
               break;
             case 5:
@@ -424,10 +424,10 @@ namespace LogViewer
               break;
             case 7:
               break;
-            case 8:
+            case UsefulFunctions.EVENTLOG_AUDIT_SUCCESS:
               e.Data = "Audit Success";
               break;
-            case 16:
+            case UsefulFunctions.EVENTLOG_AUDIT_FAILURE:
               e.Data = "Audit Failure";
               break;
           }
