@@ -75,7 +75,7 @@ namespace LastUsed
 			{
 				if( rule.Active )
 				{
-					if( ( rule.DriveType & 2 ) != 0 )
+					if( ( rule.DriveType & (uint)FolderTypeEnum.Fixed ) != 0 )
 					{
 						FileRule fileRule = new FileRule( rule.RuleName ) ;
 						fileRule.RuleFilters = rule.FilenameFilters ;
@@ -90,7 +90,7 @@ namespace LastUsed
 			{
 				if( rule.Active )
 				{
-					if( ( rule.DriveType & 2 ) != 0 )
+					if( ( rule.DriveType & (uint)FolderTypeEnum.Fixed ) != 0 )
 					{
 						FileRule fileRule = new FileRule( rule.RuleName ) ;
 						fileRule.RuleFilters = rule.FilenameFilters ;
