@@ -83,7 +83,7 @@ namespace FileSureService
                 var entry = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase)
                 {
                     ["Machine"] = Environment.MachineName,
-                    ["eventType"] = 4,
+                    ["eventType"] = Utility.UsefulFunctions.EVENTLOG_INFORMATION_TYPE,
                     ["eventTime"] = DateTimeOffset.UtcNow.ToUnixTimeSeconds(),
                     ["source"] = "FileSure",
                     ["eventID"] = 0,

@@ -157,7 +157,7 @@ namespace FileSureService
             List<Dictionary<string, string>> records = m_audit.Load().Where(r => AuditStore.EventTime(r).Date == DateTime.Today).ToList();
             Func<uint, HashSet<string>> alertsOf = type => new HashSet<string>(m_rules.Select(r => new ServiceRule(r))
                 .Where(r => r.ResponseType == type).Select(r => r.AlertID.ToString(CultureInfo.InvariantCulture)));
-            HashSet<string> deny = alertsOf(2), redirect = alertsOf(16);
+            HashSet<string> deny = alertsOf((uint)ResponseType.kRestrict), redirect = alertsOf((uint)ResponseType.kRedirect);
             today = records.Count;
             denied = records.Count(r => deny.Contains(AuditStore.Field(r, "alertID", "0")));
             spoofed = records.Count(r => redirect.Contains(AuditStore.Field(r, "alertID", "0")));
