@@ -186,10 +186,6 @@ namespace EnterpriseMonitor
     if (e.Row.Index < 0)
      return;
 
-    // A view whose indexes are not built yet leaves every cell empty.
-    if (m_currentFM.ItemIndexes == null)
-     return;
-
     if (m_currentFM.LogType != ViewLogType.WorkSure)
     {
      RALRAREXLog.Log.Error("udsUserActivity_CellDataRequested wrong m_currentFM");
@@ -663,10 +659,6 @@ namespace EnterpriseMonitor
    {
     e.CacheData = false;
     if (e.Row.Index < 0)
-     return;
-
-    // A view whose indexes are not built yet leaves every cell empty.
-    if (m_currentFM.ItemIndexes == null)
      return;
 
     // Unlike the other sources, a mismatched view is dropped here without logging.
