@@ -67,6 +67,7 @@ Public Class AdvancedServerOptionsDlg
         ' more detail than the tooltip.
         Dim dlg As New FileSure.ViewPictureDlg(My.Resources.FilenameWildcards)
         dlg.ShowDialog()
+        dlg.Dispose()
 
     End Sub
 
@@ -248,6 +249,7 @@ Public Class AdvancedServerOptionsDlg
         ' Let the user select.
         If (dlg.ShowDialog() = Windows.Forms.DialogResult.OK) Then
         End If
+        dlg.Dispose()
 
     End Sub
 
