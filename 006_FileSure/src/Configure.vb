@@ -41,14 +41,15 @@ Public Class Configure
     End Sub
 
     ''' <summary>
-    ''' Tests the trimmed entries without saving them; the result is only shown.
+    ''' Tests the trimmed domain and user name and the password as typed, as OK saves them, without
+    ''' saving them; the result is only shown.
     ''' </summary>
     Private Sub TestLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestLogin.Click
         Dim passed As Boolean
 
         Dim sDomainName As String = DomainName.Text.Trim
         Dim sUsername As String = Username.Text.Trim
-        Dim sPassword As String = Password.Text.Trim
+        Dim sPassword As String = Password.Text
 
         Me.Cursor = Cursors.WaitCursor
         passed = m_iService.TestLoginInformation(sDomainName, sUsername, sPassword)
@@ -203,7 +204,7 @@ Public Class Configure
             If iConsolidationRate < 30 Then iConsolidationRate = 30
             sDomain = DomainName.Text.Trim
             sNetUseUID = Username.Text.Trim
-            sNetUsePWD = Password.Text.Trim
+            sNetUsePWD = Password.Text
             dwRealRefreshRate = CInt(RefreshRate.Value)
             If dwRealRefreshRate < 1 Then dwRealRefreshRate = 1
             ' Converts back to the seconds the service keeps. 90 minutes becomes 5400, and the
@@ -402,6 +403,7 @@ GetOnWithIt:
                 dwDatabaseCompressionDelay = dlg.umeCompressionSleep.Value
                 bRuntimeDatabaseIntegritryCheck = dlg.cbRunTimeDatabaseIntegrityChecks.Checked
             End If
+            dlg.Dispose()
             HandleGreyItems()
         End Using
     End Sub
@@ -416,6 +418,7 @@ GetOnWithIt:
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             tbPublishFolder.Text = dlg.SelectedPath
         End If
+        dlg.Dispose()
         HandleGreyItems()
     End Sub
 
@@ -429,6 +432,7 @@ GetOnWithIt:
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             tbPushFolder.Text = dlg.SelectedPath
         End If
+        dlg.Dispose()
         HandleGreyItems()
     End Sub
 
@@ -443,6 +447,7 @@ GetOnWithIt:
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             tbMasterComputer.Text = dlg.m_currentMachine
         End If
+        dlg.Dispose()
         HandleGreyItems()
     End Sub
 
@@ -522,6 +527,7 @@ GetOnWithIt:
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             tbSyslogAddress.Text = dlg.m_currentMachine
         End If
+        dlg.Dispose()
         HandleGreyItems()
     End Sub
 
@@ -545,6 +551,7 @@ GetOnWithIt:
         Dim dlg As FileSureCSharp.Generic_Dialogs.NetworkCrediDlg
         dlg = New FileSureCSharp.Generic_Dialogs.NetworkCrediDlg(m_iService, True)
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub upbACSIntegration_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles upbACSIntegration.MouseHover
@@ -574,6 +581,7 @@ GetOnWithIt:
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 m_iService.PushBlackoutCells = dlg.Slots
             End If
+            dlg.Dispose()
         End Using
     End Sub
 
@@ -589,6 +597,7 @@ GetOnWithIt:
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 m_iService.PublishBlackoutCells = dlg.Slots
             End If
+            dlg.Dispose()
         End Using
     End Sub
 
