@@ -49,12 +49,12 @@ Public Class CustomRangeDlg
             Dim endDateTime As Date = New Date(EndDate.Value.Year, _
             EndDate.Value.Month, EndDate.Value.Day, EndTime.Value.Hour, EndTime.Value.Minute, EndTime.Value.Second)
 
-            ' Both bounds are strict, so a range that starts exactly at m_minDate or ends exactly
-            ' at m_maxDate disables OK. Equal start and end (for example both 10:00:00) also
-            ' disables it.
+            ' Both bounds are inclusive, and m_minDate is compared to whole seconds, so a range
+            ' may start at m_minDate or end at m_maxDate. Equal start and end (for example both
+            ' 10:00:00) disables OK.
             isValid = Date.Compare(startDateTime, endDateTime) < 0
-            isValid = isValid And Date.Compare(startDateTime, m_minDate) > 0
-            isValid = isValid And Date.Compare(endDateTime, m_maxDate) < 0
+            isValid = isValid And Date.Compare(startDateTime, m_minDate.AddTicks(-(m_minDate.Ticks Mod TimeSpan.TicksPerSecond))) >= 0
+            isValid = isValid And Date.Compare(endDateTime, m_maxDate) <= 0
         End If
 
         PreviousNo.Enabled = Previous.Checked
