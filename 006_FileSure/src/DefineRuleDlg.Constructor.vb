@@ -81,8 +81,11 @@ Partial Public Class DefineRuleDlg
         MachineNameFilterViewList.toolTip = machineFilterToolTip
         MachineNameFilterViewList.ttImage = My.Resources.FilenameWildcards
 
+        Dim urlFilterToolTip As String = "Filters are formatted as DOS-styled wildcards (? and *).  " & vbLf
+        urlFilterToolTip &= "A filter of *report* will return match any url containing report. " & vbLf & vbLf
+        urlFilterToolTip &= "Left click for a more detailed explanation."
         UrlFilterViewList.editPrompt = "Please enter url filter:"
-        UrlFilterViewList.toolTip = machineFilterToolTip
+        UrlFilterViewList.toolTip = urlFilterToolTip
         UrlFilterViewList.ttImage = My.Resources.FilenameWildcards
 
         ' This is only stored here. No line in the constructor reads it.
