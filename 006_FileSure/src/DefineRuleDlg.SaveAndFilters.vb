@@ -150,178 +150,181 @@ Partial Public Class DefineRuleDlg
             End If
 
             ' Do every rule write between LockRule and UnlockRule, and keep all early exits
-            ' above this line. Returning between the two calls would leave the rule locked.
+            ' above this line. The Finally block below unlocks the rule even if a write throws.
             iRule.LockRule()
+            Try
 
-            iRule.RuleName = RuleName.Text.Trim
+                iRule.RuleName = RuleName.Text.Trim
 
-            ' Jam filter specs (combinations of names and wildcard patterns)
-            ' into the rule.
-            iRule.EmptyUserFilters()
-            For Each f As GlobalFuncs.ViewFilter In UsernameFilterViewList.viewFilters
-                iRule.AddUserFilter(f.specification, f.isInclude)
-            Next
+                ' Jam filter specs (combinations of names and wildcard patterns)
+                ' into the rule.
+                iRule.EmptyUserFilters()
+                For Each f As GlobalFuncs.ViewFilter In UsernameFilterViewList.viewFilters
+                    iRule.AddUserFilter(f.specification, f.isInclude)
+                Next
 
-            iRule.EmptyGroupFilters()
-            For Each f As GlobalFuncs.ViewFilter In GroupNameFilterViewList.viewFilters
-                iRule.AddGroupFilter(f.specification, f.isInclude)
-            Next
+                iRule.EmptyGroupFilters()
+                For Each f As GlobalFuncs.ViewFilter In GroupNameFilterViewList.viewFilters
+                    iRule.AddGroupFilter(f.specification, f.isInclude)
+                Next
 
-            ' This first pass only finds out whether any file filter starts with a drive
-            ' letter that WNetGetConnection resolves, which it reports by returning 0. That
-            ' way the user is asked once, not once per filter.
-            Dim bDidTranslateToClient As Boolean = False
-            For Each f As GlobalFuncs.ViewFilter In FilenameFilterViewList.viewFilters
-                ' The length guard keeps Chars(1) from throwing on a one-character spec.
-                If f.specification.Length > 1 Then
-                    If CStr(f.specification.Chars(1)) = ":" Then
-                        Dim sPath2 As New System.Text.StringBuilder(300)
-                        Dim nPathLen2 As Integer = sPath2.Capacity
-                        Dim sDrive2 As String = f.specification.Substring(0, 2)
-                        Dim nBufLen2 As Integer = 200
-                        Dim nRet2 As Integer = WNetGetConnection(sDrive2, sPath2, nBufLen2)
-                        If nRet2 = 0 Then
-                            bDidTranslateToClient = True
+                ' This first pass only finds out whether any file filter starts with a drive
+                ' letter that WNetGetConnection resolves, which it reports by returning 0. That
+                ' way the user is asked once, not once per filter.
+                Dim bDidTranslateToClient As Boolean = False
+                For Each f As GlobalFuncs.ViewFilter In FilenameFilterViewList.viewFilters
+                    ' The length guard keeps Chars(1) from throwing on a one-character spec.
+                    If f.specification.Length > 1 Then
+                        If CStr(f.specification.Chars(1)) = ":" Then
+                            Dim sPath2 As New System.Text.StringBuilder(300)
+                            Dim nPathLen2 As Integer = sPath2.Capacity
+                            Dim sDrive2 As String = f.specification.Substring(0, 2)
+                            Dim nBufLen2 As Integer = 200
+                            Dim nRet2 As Integer = WNetGetConnection(sDrive2, sPath2, nBufLen2)
+                            If nRet2 = 0 Then
+                                bDidTranslateToClient = True
+                            End If
                         End If
                     End If
-                End If
-            Next
+                Next
 
-            Dim bMakeChange As Boolean = False
-            If bDidTranslateToClient Then
-                If MessageBox.Show("This rule seems to apply to mapped drives." & Chr(13) & Chr(10) & _
-                                   "Do you want to convert it to use UNCs?", "Translate", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                    bMakeChange = True
-                End If
-            End If
-
-            ' The second pass repeats the lookup because the first pass kept no results. With
-            ' consent, "Z:\docs\*.doc" where Z: maps to "\\srv\share" becomes
-            ' "\\srv\share\docs\*.doc". Without consent, specs are stored as typed.
-            iRule.EmptyFilenameFilters()
-            For Each f As GlobalFuncs.ViewFilter In FilenameFilterViewList.viewFilters
-                If bMakeChange AndAlso f.specification.Length > 1 Then
-                    If CStr(f.specification.Chars(1)) = ":" Then
-                        Dim sPath2 As New System.Text.StringBuilder(300)
-                        Dim nPathLen2 As Integer = sPath2.Capacity
-                        Dim sDrive2 As String = f.specification.Substring(0, 2)
-                        Dim nBufLen2 As Integer = 200
-                        Dim nRet2 As Integer = WNetGetConnection(sDrive2, sPath2, nBufLen2)
-                        If nRet2 = 0 Then
-                            ' Everything after the two-character drive prefix is appended to
-                            ' the remote path that was returned.
-                            Dim sNewPath As String = f.specification.Substring(2)
-                            Dim sMachineName As String = sPath2.ToString()
-                            sMachineName = sMachineName.Trim() & sNewPath.Trim()
-                            f.specification = sMachineName
-                        End If
+                Dim bMakeChange As Boolean = False
+                If bDidTranslateToClient Then
+                    If MessageBox.Show("This rule seems to apply to mapped drives." & Chr(13) & Chr(10) & _
+                                       "Do you want to convert it to use UNCs?", "Translate", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
+                        bMakeChange = True
                     End If
-                    ' Once conversion is accepted, every spec longer than one character gets
-                    ' forward slashes turned into backslashes, including specs that were not
-                    ' drive paths.
-                    f.specification = f.specification.Replace("/"c, "\"c)
                 End If
-                iRule.AddFileNameFilter(f.specification, f.isInclude)
-            Next
-            iRule.EmptyProgramNameFilters()
-            For Each f As GlobalFuncs.ViewFilter In ProgramNameFilterViewList.viewFilters
-                iRule.AddProgramNameFilter(f.specification, f.isInclude)
-            Next
 
-            iRule.EmptyMachineNameFilters()
-            For Each f As GlobalFuncs.ViewFilter In MachineNameFilterViewList.viewFilters
-                iRule.AddMachineNameFilter(f.specification, f.isInclude)
-            Next
+                ' The second pass repeats the lookup because the first pass kept no results. With
+                ' consent, "Z:\docs\*.doc" where Z: maps to "\\srv\share" becomes
+                ' "\\srv\share\docs\*.doc". Without consent, specs are stored as typed.
+                iRule.EmptyFilenameFilters()
+                For Each f As GlobalFuncs.ViewFilter In FilenameFilterViewList.viewFilters
+                    If bMakeChange AndAlso f.specification.Length > 1 Then
+                        If CStr(f.specification.Chars(1)) = ":" Then
+                            Dim sPath2 As New System.Text.StringBuilder(300)
+                            Dim nPathLen2 As Integer = sPath2.Capacity
+                            Dim sDrive2 As String = f.specification.Substring(0, 2)
+                            Dim nBufLen2 As Integer = 200
+                            Dim nRet2 As Integer = WNetGetConnection(sDrive2, sPath2, nBufLen2)
+                            If nRet2 = 0 Then
+                                ' Everything after the two-character drive prefix is appended to
+                                ' the remote path that was returned.
+                                Dim sNewPath As String = f.specification.Substring(2)
+                                Dim sMachineName As String = sPath2.ToString()
+                                sMachineName = sMachineName.Trim() & sNewPath.Trim()
+                                f.specification = sMachineName
+                            End If
+                        End If
+                        ' Once conversion is accepted, every spec longer than one character gets
+                        ' forward slashes turned into backslashes, including specs that were not
+                        ' drive paths.
+                        f.specification = f.specification.Replace("/"c, "\"c)
+                    End If
+                    iRule.AddFileNameFilter(f.specification, f.isInclude)
+                Next
+                iRule.EmptyProgramNameFilters()
+                For Each f As GlobalFuncs.ViewFilter In ProgramNameFilterViewList.viewFilters
+                    iRule.AddProgramNameFilter(f.specification, f.isInclude)
+                Next
 
-            iRule.EmptyUrlFilters()
-            For Each f As GlobalFuncs.ViewFilter In UrlFilterViewList.viewFilters
-                iRule.AddUrlFilter(f.specification, f.isInclude)
-            Next
+                iRule.EmptyMachineNameFilters()
+                For Each f As GlobalFuncs.ViewFilter In MachineNameFilterViewList.viewFilters
+                    iRule.AddMachineNameFilter(f.specification, f.isInclude)
+                Next
 
-            iRule.EmptySignatureFilters()
-            ' The items are cast to ViewFilterWithName, so anything else in this list would
-            ' throw here.
-            For Each f As GlobalFuncs.ViewFilterWithName In lbSignatureFilters.Items
-                iRule.AddSignatureFilter(f.filterName, f.specification, f.isInclude)
-            Next
+                iRule.EmptyUrlFilters()
+                For Each f As GlobalFuncs.ViewFilter In UrlFilterViewList.viewFilters
+                    iRule.AddUrlFilter(f.specification, f.isInclude)
+                Next
 
-
-            iRule.EmptySizeFilters()
-            For Each f As GlobalFuncs.FileSizeFilter In lbSizeFilters.Items
-                ' The compare type and size are widened to Integer and Long to match
-                ' AddSizeFilter.
-                iRule.AddSizeFilter(CInt(f.m_compareType), CLng(f.m_fileSize), f.m_bIsInclude)
-            Next
+                iRule.EmptySignatureFilters()
+                ' The items are cast to ViewFilterWithName, so anything else in this list would
+                ' throw here.
+                For Each f As GlobalFuncs.ViewFilterWithName In lbSignatureFilters.Items
+                    iRule.AddSignatureFilter(f.filterName, f.specification, f.isInclude)
+                Next
 
 
-            ' An empty alert-ID editor yields DBNull, which is stored as 0. Any other value
-            ' goes through Convert.ToUInt64, which throws on negative or non-numeric input.
-            If umeAlertID.Value Is DBNull.Value Then
-                iRule.AlertID = 0
-            Else
-                iRule.AlertID = Convert.ToUInt64(umeAlertID.Value)
-            End If
+                iRule.EmptySizeFilters()
+                For Each f As GlobalFuncs.FileSizeFilter In lbSizeFilters.Items
+                    ' The compare type and size are widened to Integer and Long to match
+                    ' AddSizeFilter.
+                    iRule.AddSizeFilter(CInt(f.m_compareType), CLng(f.m_fileSize), f.m_bIsInclude)
+                Next
 
 
-            ' Values: 0 means no signature check, 1 means only the "not signed" box, 2 means
-            ' only the "signed" box, and 3 means both boxes.
-            Dim checkType As Integer = 0
-
-            If Me.cbOnlyNotDigitalSignature.Checked Then
-                checkType = 1
-            End If
-
-            If Me.cbOnlyDigitalSignature.Checked Then
-                If checkType = 1 Then
-                    checkType = 3
+                ' An empty alert-ID editor yields DBNull, which is stored as 0. Any other value
+                ' goes through Convert.ToUInt64, which throws on negative or non-numeric input.
+                If umeAlertID.Value Is DBNull.Value Then
+                    iRule.AlertID = 0
                 Else
-                    checkType = 2
+                    iRule.AlertID = Convert.ToUInt64(umeAlertID.Value)
                 End If
-            End If
-            iRule.DigitalSignatureCheck = checkType
 
 
-            iRule.FullRenameCheck = Me.cbBreakSafeSave.Checked
-            iRule.EncryptionEnabled = Me.cbUseEncryption.Checked
-            iRule.ThresholdActive = Me.cbThresholdActive.Checked
-            ' CInt rounds a fractional editor value to the nearest integer, with ties going to
-            ' the even number.
-            iRule.ThresholdLimit = CInt(Me.uneThresholdLimit.Value)
-            iRule.ThresholdAge = CInt(Me.uneThresholdAge.Value)
+                ' Values: 0 means no signature check, 1 means only the "not signed" box, 2 means
+                ' only the "signed" box, and 3 means both boxes.
+                Dim checkType As Integer = 0
 
-            iRule.Operations = operations
-            iRule.ResponseType = m_responseType
-            iRule.GenerateEventType = eventType
-            iRule.Comment = Me.Comment.Text
-            iRule.DriveType = driveType
-            iRule.IsFilteringAuditStorms = bAuditStormFilter
-            iRule.IsApplyingToFiles = bAppliesToFiles
-            iRule.IsApplyingToFolders = bAppliesToFolders
-            iRule.RuleLocation = iRuleLoc
+                If Me.cbOnlyNotDigitalSignature.Checked Then
+                    checkType = 1
+                End If
 
-            ' CellsAsBytes must return at least 42 bytes, or the copy loop throws. Only the
-            ' first 42 bytes are passed to SetTimeCells.
-            Dim cb As Byte() = Me.tmSlotFilters.CellsAsBytes
-            Dim alFilters As New List(Of Byte)
-            For k As Integer = 0 To 41
-                alFilters.Add(cb(k))
-            Next
-            iRule.SetTimeCells(alFilters)
-            iRule.AllowNonTypeRenames = Me.cbAllowNonTypeRenames.Checked
-            iRule.OnlyRecordDenies = Me.cbOnlyDenies.Checked
-            ' bRuleLogging is only toggled by a Ctrl+Alt click on Select All.
-            iRule.MatchLogging = bRuleLogging
+                If Me.cbOnlyDigitalSignature.Checked Then
+                    If checkType = 1 Then
+                        checkType = 3
+                    Else
+                        checkType = 2
+                    End If
+                End If
+                iRule.DigitalSignatureCheck = checkType
 
-            'Figure out if we need to check the domain on which the rule is potentially connected;
-            'might be 0 (unset) or 1 (enabled)
-            If Me.cbDomainOnly.Checked Then
-                ' Only 1 (enabled) and 0 (unset) are ever written here.
-                iRule.ConnectivityCheck = 1
-            Else
-                iRule.ConnectivityCheck = 0
-            End If
 
-            iRule.UnlockRule()
+                iRule.FullRenameCheck = Me.cbBreakSafeSave.Checked
+                iRule.EncryptionEnabled = Me.cbUseEncryption.Checked
+                iRule.ThresholdActive = Me.cbThresholdActive.Checked
+                ' CInt rounds a fractional editor value to the nearest integer, with ties going to
+                ' the even number.
+                iRule.ThresholdLimit = CInt(Me.uneThresholdLimit.Value)
+                iRule.ThresholdAge = CInt(Me.uneThresholdAge.Value)
+
+                iRule.Operations = operations
+                iRule.ResponseType = m_responseType
+                iRule.GenerateEventType = eventType
+                iRule.Comment = Me.Comment.Text
+                iRule.DriveType = driveType
+                iRule.IsFilteringAuditStorms = bAuditStormFilter
+                iRule.IsApplyingToFiles = bAppliesToFiles
+                iRule.IsApplyingToFolders = bAppliesToFolders
+                iRule.RuleLocation = iRuleLoc
+
+                ' CellsAsBytes must return at least 42 bytes, or the copy loop throws. Only the
+                ' first 42 bytes are passed to SetTimeCells.
+                Dim cb As Byte() = Me.tmSlotFilters.CellsAsBytes
+                Dim alFilters As New List(Of Byte)
+                For k As Integer = 0 To 41
+                    alFilters.Add(cb(k))
+                Next
+                iRule.SetTimeCells(alFilters)
+                iRule.AllowNonTypeRenames = Me.cbAllowNonTypeRenames.Checked
+                iRule.OnlyRecordDenies = Me.cbOnlyDenies.Checked
+                ' bRuleLogging is only toggled by a Ctrl+Alt click on Select All.
+                iRule.MatchLogging = bRuleLogging
+
+                'Figure out if we need to check the domain on which the rule is potentially connected;
+                'might be 0 (unset) or 1 (enabled)
+                If Me.cbDomainOnly.Checked Then
+                    ' Only 1 (enabled) and 0 (unset) are ever written here.
+                    iRule.ConnectivityCheck = 1
+                Else
+                    iRule.ConnectivityCheck = 0
+                End If
+
+            Finally
+                iRule.UnlockRule()
+            End Try
 
             ' Setting OK before Close makes ShowDialog return OK to the caller.
             DialogResult = Windows.Forms.DialogResult.OK
