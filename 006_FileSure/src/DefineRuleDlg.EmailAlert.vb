@@ -146,13 +146,14 @@ Partial Public Class DefineRuleDlg
                 ' The wait cursor covers only building the dialog and is restored before the
                 ' dialog is shown.
                 Me.Cursor = Cursors.WaitCursor
-                Dim dlg As New ConfigureSMTPDlg
-                Me.Cursor = Cursors.Default
-                If dlg.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
-                    Return False
-                Else
-                    Return True
-                End If
+                Using dlg As New ConfigureSMTPDlg
+                    Me.Cursor = Cursors.Default
+                    If dlg.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+                        Return False
+                    Else
+                        Return True
+                    End If
+                End Using
             Else
                 Return False
             End If
@@ -202,6 +203,16 @@ Partial Public Class DefineRuleDlg
         End Using
     End Sub
 
+    Private Function AlertIDInUse(ByVal id As ULong) As Boolean
+        For Each summary As SummaryConfig In SummaryConfig.LoadSummaryList()
+            If summary.m_ruleID = id Then Return True
+        Next
+        For Each theAlert As EmailAlert In FileSureConfiguration.LoadAlerts()
+            If theAlert.m_ruleID = id Then Return True
+        Next
+        Return False
+    End Function
+
     Private Sub CreateActiveEmailAlert()
         Using Log.InfoCall
             Dim alertID As ULong = 0
@@ -212,6 +223,9 @@ Partial Public Class DefineRuleDlg
             If alertID = 0 Then
                 ' Need to create a new one
                 alertID = CULng(Now.TimeOfDay.TotalSeconds)
+                While AlertIDInUse(alertID)
+                    alertID += 1UL
+                End While
                 umeAlertID.Value = alertID
             End If
 
