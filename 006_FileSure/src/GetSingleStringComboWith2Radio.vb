@@ -45,7 +45,8 @@ Public Class GetSingleStringComboWith2Radio
     Private Sub upbInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles upbInfo.Click
         ' Without a picture, clicking the icon does nothing.
         If ttImage Is Nothing Then Return
-        Dim vpDlg As New FileSure.ViewPictureDlg(ttImage)
-        vpDlg.ShowDialog()
+        Using vpDlg As New FileSure.ViewPictureDlg(ttImage)
+            vpDlg.ShowDialog()
+        End Using
     End Sub
 End Class
