@@ -44,8 +44,9 @@ Public Class GetSingleStringComboWith2RadioAndFolderBrowse
 
     Private Sub upbInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles upbInfo.Click
         If ttImage Is Nothing Then Return
-        Dim vpDlg As New FileSure.ViewPictureDlg(ttImage)
-        vpDlg.ShowDialog()
+        Using vpDlg As New FileSure.ViewPictureDlg(ttImage)
+            vpDlg.ShowDialog()
+        End Using
     End Sub
 
     Private Sub bnBrowseForFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnBrowseForFolder.Click
