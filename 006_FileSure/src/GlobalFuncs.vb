@@ -120,7 +120,7 @@ Public Module GlobalFuncs
         Public Sub New(ByVal pipename As String)
             m_pipeName = pipename
             m_stopBackgroundThread = False
-            m_backgroundMessages = New Queue
+            m_backgroundMessages = Queue.Synchronized(New Queue)
         End Sub
 
         ''' <summary>
@@ -178,7 +178,7 @@ Public Module GlobalFuncs
                         c = Convert.ToChar(Buffer(0))
                         msg = msg + c
                     Loop
-                    res = 0
+                    Return msg
                 End If
                 If res > 0 Then
                     bErrorCode = 234 ' ERROR_MORE_DATA
@@ -249,6 +249,7 @@ Public Module GlobalFuncs
                         End If
                     Else
                         res = GetLastError()
+                        res = CloseHandle(m_pHandle)
                         ' A failed peek means the server end is gone. Clearing the handle makes
                         ' the block below try to reconnect in this same call.
                         m_pHandle = 0
@@ -261,6 +262,10 @@ Public Module GlobalFuncs
                         ' &H80000000 in the access argument is the GENERIC_READ bit, so the handle
                         ' is opened for reading with read sharing.
                         m_pHandle = CreateFile(m_pipeName, FILE_FLAG_WRITE_THROUGH, FILE_SHARE_READ, IntPtr.Zero, OPEN_EXISTING, FILE_ATTRIBUTE_NORMAL, 0)
+                        If m_pHandle = INVALID_HANDLE_VALUE Then
+                            m_pHandle = 0
+                            Exit While
+                        End If
                     Else
                         Exit While 'break out of loop
                     End If
@@ -361,6 +366,9 @@ Public Module GlobalFuncs
             size1 = Images.ImageSize  ' Retrieve image size
             rect1 = e.Bounds          ' Retrieve the bounds of one box
 
+            If e.Index < 0 Then
+                Exit Sub
+            End If
             Dim txt As String = Me.Items.Item(e.Index)
 
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
@@ -981,6 +989,7 @@ Public Module GlobalFuncs
                 End If
                 sectionKey.SetValue(Me.TableStyles(0).GridColumnStyles(i).HeaderText, w)
             Next
+            sectionKey.Close()
 
         End Sub
 
@@ -1177,6 +1186,7 @@ Public Module GlobalFuncs
                 sectionKey.SetValue(DataGrid1.TableStyles(0).GridColumnStyles(i).HeaderText, w)
             End If
         Next
+        sectionKey.Close()
         fileSureKey.Close()
     End Sub
 
@@ -1226,23 +1236,26 @@ Public Module GlobalFuncs
         doc = New System.Xml.XmlDocument
         doc.LoadXml(xmlStr)
         Dim writer As New System.Xml.XmlTextWriter(fileName, System.Text.Encoding.UTF8)
-        root = doc.DocumentElement
-        Dim col As Short
-        Dim rowElement As System.Xml.XmlElement
-        Dim colName As String
-        Dim colElement As System.Xml.XmlElement
-        For Each row In dt.Rows
-            rowElement = doc.CreateElement("Row")
-            For col = 0 To dt.Columns.Count - 1
-                colName = MakeStringXMLSafe(dt.Columns(col).Caption)
-                colElement = doc.CreateElement(colName)
-                colElement.InnerText = row(col).ToString()
-                rowElement.AppendChild(colElement)
+        Try
+            root = doc.DocumentElement
+            Dim col As Short
+            Dim rowElement As System.Xml.XmlElement
+            Dim colName As String
+            Dim colElement As System.Xml.XmlElement
+            For Each row In dt.Rows
+                rowElement = doc.CreateElement("Row")
+                For col = 0 To dt.Columns.Count - 1
+                    colName = MakeStringXMLSafe(dt.Columns(col).Caption)
+                    colElement = doc.CreateElement(colName)
+                    colElement.InnerText = row(col).ToString()
+                    rowElement.AppendChild(colElement)
+                Next
+                root.AppendChild(rowElement)
             Next
-            root.AppendChild(rowElement)
-        Next
-        doc.WriteTo(writer)
-        writer.Close()
+            doc.WriteTo(writer)
+        Finally
+            writer.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -1419,6 +1432,7 @@ Public Module GlobalFuncs
                 End If
                 sectionKey.SetValue(Me.Columns(i).Text, w)
             Next
+            sectionKey.Close()
 
         End Sub
     End Class
