@@ -599,6 +599,9 @@ Partial Public Class MachineViewExport
                 numRecords = m_iFileSureService.GenerateReportAcrossMachines(m_startDateDT, m_endDateDT, tempFile, sLogPath, list)
 
             Catch ex As Exception
+                Log.Error(ex)
+                MessageBox.Show(ex.Message)
+                Return
             End Try
 
             If Not m_conn Is Nothing Then
