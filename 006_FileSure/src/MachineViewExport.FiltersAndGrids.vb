@@ -220,16 +220,18 @@ Partial Public Class MachineViewExport
                 m_bInTransaction = True
             End If
 
-            m_da = New SQLiteDataAdapter([select], m_conn)
-            m_da.Fill(m_ds)
+            Try
+                m_da = New SQLiteDataAdapter([select], m_conn)
+                m_da.Fill(m_ds)
+            Finally
+                If m_bInTransaction Then
+                    Dim trans As New SQLiteCommand("End;", m_conn)
+                    trans.ExecuteScalar()
+                    m_bInTransaction = False
+                End If
 
-            If m_bInTransaction Then
-                Dim trans As New SQLiteCommand("End;", m_conn)
-                trans.ExecuteScalar()
-                m_bInTransaction = False
-            End If
-
-            Me.Cursor = Cursors.Default
+                Me.Cursor = Cursors.Default
+            End Try
             ' The window size comes from the rows actually returned, not the requested count. Near
             ' the end of the data the window is shorter, and any row past it triggers another
             ' load.
