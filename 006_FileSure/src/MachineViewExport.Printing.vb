@@ -14,25 +14,24 @@ Partial Public Class MachineViewExport
 
     Private Sub bnPrintEventLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnPrintEventLog.Click
         Using (Log.InfoCall())
-            ' Both objects are created with the form's components container, so their lifetime
-            ' follows that container, not this Using block.
-            Dim Document As New UltraGridPrintDocument(components)
-            Dim PrintPreviewDialog As New UltraPrintPreviewDialog(components)
-            ' Cancelling the printer dialog leaves before any print settings are applied.
-            If pdSelectPrinter.ShowDialog <> DialogResult.OK Then Return
-            Document.PrinterSettings = pdSelectPrinter.PrinterSettings
-            Document.Grid = ugEventLog
-            Document.DefaultPageSettings.Landscape = True
-            ' Margins are in hundredths of an inch, so 50 gives half-inch side margins.
-            Document.DefaultPageSettings.Margins.Left = 50
-            Document.DefaultPageSettings.Margins.Right = 50
-            ' Assign the UltraGridPrintDocument to the UltraPrintPreviewDialog...
-            PrintPreviewDialog.Document = Document
-            PrintPreviewDialog.Name = "PrintPreviewDialog"
-            PrintPreviewDialog.PreviewSettings.Zoom = 1.0
-            PrintPreviewDialog.Document.DocumentName = "Event Log"
-            PrintPreviewDialog.Text = "text"
-            PrintPreviewDialog.ShowDialog(Me)
+            ' Both objects are owned by this click and released when the inner Using block ends.
+            Using Document As New UltraGridPrintDocument(), PrintPreviewDialog As New UltraPrintPreviewDialog()
+                ' Cancelling the printer dialog leaves before any print settings are applied.
+                If pdSelectPrinter.ShowDialog <> DialogResult.OK Then Return
+                Document.PrinterSettings = pdSelectPrinter.PrinterSettings
+                Document.Grid = ugEventLog
+                Document.DefaultPageSettings.Landscape = True
+                ' Margins are in hundredths of an inch, so 50 gives half-inch side margins.
+                Document.DefaultPageSettings.Margins.Left = 50
+                Document.DefaultPageSettings.Margins.Right = 50
+                ' Assign the UltraGridPrintDocument to the UltraPrintPreviewDialog...
+                PrintPreviewDialog.Document = Document
+                PrintPreviewDialog.Name = "PrintPreviewDialog"
+                PrintPreviewDialog.PreviewSettings.Zoom = 1.0
+                PrintPreviewDialog.Document.DocumentName = "Event Log"
+                PrintPreviewDialog.Text = "text"
+                PrintPreviewDialog.ShowDialog(Me)
+            End Using
         End Using
     End Sub
 

@@ -10,7 +10,7 @@ namespace Infragistics.Win.Printing
 {
     public class UltraPrintPreviewDialog : PrintPreviewDialog
     {
-        public UltraPrintPreviewDialog(IContainer container)
+        public UltraPrintPreviewDialog(IContainer container = null)
         {
             container?.Add(this);
             PreviewSettings = new PreviewSettings(this);

@@ -17,7 +17,7 @@ namespace Infragistics.Win.UltraWinGrid
         private List<object[]> m_rows;
         private int m_nextRow;
 
-        public UltraGridPrintDocument(IContainer container)
+        public UltraGridPrintDocument(IContainer container = null)
         {
             container?.Add(this);
         }
