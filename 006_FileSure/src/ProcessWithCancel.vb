@@ -61,8 +61,8 @@ Public Class ProcessWithCancel
                 Dim secondsLeft As Integer = CInt((totalCount - currentCount) / avePerSec)
                 Dim timeSpanLeft As New TimeSpan(0, 0, secondsLeft)
                 Dim strTimeLeft As String = ""
-                If timeSpanLeft.Minutes > 0 Then
-                    strTimeLeft = System.String.Format("{0} minutes {1} seconds", timeSpanLeft.Minutes, timeSpanLeft.Seconds)
+                If timeSpanLeft.TotalMinutes >= 1 Then
+                    strTimeLeft = System.String.Format("{0} minutes {1} seconds", CLng(Math.Floor(timeSpanLeft.TotalMinutes)), timeSpanLeft.Seconds)
                 Else
                     strTimeLeft = System.String.Format("{0} seconds", timeSpanLeft.Seconds)
                 End If
