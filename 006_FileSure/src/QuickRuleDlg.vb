@@ -102,20 +102,21 @@ Public Class QuickRuleDlg
 
     Private Sub bnSelectType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnSelectType.Click
         Using Log.InfoCall
-            Dim selector As New SelectFileTypeDlg(uteType.Text.Trim)
-            If selector.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim selected As List(Of String) = selector.SelectedExtensions
-                Dim value As String = ""
-                ' Joins the chosen extensions with "; ", e.g. ".doc" and ".xls" give ".doc; .xls".
-                For Each ext As String In selected
-                    If value.Length > 0 Then
-                        value = value & "; " & ext
-                    Else
-                        value = ext
-                    End If
-                Next
-                uteType.Text = value
-            End If
+            Using selector As New SelectFileTypeDlg(uteType.Text.Trim)
+                If selector.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    Dim selected As List(Of String) = selector.SelectedExtensions
+                    Dim value As String = ""
+                    ' Joins the chosen extensions with "; ", e.g. ".doc" and ".xls" give ".doc; .xls".
+                    For Each ext As String In selected
+                        If value.Length > 0 Then
+                            value = value & "; " & ext
+                        Else
+                            value = ext
+                        End If
+                    Next
+                    uteType.Text = value
+                End If
+            End Using
             ' Runs even on Cancel, so OK's state always reflects the current text.
             HandleGreyItems()
         End Using ' Info call
@@ -143,93 +144,97 @@ Public Class QuickRuleDlg
         Using Log.InfoCall
             ' All rule changes sit between LockRule and UnlockRule.
             rule.LockRule()
-            rule.RuleName = uteRuleName.Text.Trim
+            Try
+                rule.RuleName = uteRuleName.Text.Trim
 
-            ' Existing filters are cleared so the rule ends up with only what this dialog sets,
-            ' not the old filters plus these.
-            rule.EmptyUserFilters()
-            rule.EmptyGroupFilters()
-            rule.EmptyFilenameFilters()
-            ' "*" is the user filter that matches every user; no group filters are added.
-            rule.AddUserFilter("*", True)     ' Monitor everyone
+                ' Existing filters are cleared so the rule ends up with only what this dialog sets,
+                ' not the old filters plus these.
+                rule.EmptyUserFilters()
+                rule.EmptyGroupFilters()
+                rule.EmptyFilenameFilters()
+                ' "*" is the user filter that matches every user; no group filters are added.
+                rule.AddUserFilter("*", True)     ' Monitor everyone
 
-            ' Name
-            Dim nameString As String = ""
-            Dim pathString As String = ""
+                ' Name
+                Dim nameString As String = ""
+                Dim pathString As String = ""
 
-            ' Set the filename
-            If rbType.Checked Then  ' Overwrite name to expected
-                nameString = uteType.Text.Trim
-                ' Worked patterns, anywhere: type ".doc" gives "*\*.doc", ending "GL" gives
-                ' "*\*GL.*", and wildcard "gl*.xls" gives "*\gl*.xls" after the doubled backslash
-                ' collapses.
-                pathString = "*{0}"
-            End If
-            ' FilesEnding With
-            If rbEnding.Checked Then
-                nameString = uteEnding.Text.Trim
-                pathString = "*{0}.*"
-            End If
-            ' Files starting With
-            If rbStarting.Checked Then
-                nameString = uteStarting.Text.Trim
-                pathString = "\{0}*.*"
-            End If
-            ' Wildcard
-            If rbWildcard.Checked Then
-                nameString = uteWildcard.Text.Trim
-                pathString = "\{0}"
-            End If
-
-            ' Get the filepath
-            Dim locationString As String = ""
-            ' Sub folder
-            If rbFolder.Checked Then
-                locationString = uteFolder.Text.Trim
-            End If
-            ' Anywhere on the server
-            If rbAnywhere.Checked Then
-                locationString = "*"
-            End If
-            ' normalize the locationstring
-            If locationString.Substring(locationString.Length - 1) <> "\" Then
-                ' The patterns assume the location ends in "\", e.g. "C:\Data" becomes "C:\Data\"
-                ' and "*" becomes "*\". OK stays disabled until the folder text is non-blank, so
-                ' Substring never sees an empty string here.
-                locationString = locationString & "\"
-            End If
-
-            ' Each ";"-separated entry becomes its own filename filter. This matches the "; "
-            ' joining in bnSelectType_Click, and entries from the other modes are split the same
-            ' way.
-            Dim nameArray() As String = nameString.Split(";"c)
-            For Each ext As String In nameArray
-                ext = ext.Trim
-                If rbType.Checked Then
-                    ' Types need to end with a dot
-                    If ext.Substring(0, 1) <> "." Then
-                        ' Without the dot, "doc" would give "*doc", which also matches names like
-                        ' "hotdoc".
-                        ext = "." & ext
-                    End If
+                ' Set the filename
+                If rbType.Checked Then  ' Overwrite name to expected
+                    nameString = uteType.Text.Trim
+                    ' Worked patterns, anywhere: type ".doc" gives "*\*.doc", ending "GL" gives
+                    ' "*\*GL.*", and wildcard "gl*.xls" gives "*\gl*.xls" after the doubled backslash
+                    ' collapses.
+                    pathString = "*{0}"
                 End If
-                ' Put it together
-                Dim fileString As String = locationString & String.Format(pathString, ext)
-                ' Remove duplicates
-                Do While fileString.IndexOf("\\") > 0
-                    fileString = fileString.Replace("\\", "\")
-                Loop
-                rule.AddFileNameFilter(fileString, True)
-            Next
+                ' FilesEnding With
+                If rbEnding.Checked Then
+                    nameString = uteEnding.Text.Trim
+                    pathString = "*{0}.*"
+                End If
+                ' Files starting With
+                If rbStarting.Checked Then
+                    nameString = uteStarting.Text.Trim
+                    pathString = "\{0}*.*"
+                End If
+                ' Wildcard
+                If rbWildcard.Checked Then
+                    nameString = uteWildcard.Text.Trim
+                    pathString = "\{0}"
+                End If
 
-            ' Set all of the other properites
-            rule.Operations = 935       ' all but list folder/read data, read attributes, write attributes, read extended attributes and write extended attributes
-            rule.ResponseType = 1       ' email to admin
-            rule.IsFilteringAuditStorms = True
-            rule.IsApplyingToFiles = True
-            rule.IsApplyingToFolders = False
+                ' Get the filepath
+                Dim locationString As String = ""
+                ' Sub folder
+                If rbFolder.Checked Then
+                    locationString = uteFolder.Text.Trim
+                End If
+                ' Anywhere on the server
+                If rbAnywhere.Checked Then
+                    locationString = "*"
+                End If
+                ' normalize the locationstring
+                If locationString.Substring(locationString.Length - 1) <> "\" Then
+                    ' The patterns assume the location ends in "\", e.g. "C:\Data" becomes "C:\Data\"
+                    ' and "*" becomes "*\". OK stays disabled until the folder text is non-blank, so
+                    ' Substring never sees an empty string here.
+                    locationString = locationString & "\"
+                End If
 
-            rule.UnlockRule()
+                ' Each ";"-separated entry becomes its own filename filter. This matches the "; "
+                ' joining in bnSelectType_Click, and entries from the other modes are split the same
+                ' way.
+                Dim nameArray() As String = nameString.Split(";"c)
+                For Each ext As String In nameArray
+                    ext = ext.Trim
+                    If rbType.Checked Then
+                        If ext.Length = 0 Then Continue For
+                        ' Types need to end with a dot
+                        If ext.Substring(0, 1) <> "." Then
+                            ' Without the dot, "doc" would give "*doc", which also matches names like
+                            ' "hotdoc".
+                            ext = "." & ext
+                        End If
+                    End If
+                    ' Put it together
+                    Dim fileString As String = locationString & String.Format(pathString, ext)
+                    ' Remove duplicates
+                    Do While fileString.IndexOf("\\") > 0
+                        fileString = fileString.Replace("\\", "\")
+                    Loop
+                    rule.AddFileNameFilter(fileString, True)
+                Next
+
+                ' Set all of the other properites
+                rule.Operations = 935       ' all but list folder/read data, read attributes, write attributes, read extended attributes and write extended attributes
+                rule.ResponseType = 1       ' email to admin
+                rule.IsFilteringAuditStorms = True
+                rule.IsApplyingToFiles = True
+                rule.IsApplyingToFolders = False
+
+            Finally
+                rule.UnlockRule()
+            End Try
         End Using ' Info call
     End Sub
 
@@ -288,6 +293,7 @@ Public Class QuickRuleDlg
 
             Dim dlg As New ViewPictureDlg(My.Resources.FilenameWildcards)
             dlg.ShowDialog()
+            dlg.Dispose()
 
         End Using   ' Info call
     End Sub
