@@ -59,11 +59,19 @@ Public Class SelectFileTypeDlg
 
         For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In Me.ugTypes.Rows
             Dim ext As String = CStr(row.Cells("Extension").Value)
+            Dim extParts() As String = ext.Split(CChar(";"))
+            Dim matched As Boolean = False
 
             For Each selExt As String In selectedExts
-                ' A row is preselected only when its whole Extension cell equals one trimmed,
-                ' case-insensitive entry, so a joined cell matches no single entry.
-                If ext.ToLower.Trim = selExt.ToLower.Trim Then
+                ' A row is preselected when any extension in its Extension cell equals one
+                ' trimmed, case-insensitive entry.
+                For Each part As String In extParts
+                    If part.ToLower.Trim = selExt.ToLower.Trim Then
+                        matched = True
+                        Exit For
+                    End If
+                Next
+                If matched Then
                     Me.ugTypes.Selected.Rows.Add(row)
                     Exit For
                 End If
