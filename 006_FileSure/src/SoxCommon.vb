@@ -206,6 +206,7 @@ Public Module SoxCommon
             Dim dGroupMembership As New Dictionary(Of String, ArrayList)
             Dim GroupList As ArrayList = Nothing
             Dim UserNames As New ArrayList
+            Dim GroupsList As New ArrayList
             Dim UserNameSearch As String = "UserName:"
             Dim nextUserName As String = ""
 
@@ -238,10 +239,10 @@ Public Module SoxCommon
                     nextUserName = Mid(line, idx + UserNameSearch.Length).Trim()
                     UserNames.Add(nextUserName)
                     GroupList = New ArrayList()
-                    ' This appends straight to the shared list, not to a local copy. The entry
+                    ' This appends to a local list that is published with UserNames. The entry
                     ' must be added in the same step as the UserNames entry to keep the two lists
                     ' aligned by index.
-                    gFileSureContext.m_GroupsList.Add(GroupList)
+                    GroupsList.Add(GroupList)
                 End If
             End While
 
@@ -250,6 +251,7 @@ Public Module SoxCommon
             ' The user list and dictionary are built locally and only published here. Readers see
             ' the previous ones until the parse has finished.
             gFileSureContext.m_UserNames = UserNames
+            gFileSureContext.m_GroupsList = GroupsList
             gFileSureContext.m_dGroupMembership = dGroupMembership
 
             Utility.DeleteWhenPossible.AddFile(tempFileName)
@@ -315,6 +317,7 @@ Public Module SoxCommon
             Dim dGroupMembership As New Dictionary(Of String, ArrayList)
             Dim GroupList As ArrayList = Nothing
             Dim UserNames As New ArrayList
+            Dim GroupsList As New ArrayList
             Dim UserNameSearch As String = "UserName:"
             Dim nextUserName As String = ""
 
@@ -339,13 +342,14 @@ Public Module SoxCommon
                     nextUserName = Mid(line, idx + UserNameSearch.Length).Trim()
                     UserNames.Add(nextUserName)
                     GroupList = New ArrayList()
-                    gFileSureContext.m_GroupsList2.Add(GroupList)
+                    GroupsList.Add(GroupList)
                 End If
             End While
 
             FileClose(2)
 
             gFileSureContext.m_UserNames2 = UserNames
+            gFileSureContext.m_GroupsList2 = GroupsList
             gFileSureContext.m_dGroupMembership2 = dGroupMembership
 
             Utility.DeleteWhenPossible.AddFile(tempFileName)
@@ -639,6 +643,10 @@ Public Module SoxCommon
             Return userList
         End If
 
+        If gFileSureContext.m_dGroupMembership Is Nothing Then
+            Return userList
+        End If
+
         For Each keyValueGroupMembers As KeyValuePair(Of String, ArrayList) In gFileSureContext.m_dGroupMembership
             For Each spec In includeSpecs
                 Dim testString As String = spec.specification
@@ -802,6 +810,7 @@ Public Module SoxCommon
     ''' </summary>
     Public Function BuildGroupList1(ByVal specs As List(Of ViewFilter), ByVal bUseRegEx As Boolean) As List(Of String)
         Dim groupList As New List(Of String)
+        If gFileSureContext.m_dGroupMembership Is Nothing Then Return groupList
 
         Dim includeSpecs As New ArrayList
         Dim excludeSpecs As New ArrayList
@@ -859,7 +868,8 @@ Public Module SoxCommon
             End If
             For Each group As String In fullGroupList
                 If PassesFilter(group, testString, bUseRegEx) Then
-                    If groupList.Contains(group) Then groupList.Remove(group)
+                    While groupList.Remove(group)
+                    End While
                 End If
             Next
         Next
@@ -928,7 +938,8 @@ Public Module SoxCommon
             End If
             For Each group As String In fullGroupList
                 If PassesFilter(group, testString, bUseRegEx) Then
-                    If groupList.Contains(group) Then groupList.Remove(group)
+                    While groupList.Remove(group)
+                    End While
                 End If
             Next
         Next
@@ -1397,7 +1408,7 @@ Public Module SoxCommon
                 fileNameFilters.Add(New ViewFilter(str, bISINclude))
             Next
 
-            comment = LineInput(1)
+            Input(1, comment)
         End Sub
 
         ''' <summary>
