@@ -61,14 +61,15 @@ Partial Public Class SoxConsole
                 Dim iFileSureRule As IFileSureRule = iFileSureService.GetLocalRule(Convert.ToUInt32(i))
 
                 Try
-                    ' Only a MissingMemberException skips the rule. Any other exception is logged,
-                    ' and the rule is still handled below when it is not Nothing.
+                    ' A MissingMemberException or any other exception is logged and the rule is
+                    ' skipped.
                     Dim scratch2 As String = iFileSureRule.RuleName  ' Just referencing .RuleName throws an exception if there's a problem unmarshalling the return value.
                 Catch De As MissingMemberException
                     Log.Error(De)
                     Continue For
                 Catch E As Exception
                     Log.Error(E)
+                    Continue For
                 End Try
 
                 If iFileSureRule IsNot Nothing Then
@@ -131,6 +132,7 @@ Partial Public Class SoxConsole
             Dim regKey As Microsoft.Win32.RegistryKey = FileSureConfiguration.GetFileSureKey()
             ' The value defaults to False when it is absent.
             Dim bHideSplashScreen As Boolean = regKey.GetValue("HideSplashScreen", False)
+            regKey.Close()
 
             If Not bHideSplashScreen Then
                 ' ShowDialog blocks the splash thread until the splash closes. The form thread
@@ -399,8 +401,7 @@ Partial Public Class SoxConsole
 
             iFileSureService.GetCallerAccess(bFullaccess, bViewExport)
 
-            ' Close and Application.Exit do not leave this method. The steps after this block
-            ' still run.
+            ' Close and Application.Exit do not leave this method, so Exit Sub follows them.
             If bFullaccess = False And bViewExport = False Then
                 Dim fullAccessGroup As String = ""
                 Dim viewExportGroup As String = ""
@@ -413,6 +414,7 @@ Partial Public Class SoxConsole
                 MessageBox.Show(msgbx, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Close()
                 System.Windows.Forms.Application.Exit()
+                Exit Sub
 
 
             End If
@@ -612,8 +614,9 @@ Partial Public Class SoxConsole
             Dim iFoundAt As Integer = itemtxt.IndexOf(" - ")
 
             ' This keeps the text after the first " - ", e.g. "Deny rule - Foo" gives "Foo". When
-            ' there is no " - ", IndexOf returns -1 and the first two characters are dropped.
-            Dim rulename As String = itemtxt.Substring(iFoundAt + 3)
+            ' there is no " - ", IndexOf returns -1 and the whole text is kept.
+            Dim rulename As String = itemtxt
+            If iFoundAt >= 0 Then rulename = itemtxt.Substring(iFoundAt + 3)
 
             ' The match is case-insensitive.
             If rulename.ToUpper = str.ToUpper Then
