@@ -78,6 +78,7 @@ Partial Public Class SoxConsole
                 LoadRulesListBox()
                 SaveCloudFile()
             End If
+            rDlg.Dispose()
 
         End Using
 
@@ -447,9 +448,9 @@ Partial Public Class SoxConsole
             Try
                 Me.iFileSureService.GetGroupMembershipStats(gFileSureContext.m_bGroupMembership, lastUpdate, currentUpdate)
             Catch ex As Exception
-                ' Close does not leave this method. The code below still runs with lastUpdate as
-                ' Now and currentUpdate False.
+                ' Close does not leave this method, so the method exits after it.
                 Me.Close()
+                Exit Sub
             End Try
 
             If gFileSureContext.m_bGroupMembership Then
@@ -459,9 +460,10 @@ Partial Public Class SoxConsole
                     timeSince = Now.Subtract(lastUpdate)
                     ' Adding the elapsed span to an empty DateTime lets it be formatted as a
                     ' clock. For example, 1 h 5 min 7 s shows as "01:05:07 ago". HH shows only the
-                    ' hour of the day, so 25 hours shows as "01:00:00".
+                    ' hour of the day, so the hours are taken from the whole span and 25 hours
+                    ' shows as "25:00:00".
                     displayTime = New DateTime().Add(timeSince)
-                    lastGroupUpdateTime = displayTime.ToString("HH:mm:ss") + " ago"
+                    lastGroupUpdateTime = Math.Floor(timeSince.TotalHours).ToString("00") + displayTime.ToString(":mm:ss") + " ago"
                 End If
             Else
                 lastGroupUpdateTime = "No groups loaded"
@@ -476,22 +478,27 @@ Partial Public Class SoxConsole
             Dim uTotalFileAudits As Integer
             Dim uTotalAudits As Integer
             Dim dLastAuditPass As DateTime
+            Dim bStatsLoaded As Boolean = True
 
             Try
                 iFileSureService.GetStats(uRawCount, uCurrentRule, uRuleMatches, uNumPasses, _
                                       uRawPass, uCurrentFileAudits, uTotalFileAudits, uTotalAudits, dLastAuditPass, bFilterLoaded)
             Catch ex As Exception
+                RALRAREXLog.Log.Error(ex)
+                bStatsLoaded = False
                 uCurrentFileAudits = 0
             End Try
             
-            ' This check keeps timeSince from being negative. New DateTime().Add with a negative
+            ' The future check keeps timeSince from being negative. New DateTime().Add with a negative
             ' span throws.
-            If dLastAuditPass > Now Then
+            If Not bStatsLoaded Then
+                lastAuditPass = "Unavailable"
+            ElseIf dLastAuditPass > Now Then
                 lastAuditPass = "In the future."
             Else
                 timeSince = Now.Subtract(dLastAuditPass)
                 displayTime = New DateTime().Add(timeSince)
-                lastAuditPass = displayTime.ToString("HH:mm:ss") + " ago"
+                lastAuditPass = Math.Floor(timeSince.TotalHours).ToString("00") + displayTime.ToString(":mm:ss") + " ago"
             End If
             
             Dim count As Long = iFileSureService.GetRawRequestCount
