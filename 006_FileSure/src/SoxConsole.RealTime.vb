@@ -558,7 +558,9 @@ Partial Public Class SoxConsole
             ' The virtual size is zeroed before the buffer is cleared, so the list never asks for
             ' an index that no longer exists.
             lvPipeResults.VirtualListSize = 0
-            m_realTimeGridStrings.Clear()
+            SyncLock (m_realTimeGridStrings)
+                m_realTimeGridStrings.Clear()
+            End SyncLock
 
             StartMonitoring(machineName)
 
