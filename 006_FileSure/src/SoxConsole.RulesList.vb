@@ -81,8 +81,9 @@ Partial Public Class SoxConsole
                 Exit Sub
             End If
 
-            Dim d As New MachineStatusDetailsDlg(iFileSureService, status)
-            d.ShowDialog()
+            Using d As New MachineStatusDetailsDlg(iFileSureService, status)
+                d.ShowDialog()
+            End Using
         End Using
     End Sub
 
@@ -343,13 +344,14 @@ Partial Public Class SoxConsole
                     sList.Add(s)
                 Next
 
-                Dim dlg As New ViewWorkstationConfigurationDlg(PickComputerDialog.m_currentMachine, sList)
-                ' A machine that reports no rules is treated as not having FileSure installed.
-                If dlg.RuleCount > 0 Then
-                    dlg.ShowDialog()
-                Else
-                    MessageBox.Show("FileSure doesn't appear to be installed on " & PickComputerDialog.m_currentMachine, "FileSure", MessageBoxButtons.OK)
-                End If
+                Using dlg As New ViewWorkstationConfigurationDlg(PickComputerDialog.m_currentMachine, sList)
+                    ' A machine that reports no rules is treated as not having FileSure installed.
+                    If dlg.RuleCount > 0 Then
+                        dlg.ShowDialog()
+                    Else
+                        MessageBox.Show("FileSure doesn't appear to be installed on " & PickComputerDialog.m_currentMachine, "FileSure", MessageBoxButtons.OK)
+                    End If
+                End Using
             End If
         End Using
     End Sub
