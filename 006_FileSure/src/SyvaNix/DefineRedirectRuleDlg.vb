@@ -159,12 +159,12 @@ Public Class DefineRedirectRuleDlg
         bnEditGroup.Enabled = GroupNameFilterViewList.SelectedItems.Count = 1
         bnEditFilename.Enabled = FilenameFilterViewList.SelectedItems.Count = 1
 
-        ' OK stays disabled until there is a rule name, a user filter, a file filter and a
-        ' non-blank redirect folder. This runs on Load, on list selection changes and on redirect
-        ' text changes.
+        ' OK stays disabled until there is a rule name, a user or group filter, a file filter and a
+        ' non-blank redirect folder. This runs on Load, on list selection changes and on rule name
+        ' and redirect text changes.
         Dim gOKEnabled As Boolean = True
         If RuleName.Text.Trim.Length = 0 Then gOKEnabled = False
-        If UsernameFilterViewList.Items.Count = 0 Then gOKEnabled = False
+        If UsernameFilterViewList.Items.Count = 0 And GroupNameFilterViewList.Items.Count = 0 Then gOKEnabled = False
         If FilenameFilterViewList.Items.Count = 0 Then gOKEnabled = False
         If tbRedirectTo.Text.Trim.Length = 0 Then gOKEnabled = False
         bnOK.Enabled = gOKEnabled
@@ -184,8 +184,8 @@ Public Class DefineRedirectRuleDlg
         End If
 
 
-        ' Here a group filter alone satisfies the rule, while HandleGrayItem also requires a user
-        ' filter before OK is enabled.
+        ' Here a group filter alone satisfies the rule, as it does in HandleGrayItem before OK is
+        ' enabled.
         If UsernameFilterViewList.viewFilters.Count = 0 And GroupNameFilterViewList.viewFilters.Count = 0 Then
             MessageBox.Show("A rule must have at least one user name or group name filter. Please try again.", Me.ProductName)
             UsernameFilterViewList.Focus()
@@ -450,6 +450,10 @@ Public Class DefineRedirectRuleDlg
     End Sub
 
     Private Sub tbRedirectTo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbRedirectTo.TextChanged
+        HandleGrayItem()
+    End Sub
+
+    Private Sub RuleName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RuleName.TextChanged
         HandleGrayItem()
     End Sub
 
