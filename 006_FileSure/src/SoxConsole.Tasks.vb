@@ -768,9 +768,10 @@ Partial Public Class SoxConsole
                 exportThread.Start()
 
                 ' The UI thread polls every 250 ms until the worker ends, re-setting the same
-                ' status text each pass.
+                ' status text and processing pending window messages each pass.
                 While exportThread.IsAlive
                     statusDlg.SetStatusText("Querying service for data.  Please wait.")
+                    Application.DoEvents()
                     Thread.Sleep(250)
                 End While
 
