@@ -331,6 +331,7 @@ namespace FileSureCSharp.Report_dialogs
         {
             FileSureCSharp.Generic_Dialogs.ViewPictureDlg dlg = new Generic_Dialogs.ViewPictureDlg(global::FileSureCSharp.Properties.Resources.usergroupWildcards);
             dlg.ShowDialog();
+            dlg.Dispose();
         }
 
         private void upbInfo_MouseHover(object sender, EventArgs e)
