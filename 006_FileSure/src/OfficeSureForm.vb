@@ -426,6 +426,7 @@ Public Class OfficeSureForm
                 iFileSureService.GetGroupMembershipStats(SoxCommon.gFileSureContext.m_bGroupMembership, lastUpdate, loadComplete)
             Catch ex As Exception
                 Me.Close()
+                Exit Sub
             End Try
 
 
@@ -434,30 +435,35 @@ Public Class OfficeSureForm
                     lastGroupUpdateTime = "Still loading"
                 Else
                     ' The elapsed span is added to Date.MinValue so it can be formatted as a clock
-                    ' time. For example, 1 h 5 min 3 s shows as "01:05:03 ago". Whole days are not
-                    ' shown, so 25 hours shows as "01:00:00 ago".
+                    ' time. For example, 1 h 5 min 3 s shows as "01:05:03 ago". The hours are taken
+                    ' from the whole span, so 25 hours shows as "25:00:00 ago".
                     Dim ts As Date = Date.MinValue.Add(Now().Subtract(lastUpdate))
-                    lastGroupUpdateTime = ts.ToString("HH:mm:ss") & " ago"
+                    lastGroupUpdateTime = Math.Floor(ts.Subtract(Date.MinValue).TotalHours).ToString("00") & ts.ToString(":mm:ss") & " ago"
                 End If
             Else
                 lastGroupUpdateTime = "No groups loaded"
             End If
 
+            Dim bStatsLoaded As Boolean = True
             Try
                 iFileSureService.GetStats(loginums, lofsize, lofnums, lofcount, highnumbers, medinum, lownumbers, ltime, dLastAuditPass, bFilterLoaded)
             Catch ex As Exception
+                ZenneVel.Log.Error(ex)
+                bStatsLoaded = False
             End Try
 
 
             Dim reals As System.Int64
             ' A timestamp in the future would give a negative span, and Date.MinValue.Add throws
             ' on a negative span. That case gets a fixed text instead.
-            If dLastAuditPass > Now() Then
+            If Not bStatsLoaded Then
+                lastAuditPass = "Unavailable"
+            ElseIf dLastAuditPass > Now() Then
                 lastAuditPass = "In the future."
             Else
 
                 Dim ts As Date = Date.MinValue.Add(Now().Subtract(dLastAuditPass))
-                lastAuditPass = ts.ToString("HH:mm:ss") & " ago"
+                lastAuditPass = Math.Floor(ts.Subtract(Date.MinValue).TotalHours).ToString("00") & ts.ToString(":mm:ss") & " ago"
             End If
 
             reals = iFileSureService.GetRawRequestCount
