@@ -386,12 +386,18 @@ Public Class RuleJobsTests
         Using service As ServiceStandIn = StartService("ProductType=3")
             Dim console As SoxConsole = OpenConsole()
             SelectRule(console, "Decoy shares")
+            Dim okEnabled As Boolean
             WhenOpen(Of DefineRedirectRuleDlg)(
                 Sub(dlg)
+                    ' The name is typed last, after the folder.
+                    Find(dlg, "RuleName").Text = ""
                     Find(dlg, "tbRedirectTo").Text = "C:\Honeypot"
+                    Find(dlg, "RuleName").Text = "Decoy shares"
+                    okEnabled = Find(dlg, "bnOK").Enabled
                     Click(dlg, "bnOK")
                 End Sub)
             Click(console, "bnEditRule")
+            Assert.True(okEnabled)
             Assert.Equal("C:\Honeypot", LocalRule("Decoy shares").RedirectTo)
 
             SelectRule(console, "Payroll vault")
@@ -484,6 +490,8 @@ Public Class RuleJobsTests
                                 Click(selector, "bnOK")
                             End Sub)
                         Click(dlg, "bnSelectType")
+                        ' A separator typed at the end leaves an empty entry, which adds no filter.
+                        Find(dlg, "uteType").Text &= ";"
                         Click(dlg, "bnOK")
                     End Sub)
                 Click(console, "ubnQuickAdd")
