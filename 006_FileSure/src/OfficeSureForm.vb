@@ -415,9 +415,9 @@ Public Class OfficeSureForm
 
     Private Sub UpdateStats()
         Using ZenneVel.Log.InfoCall
-            Dim lownumbers, highnumbers As Integer
-            Dim medinum, loginums, lofnums, lofcount, lofsize As Integer
-            Dim ltime As Integer
+            Dim uTotalFileAudits, uRawPass As Integer
+            Dim uCurrentFileAudits, uRawCount, uRuleMatches, uNumPasses, uCurrentRule As Integer
+            Dim uTotalAudits As Integer
             Dim dLastAuditPass As Date
             Dim loadComplete As Boolean = False
             Dim lastUpdate As DateTime
@@ -446,7 +446,7 @@ Public Class OfficeSureForm
 
             Dim bStatsLoaded As Boolean = True
             Try
-                iFileSureService.GetStats(loginums, lofsize, lofnums, lofcount, highnumbers, medinum, lownumbers, ltime, dLastAuditPass, bFilterLoaded)
+                iFileSureService.GetStats(uRawCount, uCurrentRule, uRuleMatches, uNumPasses, uRawPass, uCurrentFileAudits, uTotalFileAudits, uTotalAudits, dLastAuditPass, bFilterLoaded)
             Catch ex As Exception
                 ZenneVel.Log.Error(ex)
                 bStatsLoaded = False
