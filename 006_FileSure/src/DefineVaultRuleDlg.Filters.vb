@@ -21,7 +21,8 @@ Partial Public Class DefineVaultRuleDlg
                 cbRemote.Checked = True
             End If
 
-            ' bugId:1547 - remove all dots from file suffixes (ie tmp..)
+            ' Meant to remove all dots from file suffixes (ie tmp..). Each item is the index of its
+            ' filter, and s is a copy of its text, so the filters are left as they are.
             For Each s As String In FilenameFilterViewList.Items
                 ' Each pass removes the first '.' or '\' found in s, until none are left.
                 Do
