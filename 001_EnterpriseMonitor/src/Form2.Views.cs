@@ -604,9 +604,10 @@ namespace EnterpriseMonitor
       }
       else
       {
-       // If the filter dialog is cancelled, the new filter is removed again. The saved list below
-       // is written in both cases.
+       // If the filter dialog is cancelled, the new filter and its item are removed again. The saved
+       // list below is written in both cases.
        m_dh.RemoveFilter(fmNewFilter);
+       e.Item.Group.Items.Remove(e.Item);
       }
 
       // Save the list of filters      

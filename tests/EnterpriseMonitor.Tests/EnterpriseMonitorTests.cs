@@ -213,25 +213,28 @@ namespace Tests
                     .Invoke(tree, new object[] { new TreeNodeMouseClickEventArgs(header, MouseButtons.Right, 1, 5, 5) });
                 Assert.Equal("Import View...", menu.MenuItems[0].Text);
 
-                Monitor.WithDialogs(() => menu.MenuItems.Cast<MenuItem>().First(m => m.Text == "Add Item").PerformClick(), dialog =>
-                {
-                    if (dialog is PickLogSourceDlg pick)
+                // The first view's filters are cancelled: it leaves no item in the bar.
+                foreach (string view in new[] { "Cancelled", "Rule1 only" })
+                    Monitor.WithDialogs(() => menu.MenuItems.Cast<MenuItem>().First(m => m.Text == "Add Item").PerformClick(), dialog =>
                     {
-                        pick.ViewName = "Rule1 only";
-                        pick.LogSource = ViewLogType.FileSure;
-                        pick.DialogResult = DialogResult.OK;
-                        return true;
-                    }
-                    if (dialog is DefineFilters define)
-                    {
-                        List<Control> controls = Monitor.AllControls(define).ToList();
-                        ((ComboBox)controls.First(c => c.Name == "cbField")).Text = "RuleName";
-                        ((TextBox)controls.First(c => c.Name == "tbCriteria")).Text = "Rule1";
-                        define.DialogResult = DialogResult.OK;
-                        return true;
-                    }
-                    return false;
-                });
+                        if (dialog is PickLogSourceDlg pick)
+                        {
+                            pick.ViewName = view;
+                            pick.LogSource = ViewLogType.FileSure;
+                            pick.DialogResult = DialogResult.OK;
+                            return true;
+                        }
+                        if (dialog is DefineFilters define)
+                        {
+                            List<Control> controls = Monitor.AllControls(define).ToList();
+                            ((ComboBox)controls.First(c => c.Name == "cbField")).Text = "RuleName";
+                            ((TextBox)controls.First(c => c.Name == "tbCriteria")).Text = "Rule1";
+                            define.DialogResult = view == "Cancelled" ? DialogResult.Cancel : DialogResult.OK;
+                            return true;
+                        }
+                        return false;
+                    });
+                Assert.DoesNotContain(em.Bar.Groups.SelectMany(g => g.Items), i => i.Text.StartsWith("Cancelled"));
 
                 Monitor.Send(Monitor.Rule1Message, Monitor.Rule2Message, Monitor.Rule1Message);
                 em.WaitForItem("Rule2 (1)");
