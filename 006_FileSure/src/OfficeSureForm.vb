@@ -568,6 +568,7 @@ Public Class OfficeSureForm
         machineStatusList.Sort(sorter)
 
         Me.GaugeControl1.Gauges.Clear()
+        m_statusGuageMap.Clear()
         For Each status As Object In machineStatusList
             Dim machineStatus As FileSureInterface.ManagedMachineStatus = status
             Dim gauge As StateIndicatorGauge = InitializeGauge(Me.GaugeControl1, machineStatus.MachineName)

@@ -252,6 +252,7 @@ Partial Public Class SoxConsole
             statuses.Sort(customSorter)
 
             GaugeControl1.Gauges.Clear()
+            m_statusGuageMap.Clear()
             For Each o As Object In statuses
                 Dim mms As ManagedMachineStatus = CType(o, ManagedMachineStatus)
                 Dim g As StateIndicatorGauge = InitializeGauge(GaugeControl1, mms.MachineName)

@@ -269,6 +269,10 @@ Public Class ConfigurationJobsTests
                 Dim bounds As Drawing.Rectangle = gauges.Gauges.Cast(Of DevExpress.XtraGauges.Base.IGauge)().ElementAt(1).Bounds
                 GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(gauges, {New MouseEventArgs(MouseButtons.Left, 1, bounds.X + 10, bounds.Y + 10, 0)})
                 Assert.Equal({"Status of WS2", "In alert", "Alert 5"}, shown.Skip(3))
+                ' Gauges built again for the list are the ones the status refresh keeps.
+                console.HandleReloadManagedMachines()
+                console.GetType().GetMethod("UpdateMachineStatus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(console, Nothing)
+                Assert.Equal(2, gauges.Gauges.Count)
 
                 ' The reloaded drop-down started the real-time pipe's reader, which FormClosed stops.
                 console.GetType().GetMethod("StopMonitoring", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(console, Nothing)
