@@ -249,12 +249,12 @@ internal unsafe partial class Module1
     }
 
     /// <summary>
-    /// The iterator's container word is copied from the tree's first word. Its node is the head
-    /// node at offset 24, which is where iteration starts.
+    /// The iterator's container word is copied from the tree's first word. Its node is the leftmost
+    /// node, in the left slot of the head node at offset 24, which is where iteration starts.
     /// </summary>
     internal static std.sm.iterator* BeginIterator(std.sm* tree, std.sm.iterator* result)
     {
-        *(int*)((byte*)result + 4) = *(int*)((byte*)tree + 24);
+        *(int*)((byte*)result + 4) = (int)*GetLeftmostPointer(tree);
         *(int*)result = *(int*)tree;
         return result;
     }
@@ -1069,7 +1069,7 @@ internal unsafe partial class Module1
 
     internal static std.zk.zm* BeginIterator(std.zk* list, std.zk.zm* result)
     {
-        *(int*)((byte*)result + 4) = *(int*)((byte*)list + 20);
+        *(int*)((byte*)result + 4) = (int)*GetNodeNextPointer((std.zv._Node*)*(int*)((byte*)list + 20));
         *(int*)result = *(int*)list;
         return result;
     }
@@ -1146,7 +1146,7 @@ internal unsafe partial class Module1
         uint container = (uint)*(int*)iterator;
         if (container == 0U || (int)container != *(int*)_Right)
             _invalid_parameter_noinfo();
-        return *(int*)((byte*)iterator + 4) != *(int*)((byte*)_Right + 4);
+        return *(int*)((byte*)iterator + 4) == *(int*)((byte*)_Right + 4);
     }
 
     internal static void DeleteNodeBuffer(std.zt* proxy)
@@ -1239,7 +1239,7 @@ internal unsafe partial class Module1
         uint container = (uint)*(int*)iterator;
         if (container == 0U || (int)container != *(int*)_Right)
             _invalid_parameter_noinfo();
-        return *(int*)((byte*)iterator + 4) == *(int*)((byte*)_Right + 4);
+        return *(int*)((byte*)iterator + 4) != *(int*)((byte*)_Right + 4);
     }
 
     internal static std.zv._Node** GetNodeLinkPointer(std.zv._Node* _Pnode)
