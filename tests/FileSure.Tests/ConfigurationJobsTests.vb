@@ -306,6 +306,22 @@ Public Class ConfigurationJobsTests
     End Sub
 
     <Fact>
+    Public Sub OfficeSureGaugesBuiltAgainForTheManagedMachinesAreTheOnesTheStatusRefreshKeeps()
+        Using standIn As New ServiceStandIn(ServiceStandIn.NewTempFolder())
+            File.WriteAllLines(Path.Combine(standIn.DataFolder, "Settings.txt"), {"ManagedMachines=WS1;WS2"})
+            Const flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+            Using form As OfficeSureForm = Behind(New OfficeSureForm(), Connect())
+                ' Built once at connect, then again as a changed list reloads them.
+                GetType(OfficeSureForm).GetMethod("BuildStatusGauges", flags).Invoke(form, Nothing)
+                form.HandleReloadManagedMachines()
+                GetType(OfficeSureForm).GetMethod("UpdateMachineStatus", flags).Invoke(form, Nothing)
+                Assert.Equal(2, DirectCast(Member(form, "GaugeControl1"), DevExpress.XtraGauges.Win.GaugeControl).Gauges.Count)
+                GetType(OfficeSureForm).GetMethod("StopMonitoring", flags).Invoke(form, Nothing)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OfficeSureEmailAddressSetsTheDefaultEmailAndTheWarningFollowsIt()
         FileSureConfiguration.SetStringValue("DefaultEmail", "")
         Using form As OfficeSureForm = Behind(New OfficeSureForm(), Nothing)
